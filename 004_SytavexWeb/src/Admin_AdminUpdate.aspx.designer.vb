@@ -1,0 +1,2 @@
+Partial Public Class _Admin_AdminUpdate
+End Class

@@ -1,0 +1,2 @@
+Partial Public Class _MemberCENTER_Message
+End Class

@@ -1,0 +1,134 @@
+Option Explicit On
+
+Imports System.Web
+
+Public Class _Function
+
+    '启用以下变量以前先导入 Sytavex.Class.Host 类库文件
+    Public Sytavex_Net_Host_Class_Object As Object '兼容 ASP3000 调用
+
+    '初始化公共模块
+    Public ASPX_Inc_Const As _Inc_Const            '网站常量定义文件
+    Public ASPX_Inc_MD5 As _Inc_MD5
+    Public ASPX_Inc_Function As _Inc_Function      '网站函数集合
+    Public ASPX_Inc_Language As _Inc_Language      '网站语言种类及数据定义
+
+    '初始化 Asp.Net 内部引用变量
+    Private Response As HttpResponse
+    Private Request As HttpRequest
+    Private Application As HttpApplicationState
+    Private Server As HttpServerUtility
+    Private Session As System.Web.SessionState.HttpSessionState
+
+
+    '初始化 Inc 目录下的所有文件
+    Public Sub Sytavex_Net_InitIncludeFiles()
+
+        ' 设置公共变量和引用的名称空间
+        ASPX_Inc_Const = New _Inc_Const()
+        ' Each module receives the host before its own init runs, so set
+        ' Sytavex_Net_Host_Class_Object on this object before calling this method, or every module
+        ' gets Nothing.
+        ASPX_Inc_Const.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        ASPX_Inc_Const.Sytavex_Net_InitIncludeFiles()
+
+        ASPX_Inc_MD5 = New _Inc_MD5()
+        ASPX_Inc_MD5.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        ASPX_Inc_MD5.Sytavex_Net_InitIncludeFiles()
+
+        ASPX_Inc_Function = New _Inc_Function()
+        ASPX_Inc_Function.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        ASPX_Inc_Function.Sytavex_Net_InitIncludeFiles()
+
+        ASPX_Inc_Language = New _Inc_Language()
+        ASPX_Inc_Language.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        ASPX_Inc_Language.Sytavex_Net_InitIncludeFiles()
+
+    End Sub
+
+    '卸载 Inc 目录下的所有文件及对象
+    Public Sub Sytavex_Net_UnloadIncludeFiles()
+
+        ' Only valid after Sytavex_Net_InitIncludeFiles; a second call throws, because the fields
+        ' are already Nothing.
+        ASPX_Inc_Const.Sytavex_Net_UnloadIncludeFiles()
+        ASPX_Inc_Const = Nothing
+
+        ASPX_Inc_MD5.Sytavex_Net_UnloadIncludeFiles()
+        ASPX_Inc_MD5 = Nothing
+
+        ASPX_Inc_Function.Sytavex_Net_UnloadIncludeFiles()
+        ASPX_Inc_Function = Nothing
+
+        ASPX_Inc_Language.Sytavex_Net_UnloadIncludeFiles()
+        ASPX_Inc_Language = Nothing
+
+    End Sub
+
+
+    '设置引用
+    Public Sub New()
+        ' Must be constructed during a web request: HttpContext.Current is Nothing outside one, so
+        ' this line would throw. Session can still be Nothing where the handler has no session
+        ' state.
+        Response = HttpContext.Current.Response
+        Request = HttpContext.Current.Request
+        Application = HttpContext.Current.Application
+        Server = HttpContext.Current.Server
+        Session = HttpContext.Current.Session
+    End Sub
+
+    '兼容 Asp 的模板函数方法写法
+    Public Sub Sytavex_Net_Page_Init()
+
+        ' A failing module does not stop the later ones, and a module not yet created raises an
+        ' error here instead of throwing.
+        On Error Resume Next
+
+        ASPX_Inc_MD5.Sytavex_Net_Page_Init()
+        ASPX_Inc_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_Language.Sytavex_Net_Page_Init()
+
+        ' Err keeps only the most recent error, so earlier failures go unreported.
+        If Err.Number <> 0 Then
+            Response.Write("Unknow Err At : " & Err.Number)
+        End If
+
+    End Sub
+
+    Private mailObjectValue As Object
+    Private mailServerValue As Object
+    Private mailNameValue As Object
+    Private mailPasswordValue As Object
+    Private mailAddressValue As Object
+    Private mailExtraValue1 As Object
+
+    Private mailExtraValue2 As Object
+
+    Public ReadOnly Property MailObject() As Object
+        Get
+            Return mailObjectValue
+        End Get
+    End Property
+    Public ReadOnly Property MailName() As Object
+        Get
+            Return mailNameValue
+        End Get
+    End Property
+    Public ReadOnly Property MailPassword() As Object
+        Get
+            Return mailPasswordValue
+        End Get
+    End Property
+    Public ReadOnly Property MailServer() As Object
+        Get
+            Return mailServerValue
+        End Get
+    End Property
+    Public ReadOnly Property MailAddress() As Object
+        Get
+            Return mailAddressValue
+        End Get
+    End Property
+
+End Class

@@ -1,0 +1,11 @@
+Partial Class _MemberCENTER_OrderShow
+    Inherits System.Web.UI.Page
+    ''' <summary>
+    ''' Fields declared without "As" are Object and late-bound. Page_Load sets the host field to
+    ''' this page, and each helper created in Sytavex_Net_InitIncludeFiles receives that same
+    ''' reference. Do not add a second declaration of any of these names in another part of this
+    ''' partial class, because the two declarations would clash.
+    ''' </summary>
+    Public Sytavex_Net_Host_Class_Object,sql,rs,Sytavex_Net_Action,IsSqlDataBase,HttpUrl,SytavexCopyRight,SytavexXMLConfig,DataBaseName,ExtName,SqlLocalName,SqlDatabaseName,SqlUsername,SqlPassword,SytavexLanguage,LangSkinResult,LangSkinMessage,LangRunSubErr,LangBarMessage,LangSource,LangAuthor,LangPreNextNo,LangInfoPre,LangInfoNext,LangProPre,LangProNext,LangNothing,LangUserName,LangPassword,LangMemberReg,LangSearchHigh,LangSearchLow,LangSearchNumber,LangSelectDefault,LangSelectClass,LangSearchInfo,LangSearchPro,LangSInfoDefault,LangSProDefault,LangSearchErr,LangSearchAdv,LangSAdvIntro,LangSystemErr,LangSystemMsg,LangTrueName,LangGender,LangBirthday,LangIDNum,LangMarry,LangMarryNo,LangMarryYes,LangHeight,LangHeightUnit,LangLocation,LangWorkYear,LangEnLevel,LangNormal,LangGood,LangVeryGood,LangEnClass,LangEnClassRem,LangLanguage,LangPCLevel,LangEduLevel,LangEdu1,LangEdu2,LangEdu3,LangEdu4,LangEdu5,LangEdu6,LangEduIntro,LangWorkIntro,LangSpecial,LangJobFunction,LangSalary,LangSalaryRem,LangAvaliDay,LangAvaliDay1,LangAvaliDay2,LangAvaliDay3,LangAvaliDay4,LangAvaliDay5,LangAvaliDay6,LangSelfIntro,LangMale,LangFemale,LangAge,LangMobile,LangTel,LangEmail,LangQQ,LangMSN,LangIndustry,LangPosition,LangCompany,LangAddress,LangPostCode,LangHttp,LangTitle,LangContent,LangIsMasterShow,LangYes,LangNo,LangReset,LangSubmit,LangVoteSubmit,LangVoteView,LangVoteViewBtn,LangCodeID,LangPrice,LangMPrice,LangDetail,LangOrder,LangSPrice,LangRMB,LangPageFirst,LangPagePrev,LangPageNext,LangPageLast,LangPageTotal,LangPageUnit,LangPageCount,LangJobSalary,LangJobDetail,LangJobName,LangJobNum,LangJobZone,LangJobEnd,LangJobStart,LangJobManage,LangApplyName,LangApply,LangdownNum,LangdownFile,LangProCode,LangClickSelect,LangNavHome,LangMailSubmit,LangMailCancel,LangMailValue,LangVCodeName,LangVCode,LangVCodeTitle,LangFeedProName,LangFeedProNum,LangFeedBoxMsg
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class _MemberCENTER_Register
+
+End Class
