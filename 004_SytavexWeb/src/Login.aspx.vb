@@ -39,6 +39,15 @@ Partial Public Class _Admin_Login
         ASPX_Inc_Const = Nothing
     End Sub
 
+    '后台登录表单,提交到 LoginCheck.aspx
+    Sub Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Admin Login</title></head><body>")
+        Response.Write("<form name=""Login"" method=""post"" action=""/Admin/LoginCheck.aspx"">")
+        Response.Write("<p>User name: <input type=""text"" name=""UserName"" maxlength=""20"" /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""PassWord"" maxlength=""20"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""Login"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Must be set before the includes are created, because each include copies this reference
         ' during its own init.

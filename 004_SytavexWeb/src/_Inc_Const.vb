@@ -5,6 +5,7 @@ Public Class _Inc_Const
     Public Const CE_RS = "Adodb.Recordset"
     Public Const CE_FSO = "Scripting.FileSystemObject"
     Public Const CE_HTTP = "Microsoft.XMLHTTP"
+    Public Const BASE_64_CHARACTERS = _Inc_Base64.BASE_64_CHARACTERS
 
 	''' <summary>
 	''' Doubled quotes produce literal quotes in the emitted meta tag.
