@@ -59,5 +59,9 @@ Err:
 
     End Sub
 
+    '登录状态已在 New() 中检查
+    Public Sub Sytavex_Net_Page_Init()
+    End Sub
+
 
 End Class
