@@ -156,4 +156,79 @@ End Property
 		ErrMsg = ErrMsg & QbWebException()
                                   End Set
 End Property
+
+' A new mail object starts with no error pending from earlier code.
+Private Sub Class_Initialize()
+    Err.Clear()
+    ErrCode = 0
+    ErrMsg = ""
+    m_ContentType = "text/html"
+    m_CharsetType = "utf-8"
+End Sub
+
+Private Function qbHtml(ByVal value)
+    qbHtml = Server.HtmlEncode(value & "")
+End Function
+
+' On Error Resume Next leaves a failed creation in Err, where SendObject looks for it.
+Private Function QbCreateObject(ByVal ProgId)
+    On Error Resume Next
+    QbCreateObject = Interaction.CreateObject(ProgId)
+End Function
+
+Private Function QbToNumber(ByVal value)
+    QbToNumber = IIf(IsNumeric(value), Val(value & ""), 0)
+End Function
+
+Private Function QbWebException()
+    QbWebException = "Error " & ErrCode & ": " & IIf(Err.Number <> 0, Err.Description, "no such mail component") & "<br />"
+End Function
+
+' Hands the message to the component SendObject picked: True once sent, else False with ErrCode
+' and Description set (4: the component failed to send).
+Public Function Send(ByVal ToEmail, ByVal Subject, ByVal Body)
+    Send = False
+    If SendMailObject Is Nothing Then
+        If ErrCode = 0 Then ErrNumber = 2
+        Exit Function
+    End If
+    Dim Html = InStr(1, m_ContentType & "", "html", vbTextCompare) > 0
+    Try
+        With SendMailObject
+            If m_SendObject = 1 Then
+                .Charset = m_CharsetType
+                .ContentType = m_ContentType
+                .From = m_SendFromEmail
+                .FromName = m_SendFromName
+                .MailServerUserName = m_ServerLoginName
+                .MailServerPassWord = m_ServerLoginPass
+                .AddRecipient(ToEmail)
+                .Subject = Subject
+                .Body = Body
+                Send = .Send(m_SendSMTP)
+                Exit Function
+            ElseIf m_SendObject = 4 Then
+                Dim Cfg = "http://schemas.microsoft.com/cdo/configuration/"
+                .Configuration.Fields.Item(Cfg & "sendusing") = 2
+                .Configuration.Fields.Item(Cfg & "smtpserver") = m_SendSMTP
+                .Configuration.Fields.Item(Cfg & "smtpauthenticate") = IIf(m_ServerLoginName & "" = "", 0, 1)
+                .Configuration.Fields.Item(Cfg & "sendusername") = m_ServerLoginName
+                .Configuration.Fields.Item(Cfg & "sendpassword") = m_ServerLoginPass
+                .Configuration.Fields.Update()
+                .From = """" & m_SendFromName & """ <" & m_SendFromEmail & ">"
+                If Html Then .HTMLBody = Body Else .TextBody = Body
+            Else
+                .From = m_SendFromEmail
+                .BodyFormat = IIf(Html, 0, 1)
+                .Body = Body
+            End If
+            .To = ToEmail
+            .Subject = Subject
+            .Send()
+        End With
+        Send = True
+    Catch
+        ErrNumber = 4
+    End Try
+End Function
 End Class

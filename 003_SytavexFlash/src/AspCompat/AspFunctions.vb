@@ -402,17 +402,17 @@ Namespace Global.AspCompat
         ''' This overload takes the date second and the count third; the next one takes the count
         ''' before the date.
         ''' </summary>
-        Function DateAdd(ByVal a, ByVal b As Date, ByVal c) As Date
+        Function DateAdd(ByVal a As Object, ByVal b As Date, ByVal c As Object) As Date
             Return DateAndTime.DateAdd(DirectCast(a, String), CDbl(c), b)
         End Function
 
-        Function DateAdd(ByVal a, ByVal b As Double, ByVal c) As Date
+        Function DateAdd(ByVal a As Object, ByVal b As Double, ByVal c As Object) As Date
             Return DateAndTime.DateAdd(DirectCast(a, String), b, c)
         End Function
 
         Function CreateObject(ByVal progID) As Object
-            ' Listed ProgIDs are built directly from the interop classes. Any other goes to
-            ' Server.CreateObject and needs a registered COM class.
+            ' Listed ProgIDs are built directly from the interop classes. Any other goes to VB's
+            ' CreateObject, which finds the class whose ProgId or full name fits.
             Select Case progID
                 Case "ADODB.Connection"
                     CreateObject = New ConnectionClass
@@ -441,7 +441,7 @@ Namespace Global.AspCompat
                 Case "Msxml2.ServerXMLHTTP.3.0"
                     CreateObject = New ServerXMLHTTP30Class
                 Case Else
-                    CreateObject = HttpContext.Current.Server.CreateObject(progID)
+                    CreateObject = Interaction.CreateObject(progID)
             End Select
         End Function
 
