@@ -96,6 +96,52 @@ Public Class _Function
 
     End Sub
 
+    Public Const CE_Conn = _Inc_Const.CE_Conn, CE_RS = _Inc_Const.CE_RS, CE_FSO = _Inc_Const.CE_FSO, CE_HTTP = _Inc_Const.CE_HTTP, Charsetutf8 = _Inc_Const.Charsetutf8
+
+    '提示 message(为 Nothing 时不提示)后转到 gourl, gourl 为空则返回上一页; 结束页面
+    Public Sub ReturnMsgBox(ByRef message, ByRef gourl)
+        ReturnScript(message, IIf(gourl & "" = "", "history.back();", "location.href='" & HttpUtility.JavaScriptStringEncode(gourl & "") & "';"))
+    End Sub
+    '提示后后退两页
+    Public Sub ReturnMsgBoxB2(ByRef message)
+        ReturnScript(message, "history.go(-2);")
+    End Sub
+    '提示后后退三页
+    Public Sub ReturnMsgBoxB3(ByRef message)
+        ReturnScript(message, "history.go(-3);")
+    End Sub
+    '提示后后退四页
+    Public Sub ReturnMsgBoxB4(ByRef message)
+        ReturnScript(message, "history.go(-4);")
+    End Sub
+    Private Sub ReturnScript(message, script)
+        If Not message Is Nothing Then script = "alert('" & HttpUtility.JavaScriptStringEncode(message & "") & "');" & script
+        Response.Write("<script type=""text/javascript"">" & script & "</script>")
+        Response.End()
+    End Sub
+
+    '发送邮件: 设置取自 _Inc_ConfigMail, mailsend 为发件人名称(空则用发件地址); 成功返回 True, 失败返回错误说明
+    Public Function SendMyMail(ByRef mailsend, ByRef tomail, ByRef title, ByRef content)
+        Dim config As New _Inc_ConfigMail()
+        config.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        config.Sytavex_Net_InitIncludeFiles()
+        config.Sytavex_Net_Page_Init()
+        mailObjectValue = config.MailObject
+        mailServerValue = config.MailServer
+        mailNameValue = config.MailName
+        mailPasswordValue = config.MailPassword
+        mailAddressValue = config.MailAddress
+        config.Sytavex_Net_UnloadIncludeFiles()
+        Dim mail = New WebSendMail(Sytavex_Net_Host_Class_Object)
+        mail.SendObject = CInt(Val(MailObject & ""))
+        mail.SendSMTP = MailServer
+        mail.ServerLoginName = MailName
+        mail.ServerLoginPass = MailPassword
+        mail.SendFromEmail = MailAddress
+        mail.SendFromName = IIf(mailsend & "" = "", MailAddress, mailsend)
+        If mail.Send(tomail, title, content) Then SendMyMail = True Else SendMyMail = mail.Description
+    End Function
+
     Private mailObjectValue As Object
     Private mailServerValue As Object
     Private mailNameValue As Object

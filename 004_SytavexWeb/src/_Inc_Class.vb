@@ -50,6 +50,18 @@ Public Class _Inc_ConfigMail
 
 	End Sub
 
+	'读取邮件设置(MailObject 1..4 选择邮件组件),经主页面已打开的连接
+	Public Sub Sytavex_Net_Page_Init()
+		sqlcmail = "select * from Sytavex_MailConfig"
+		rscmail = Interaction.CreateObject(_Inc_Const.CE_RS)
+		rscmail.Open(sqlcmail, Sytavex_Net_Host_Class_Object.Conn, 1, 1)
+		If Not rscmail.EOF Then
+			MailObject = rscmail("MailObject") : MailServer = rscmail("MailServer") : MailName = rscmail("MailName")
+			MailPassword = rscmail("MailPassword") : MailAddress = rscmail("MailAddress")
+		End If
+		rscmail.Close()
+	End Sub
+
 End Class
 
 Public Class _Inc_ConfigMember
@@ -85,6 +97,18 @@ Public Class _Inc_ConfigMember
 
 	Public Sub Sytavex_Net_UnloadIncludeFiles()
 
+	End Sub
+
+	'读取会员设置,经主页面已打开的连接
+	Public Sub Sytavex_Net_Page_Init()
+		sqlmember = "select * from Sytavex_MemberConfig"
+		rsmember = Interaction.CreateObject(_Inc_Const.CE_RS)
+		rsmember.Open(sqlmember, Sytavex_Net_Host_Class_Object.Conn, 1, 1)
+		If Not rsmember.EOF Then
+			TermTitle = rsmember("TermTitle") : WelcomeInfo = rsmember("WelcomeInfo") : TermContent = rsmember("TermContent")
+			IsReg = rsmember("IsReg") : RegMail = rsmember("RegMail") : IsLock = rsmember("IsLock") : IsLogin = rsmember("IsLogin")
+		End If
+		rsmember.Close()
 	End Sub
 
 End Class

@@ -16,6 +16,16 @@ Sub Sytavex_Net_InitIncludeFiles()
 End Sub
 Sub Sytavex_Net_UnloadIncludeFiles()
 End Sub
+'读取过滤列表(以 | 分隔),经主页面已打开的连接
+Public Sub Sytavex_Net_Page_Init()
+sqlfilter = "select * from Sytavex_Filter"
+rsfilter = CreateObject(_Inc_Const.CE_RS)
+rsfilter.Open(sqlfilter, Sytavex_Net_Host_Class_Object.Conn, 1, 1)
+If Not rsfilter.EOF Then
+Nostr = rsfilter("Nostr") : Badstr = rsfilter("Badstr") : LimitUser = rsfilter("LimitUser") : LimitIP = rsfilter("LimitIP")
+End If
+rsfilter.Close()
+End Sub
 
 Public Sub New()
 Sytavex_Net_InitIncludeFiles()

@@ -23,6 +23,32 @@ Public Sub Sytavex_Net_InitIncludeFiles()
 End Sub
 Public Sub Sytavex_Net_UnloadIncludeFiles()
 End Sub
+'读取网站设置及当前模板(设置中的 SysSkinID),经主页面已打开的连接
+Public Sub Sytavex_Net_Page_Init()
+	sqlsetting = "select * from Sytavex_Setting"
+	rssetting = CreateObject(_Inc_Const.CE_RS)
+	rssetting.Open(sqlsetting, Sytavex_Net_Host_Class_Object.Conn, 1, 1)
+	If Not rssetting.EOF Then
+		SiteName = rssetting("SiteName") : SiteIsClose = rssetting("SiteIsClose") : CloseIntro = rssetting("CloseIntro")
+		CompanyName = rssetting("CompanyName") : CreatTime = rssetting("CreatTime") : SiteICP = rssetting("SiteICP")
+		AdminMail = rssetting("AdminMail") : HtmlPath = rssetting("HtmlPath") : FNExtName = rssetting("FNExtName")
+		FNType = rssetting("FNType") : ProFNType = rssetting("ProFNType") : PerPageInfo = rssetting("PerPageInfo")
+		PerPagePic = rssetting("PerPagePic") : PerPagePro = rssetting("PerPagePro") : PerPageShop = rssetting("PerPageShop")
+		PerPageDown = rssetting("PerPageDown") : PerPageJob = rssetting("PerPageJob") : NewIsClose = rssetting("NewIsClose")
+		NewDays = rssetting("NewDays") : SysSkinID = rssetting("SysSkinID") : CateJobID = rssetting("CateJobID")
+		IndexTitle = rssetting("IndexTitle") : IndexFileName = rssetting("IndexFileName") : IndexKeywords = rssetting("IndexKeywords")
+		IndexDescription = rssetting("IndexDescription") : SplitText = rssetting("SplitText")
+	End If
+	rssetting.Close()
+	sqlskin = "select * from Sytavex_Skin where ID in (select SysSkinID from Sytavex_Setting)"
+	rsskin = CreateObject(_Inc_Const.CE_RS)
+	rsskin.Open(sqlskin, Sytavex_Net_Host_Class_Object.Conn, 1, 1)
+	If Not rsskin.EOF Then
+		show_cssjs = rsskin("cssjs") : show_header = rsskin("header") : show_bottom = rsskin("bottom")
+		show_indextemplate = rsskin("indextemplate") : show_searchtemplate = rsskin("searchtemplate") : show_sitemaptemplate = rsskin("sitemaptemplate")
+	End If
+	rsskin.Close()
+End Sub
 ''' <summary>
 ''' The request objects are captured once, so an instance must be created during a request. Without
 ''' HttpContext.Current, the first line throws. Session is Nothing where session state is off.

@@ -49,6 +49,60 @@ Partial Public Class _Install
 		Sytavex_Net_Page_Init()
 	End Sub
 
+	'安装向导 Steps: 1 检查; 2 建立空数据库文件, 再由 SQL.aspx 写入表与初始数据; 3 第一个管理员; 4 完成
+	'数据库文件已存在时只允许第 3 步(尚无管理员时)和第 4 步, 不覆盖已有数据库
+	Public Sub Sytavex_Net_Page_Init()
+		Dim fso, HasDB, cmd
+		Steps = Request("Steps")
+		fso = CreateObject(_Inc_Const.CE_FSO)
+		HasDB = fso.FileExists(Server.MapPath("~/" & DB))
+		If Steps = "4" Then
+			Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 4: done</h3>")
+			Response.Write("<p>The site is installed. <a href=""/Admin/Login.aspx"">Sign in to the admin back end</a></p></body></html>")
+		ElseIf Steps <> "3" And HasDB Then
+			ReturnMsgBox("The database already exists: the site is installed.", "/Admin/Login.aspx")
+		ElseIf Steps = "2" Then
+			CreateObject("ADOX.Catalog").Create(ConnStr)
+			Response.Redirect("SQL.aspx")
+		ElseIf Steps <> "3" Then
+			Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 1: check</h3>")
+			Response.Write("<p>Database " & DB & ": not there yet, it will be created.</p>")
+			Response.Write("<p>Schema data/Sytavex.sql: " & IIf(fso.FileExists(Server.MapPath("~/data/Sytavex.sql")), "found", "missing") & "</p>")
+			Response.Write("<form method=""post"" action=""Install.aspx?Steps=2""><input type=""submit"" value=""Create the database"" /></form></body></html>")
+		ElseIf Not HasDB Then
+			ReturnMsgBox("Create the database first.", "Install.aspx")
+		Else
+			ASPX_Conn.Sytavex_Net_Page_Init()
+			rs = CreateObject(_Inc_Const.CE_RS)
+			rs.Open("select ID from Sytavex_Admin", Conn, 1, 1)
+			If Not rs.EOF Then
+				Steps = "0"
+			ElseIf Trim(Request.Form("AdminName")) <> "" And Request.Form("PassWord") <> "" And Request.Form("PassWord") = Request.Form("PassWord2") Then
+				cmd = CreateObject("ADODB.Command")
+				cmd.ActiveConnection = Conn
+				cmd.CommandText = "insert into Sytavex_Admin (AdminName,PassWord,LoginTimes,AddTime) values (?,?,0,Now())"
+				cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, Trim(Request.Form("AdminName"))))
+				cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(CStr(Request.Form("PassWord")), 32)))
+				cmd.Execute()
+				Steps = "4"
+			End If
+			rs.Close()
+			CloseConn()
+			If Steps = "4" Then
+				Response.Redirect("Install.aspx?Steps=4")
+			ElseIf Steps = "0" Then
+				ReturnMsgBox("An administrator already exists: the site is installed.", "/Admin/Login.aspx")
+			ElseIf Request.Form("AdminName") Is Nothing Then
+				Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 3: first administrator</h3>")
+				Response.Write("<form method=""post"" action=""Install.aspx?Steps=3""><p>Administrator name: <input type=""text"" name=""AdminName"" maxlength=""20"" /></p>")
+				Response.Write("<p>Password: <input type=""password"" name=""PassWord"" maxlength=""20"" /></p><p>Password again: <input type=""password"" name=""PassWord2"" maxlength=""20"" /></p>")
+				Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+			Else
+				ReturnMsgBox("Enter the administrator name and the same password twice.", "")
+			End If
+		End If
+	End Sub
+
 	''' <summary>
 	''' Conn, ConnStr and DB keep no state on the page. Reads and writes go straight to ASPX_Conn.
 	''' </summary>

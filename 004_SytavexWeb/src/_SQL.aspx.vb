@@ -73,6 +73,32 @@ Partial Public Class _SQL
         Me.Sytavex_Net_Page_Init()
     End Sub
 
+    '安装向导的数据库步骤: 在 Install.aspx 建立的空数据库中执行 data/Sytavex.sql (每组以 ; 结尾的行为一条语句),
+    '数据库中已有表时拒绝, 不覆盖已有数据
+    Public Sub Sytavex_Net_Page_Init()
+        Dim fso, HasTables
+        fso = CreateObject(_Inc_Const.CE_FSO)
+        If Not fso.FileExists(Server.MapPath("~/" & DB)) Then
+            ReturnMsgBox("Create the database first.", "Install.aspx")
+            Exit Sub
+        End If
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        On Error Resume Next
+        Conn.Execute("select ID from Sytavex_Setting")
+        HasTables = (Err.Number = 0)
+        On Error GoTo 0
+        If HasTables Then
+            CloseConn()
+            ReturnMsgBox("The database already holds the tables: the site is installed.", "/Admin/Login.aspx")
+            Exit Sub
+        End If
+        For Each sql In Split(Replace(fso.OpenTextFile(Server.MapPath("~/data/Sytavex.sql")).ReadAll(), vbCr, ""), ";" & vbLf)
+            If Trim(sql) <> "" Then Conn.Execute(sql)
+        Next
+        CloseConn()
+        Response.Redirect("Install.aspx?Steps=3")
+    End Sub
+
 
 #Region "数据库公共引用"
 
