@@ -49,6 +49,18 @@ Partial Public Class _Admin_AdminAdd
         ASPX_Admin_Function = Nothing
     End Sub
 
+    '添加管理员表单,提交到 AdminUpdate.aspx?Action=Add
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add administrator</title></head><body>")
+        Response.Write("<form method=""post"" action=""AdminUpdate.aspx?Action=Add"">")
+        Response.Write("<p>Name: <input type=""text"" name=""AdminName"" maxlength=""50"" /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Sytavex_Net_Host_Class_Object = Me
         ' ASP.NET builds a new page instance per request, so the components are created again on

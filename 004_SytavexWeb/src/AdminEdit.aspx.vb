@@ -1,4 +1,4 @@
-Partial Class _Admin_AdminEdit
+Partial Public Class _Admin_AdminEdit
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' These are declared without a type, so they are Object and every use is late-bound. A
@@ -525,6 +525,25 @@ Partial Class _Admin_AdminEdit
     ''' it at creation, and the page's own init step runs last so that every member it reaches
     ''' through these wrappers already has a live include behind it.
     ''' </summary>
+    '修改管理员表单,提交到 AdminUpdate.aspx?Action=Edit&ID=;密码留空则不变
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,AdminName from Sytavex_Admin where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID"))))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such administrator.", "AdminList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit administrator</title></head><body>")
+        Response.Write("<form method=""post"" action=""AdminUpdate.aspx?Action=Edit&amp;ID=" & rs("ID") & """>")
+        Response.Write("<p>Name: <input type=""text"" name=""AdminName"" maxlength=""50"" value=""" & Server.HtmlEncode(rs("AdminName") & "") & """ /></p>")
+        Response.Write("<p>New password (empty keeps the old one): <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Sytavex_Net_Host_Class_Object = Me
         Sytavex_Net_InitIncludeFiles()

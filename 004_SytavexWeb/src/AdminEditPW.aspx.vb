@@ -1,4 +1,4 @@
-Partial Class _Admin_AdminEditPW
+Partial Public Class _Admin_AdminEditPW
 	Inherits System.Web.UI.Page
 	''' <summary>
 	''' This holds the page itself from Page_Load on, and every module is handed this same
@@ -43,6 +43,39 @@ Partial Class _Admin_AdminEditPW
 		ASPX_Admin_Admin = Nothing
 		ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Admin_Function = Nothing
+	End Sub
+
+	'修改自己的密码: 表单提交到本页 Action=Save,先核对旧密码
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		If Request.QueryString("Action") <> "Save" Then
+			Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Change password</title></head><body>")
+			Response.Write("<form method=""post"" action=""AdminEditPW.aspx?Action=Save"">")
+			Response.Write("<p>Old password: <input type=""password"" name=""OldPassWord"" maxlength=""50"" /></p>")
+			Response.Write("<p>New password: <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+			Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+			Exit Sub
+		End If
+		AdminCheckID = Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.sys_GuestCookieName, "UserID"))
+		Dim PassWord = Trim(Request.Form("PassWord"))
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID from Sytavex_Admin where ID=? and PassWord=?"
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, AdminCheckID))
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(Trim(Request.Form("OldPassWord")), 32)))
+		rs = cmd.Execute()
+		If rs.EOF Then ReturnMsgBox("The old password is wrong.", "")
+		If PassWord = "" Then ReturnMsgBox("The new password must not be empty.", "")
+		rs.Close()
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "update Sytavex_Admin set PassWord=? where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, AdminCheckID))
+		cmd.Execute()
+		ReturnMsgBox("Password changed.", "AdminEditPW.aspx")
 	End Sub
 
 	''' <summary>

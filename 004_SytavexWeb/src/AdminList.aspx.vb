@@ -1,7 +1,7 @@
 Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
-Partial Class _Admin_AdminList
+Partial Public Class _Admin_AdminList
     Inherits Page
     ''' <summary>
     ''' Holds this page once Page_Load has set it and is Nothing before that. Each module gets its
@@ -530,6 +530,25 @@ Partial Class _Admin_AdminList
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
 
+    '管理员列表
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Administrators</title></head><body>")
+        Response.Write("<p><a href=""AdminAdd.aspx"">Add administrator</a></p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Name</th><th>Logins</th><th>Last login</th><th>Last IP</th><th></th></tr>")
+        sql = "select ID,AdminName,LoginTimes,LastLoginTime,LastLoginIP from Sytavex_Admin order by ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("AdminName") & "") & "</td><td>" & rs("LoginTimes") & "</td><td>" & rs("LastLoginTime") & "</td><td>" & Server.HtmlEncode(rs("LastLoginIP") & ""))
+            Response.Write("</td><td><a href=""AdminEdit.aspx?ID=" & i & """>Edit</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The page hands itself over as host before any module is built, because

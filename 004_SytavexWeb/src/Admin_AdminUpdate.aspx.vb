@@ -62,6 +62,39 @@ Partial Public Class _Admin_AdminUpdate
     End Sub
     
 
+    '保存管理员: Action=Add 添加, Action=Edit&ID= 修改(密码留空则不变);名称不能为空也不能重复
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action"), AdminName = Trim(Request.Form("AdminName")), PassWord = Trim(Request.Form("PassWord"))
+        i = Val(Request.QueryString("ID"))
+        If AdminName = "" Or (Action = "Add" And PassWord = "") Then ReturnMsgBox("The name and the password must not be empty.", "")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID from Sytavex_Admin where AdminName=? and ID<>?"
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, AdminName))
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs1 = cmd.Execute()
+        If Not rs1.EOF Then ReturnMsgBox("This administrator name is taken.", "")
+        rs1.Close()
+        If Action = "Add" Then
+            sql = "insert into Sytavex_Admin (AdminName,PassWord,AddTime) values (?,?,Now())"
+        ElseIf PassWord = "" Then
+            sql = "update Sytavex_Admin set AdminName=? where ID=?"
+        Else
+            sql = "update Sytavex_Admin set AdminName=?,PassWord=? where ID=?"
+        End If
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sql
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, AdminName))
+        If PassWord <> "" Then cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        cmd.Execute()
+        ReturnMsgBox("Saved.", "AdminList.aspx")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The host must be assigned before Sytavex_Net_InitIncludeFiles runs, because that routine
         ' copies Sytavex_Net_Host_Class_Object into each helper. Reversing these two lines would

@@ -887,6 +887,24 @@ Partial Public Class _Admin_RedirectPage
     End Set
   End Property
 
+  '预览生成的前台页面: SID 为栏目(sytavex_catalog)ID, PostID 为栏目内容 ID(为 0 则是栏目页本身);
+  '页面在 HtmlPath 下: 栏目页 filename.filetype, 内容页 filename/PostID.FNExtName; 未生成则提示
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+    ASPX_Admin_Function.Sytavex_Net_Page_Init()
+    ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+    SID = Val(Request.QueryString("SID")) : PostID = Val(Request.QueryString("PostID"))
+    Dim cmd = CreateObject("ADODB.Command")
+    cmd.ActiveConnection = Conn
+    cmd.CommandText = "select filename,filetype from sytavex_catalog where ID=?"
+    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, SID))
+    rs = cmd.Execute()
+    If Not rs.EOF Then FNPath = "/" & HtmlPath & rs("filename") & IIf(PostID > 0, "/" & PostID & "." & FNExtName, "." & rs("filetype"))
+    If rs.EOF OrElse Not FileExist(FNPath) Then ReturnMsgBox("This page has not been generated yet.", "")
+    Response.Redirect(FNPath)
+  End Sub
+
   ''' <summary>
   ''' The order here matters. The host reference must be set before the helpers are built, because
   ''' each helper is handed it while being built. The helpers must exist before

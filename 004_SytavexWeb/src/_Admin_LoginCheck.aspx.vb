@@ -40,6 +40,35 @@ Public Partial Class _Admin_LoginCheck
         ASPX_Admin_Function = Nothing
     End Sub
 
+    '检查管理员名称与密码,正确则写入后台登录 Cookies 并进入后台
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        UserName = Trim(Request.Form("UserName"))
+        PassWord = Trim(Request.Form("PassWord"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,AdminName,PassWord from Sytavex_Admin where AdminName=? and PassWord=?"
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+        cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
+        Rs = cmd.Execute()
+        If UserName = "" Or PassWord = "" Or Rs.EOF Then ReturnMsgBox("Wrong administrator name or password.", "Login.aspx")
+        Dim ID = Rs("ID")
+        Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("UserID") = ID
+        Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("UserName") = Rs("AdminName")
+        Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("PassWord") = Rs("PassWord")
+        Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("IsAdmin") = Sytavex_Net_SysPara.Md5String_86(UserName & ",")
+        Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Admin")("LoginState") = True
+        Rs.Close()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update Sytavex_Admin set LoginTimes=LoginTimes+1,LastLoginTime=Now(),LastLoginIP=? where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR")))
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+        cmd.Execute()
+        Response.Redirect("/Admin/Default.aspx")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The host must be set before the helpers start, because each helper copies this field
         ' when it is initialised.

@@ -541,6 +541,19 @@ Partial Public Class _Admin_Top
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
 
+    '后台顶部菜单:链接到已有的后台页面,工作区为框架 main
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Menu</title></head><body>")
+        Response.Write("<a href=""/Admin/AdminList.aspx"" target=""main"">Administrators</a> | ")
+        Response.Write("<a href=""/Admin/AdminAdd.aspx"" target=""main"">Add administrator</a> | ")
+        Response.Write("<a href=""/Admin/AdminEditPW.aspx"" target=""main"">Change password</a> | ")
+        Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
+        Response.Write("</body></html>")
+    End Sub
+
     ''' <summary>
     ''' Nothing in this handler releases the helpers; Sytavex_Net_UnloadIncludeFiles has to be called
     ''' separately once the page is done with them.
