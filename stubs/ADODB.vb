@@ -150,7 +150,7 @@ Namespace ADODB
             End Get
         End Property
 
-        Public Sub Move(ByVal NumRecords)
+        Private Sub Move(ByVal NumRecords)
             Pos = Math.Max(-1, Math.Min(Rows.Count, Pos + CInt(NumRecords)))
         End Sub
 
@@ -158,16 +158,8 @@ Namespace ADODB
             Move(1)
         End Sub
 
-        Public Sub MovePrevious()
-            Move(-1)
-        End Sub
-
         Public Sub MoveFirst()
             Pos = 0
-        End Sub
-
-        Public Sub MoveLast()
-            Pos = Rows.Count - 1
         End Sub
 
         Public ReadOnly Property PageCount
@@ -266,14 +258,6 @@ Namespace ADODB
             End If
             Edits.Clear()
             Adding = False
-        End Sub
-
-        Public Sub Delete()
-            CheckEditable()
-            Dim key = PrimaryKey()
-            Conn.Run("DELETE FROM [" & Table & "] WHERE [" & key & "]=?", {Current()(Ordinal(key))}, Nothing)
-            Rows.RemoveAt(Pos)
-            Pos -= 1
         End Sub
 
         Private Function PrimaryKey() As String

@@ -6,10 +6,6 @@ Namespace VBScript_RegExp_55
     Public Class RegExp
         Public Pattern As String = "", IgnoreCase As Boolean, [Global] As Boolean
 
-        Public Function Test(ByVal SourceString) As Boolean
-            Return Re().IsMatch(CStr(SourceString))
-        End Function
-
         ' Global False replaces the first match only, as VBScript does.
         Public Function Replace(ByVal SourceString, ByVal ReplaceString) As String
             Return Re().Replace(CStr(SourceString), CStr(ReplaceString), If([Global], -1, 1))

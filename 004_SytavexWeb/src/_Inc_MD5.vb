@@ -1,7 +1,7 @@
 ''' <summary>
 ''' MD5 (RFC 1321) in the word-array form: 32-bit words held in Long (0 to &HFFFFFFFF), so the
-''' arithmetic wraps at 2^32 and never overflows. Each character of the message counts as one byte,
-''' the low 8 bits of its code: for ASCII and Latin-1 text this is the standard MD5.
+''' arithmetic wraps at 2^32 and never overflows. The message is taken as its UTF-8 bytes, so the
+''' digest is the standard MD5 of the text as this utf-8 site sends it.
 ''' </summary>
 Public Class _Inc_MD5
     Public Sytavex_Net_Host_Class_Object
