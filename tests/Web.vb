@@ -5,8 +5,8 @@ Imports System.Text
 
 ' A browser's side of a visit: keeps the site's cookies between requests and reads each page as text.
 Public Class Web
-    Public Const Part4 = "http://127.0.0.1:8080"
-    Public Const Part3 = "http://127.0.0.1:8081"
+    Public Shared ReadOnly Part4 As String = If(Environment.GetEnvironmentVariable("PART4_URL"), "http://127.0.0.1:8080")
+    Public Shared ReadOnly Part3 As String = If(Environment.GetEnvironmentVariable("PART3_URL"), "http://127.0.0.1:8081")
     Public ReadOnly Cookies As New CookieContainer()
     Public Status As Integer
 

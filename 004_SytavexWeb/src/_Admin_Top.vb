@@ -550,6 +550,11 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/AdminList.aspx"" target=""main"">Administrators</a> | ")
         Response.Write("<a href=""/Admin/AdminAdd.aspx"" target=""main"">Add administrator</a> | ")
         Response.Write("<a href=""/Admin/AdminEditPW.aspx"" target=""main"">Change password</a> | ")
+        ' Catalogs
+        ' Articles, products, jobs
+        ' Links, ads, polls, feedback, mailing list
+        ' Members and orders
+        ' Skins, settings and database
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
         Response.Write("</body></html>")
     End Sub

@@ -152,5 +152,12 @@ INSERT INTO Sytavex_Language (LangName, LangValue) VALUES
 ('LangFeedBoxMsg','Please fill in the required fields.');
 -- Sections (Admin/CatalogUpdate.aspx).
 CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, ShowOrders INTEGER DEFAULT 0, orders INTEGER DEFAULT 0, titstyle TEXT, title TEXT, enname TEXT, likenum TEXT, linkurl TEXT, filename TEXT, filetype TEXT, Hide INTEGER DEFAULT 0, isbuilder INTEGER DEFAULT 0, showlist INTEGER DEFAULT 0, catalogtemp TEXT, listtemp TEXT, class TEXT, newinfo INTEGER DEFAULT 0, pagesize INTEGER DEFAULT 20, order_class TEXT, ColumnPower TEXT, isbottom INTEGER DEFAULT 0, accessorylist TEXT);
+-- Catalogs: the columns the catalog pages name go into sytavex_catalog above.
+-- Generator and front pages.
+-- Articles, products and images, job openings and applications, downloads.
+-- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
+-- Members, member levels, messages to members and orders.
+-- Member centre (shopping cart).
+-- Skin sets, display and extension classes, keywords, service numbers.
 -- Administrators: PassWord is the lower-case 32-hex MD5 of the password; /Install.aspx adds the first.
 CREATE TABLE Sytavex_Admin (ID INTEGER PRIMARY KEY AUTOINCREMENT, AdminName TEXT, PassWord TEXT, LoginTimes INTEGER DEFAULT 0, LastLoginTime DATETIME, LastLoginIP TEXT, AddTime DATETIME);
