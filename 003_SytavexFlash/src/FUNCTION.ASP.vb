@@ -22,6 +22,10 @@ Partial Public Class _System_CheckAdmin
     Public Sub Flash_InitIncludeFiles()
     End Sub
     Public Sub Flash_UnloadIncludeFiles()
+        If Not ASPX_Include_ConnSiteData Is Nothing Then
+            ASPX_Include_ConnSiteData.Flash_UnloadIncludeFiles()
+            ASPX_Include_ConnSiteData = Nothing
+        End If
     End Sub
 
     Sub New()
@@ -44,12 +48,58 @@ Partial Public Class _System_CheckAdmin
     Private EnableSiteManageCode
     Private CompanyAdminInfo
 #End Region
+#Region "数据库连接"
+    '组件名前缀: SysCat & "Recordset" 即 _Inc_Const.CE_RS
+    Private ReadOnly Property SysCat()
+        Get
+            SysCat = Left(Sytavex.Web._Inc_Const.CE_Conn, InStr(Sytavex.Web._Inc_Const.CE_Conn, "."))
+        End Get
+    End Property
+    Private ASPX_Include_ConnSiteData As _Include_ConnSiteData
+    '网站数据库连接, 第一次用到时经 _Include_ConnSiteData 打开
+    Public ReadOnly Property MainConn()
+        Get
+            If ASPX_Include_ConnSiteData Is Nothing Then
+                ASPX_Include_ConnSiteData = New _Include_ConnSiteData()
+                ASPX_Include_ConnSiteData.Flash_Host_Class_Object = Flash_Host_Class_Object
+                ASPX_Include_ConnSiteData.Flash_InitIncludeFiles()
+                ASPX_Include_ConnSiteData.Flash_Page_Init()
+            End If
+            MainConn = ASPX_Include_ConnSiteData.Conn
+        End Get
+    End Property
+#End Region
+#Region "管理员登录验证"
+    '后台页面的登录验证: Cookies FlashAdmin 中的管理员名与登录码须与 FlashCompanyAdmin 中该管理员登录时记下的
+    '登录码及 IP 相符, 否则转到登录页; 通过后把管理员信息交给主页面
+    Public Sub Flash_Page_Init()
+        Dim Cookie, LoginCode
+        Cookie = g_Request.Cookies("FlashAdmin")
+        If Cookie Is Nothing Then Call GoLogin()
+        CompanyAdminName = Cookie("CompanyAdminName") & ""
+        LoginCode = Cookie("LoginCode") & ""
+        If CompanyAdminName = "" Or LoginCode = "" Then Call GoLogin()
+        Call GetAdminlogInfo()
+        If CompanyAdminLoginCode & "" <> LoginCode Or CompanyAdminLoginIP & "" <> g_Request.UserHostAddress Then Call GoLogin()
+        Flash_Host_Class_Object.CompanyAdminName = CompanyAdminName
+        Flash_Host_Class_Object.CompanyAdminPurview = CompanyAdminPurview
+        Flash_Host_Class_Object.CompanyLoginSystem = CompanyLoginSystem
+        Flash_Host_Class_Object.CompanyAdminLoginCode = CompanyAdminLoginCode
+        Flash_Host_Class_Object.CompanyAdminLoginIP = CompanyAdminLoginIP
+        Flash_Host_Class_Object.EnableSiteManageCode = IsEnableSiteManageCode()
+        Flash_Host_Class_Object.SiteManageCode = SiteManageCode
+    End Sub
+    '未登录或登录已失效: 提示后转到登录页, 结束页面
+    Private Sub GoLogin()
+        Call New Sytavex.Web._Function().ReturnMsgBox("Please sign in first.", "/System/Admin_Login.aspx")
+    End Sub
+#End Region
 #Region "接收管理员登录信息"
     Private Sub GetAdminlogInfo()
 
         On Error Resume Next
         Dim RsSysObj
-        RsSysObj = g_Server.CreateObject(SysCat & "Recordset")
+        RsSysObj = CreateObject(SysCat & "Recordset")
         RsSysObj.Open("Select CompanyAdminName,CompanyAdminPurview,CompanyLoginSystem,CompanyAdminLoginCode,CompanyAdminLoginIP,SiteManageCode From FlashCompanyAdmin Where CompanyAdminName='" & Replace(Trim(CompanyAdminName), "'", "''") & "'", MainConn, 0, 1)
         If Err.Number = 0 Then
             If Not RsSysObj.Eof Then
@@ -120,6 +170,16 @@ Partial Public Class _System_CheckAdmin
             End If
         Next I
 
+    End Function
+#End Region
+#Region "是否为图片文件名"
+    Public Function image(str)
+        image = System.Text.RegularExpressions.Regex.IsMatch(str & "", "\.(jpg|jpeg|gif|png|bmp)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+    End Function
+#End Region
+#Region "去掉可用于注入或脚本的字符"
+    Public Function ReplaceBadChar(ByRef strChar)
+        ReplaceBadChar = New Sytavex.Web._Admin_Function().ReplaceBadChar(strChar)
     End Function
 #End Region
 #Region "对文件中的小于号和大于号过滤"

@@ -1,11 +1,12 @@
 Imports System.Web
 
 Partial Public Class _Include_Base64
+Inherits Sytavex.Web._Inc_Base64
 
 Public Flash_Host_Class_Object As Object
 
 Public Sub Flash_InitIncludeFiles()
-
+Sytavex_Net_InitIncludeFiles()
 End Sub
 
 Public Sub Flash_UnloadIncludeFiles()
@@ -31,7 +32,7 @@ Private Session As System.Web.SessionState.HttpSessionState = HttpContext.Curren
 
 Public Const BASE_64_CHARACTERS = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz0123456789+/"
 
-Public sBASE_64_CHARACTERS As Object
+''Base64Encode, Base64Decode, strUnicodeLen, strUnicode2Ansi, strAnsi2Unicode 及 sBASE_64_CHARACTERS 即 part 4 的 _Inc_Base64
 
 ''''# END INCLUDE CODE ##############################################
 

@@ -98,7 +98,44 @@ Public Class _Include_Function
         Server = HttpContext.Current.Server
         Session = HttpContext.Current.Session
     End Sub
+    '读取网站设置(表 SytaVex_Config 的一行)到上面的公共变量, 经主页面的数据库连接 Conn
+    Public Sub SiteInfo()
+        Dim rs
+        rs = CreateObject(Sytavex.Web._Inc_Const.CE_RS)
+        rs.Open("select * from SytaVex_Config", Flash_Host_Class_Object.Conn, 1, 1)
+        If Not rs.EOF Then
+            SiteTitle = rs("SiteTitle") & "" : SiteUrl = rs("SiteUrl") & "" : ComName = rs("ComName") & ""
+            Address = rs("Address") & "" : ZipCode = rs("ZipCode") & "" : Telephone = rs("Telephone") & ""
+            Fax = rs("Fax") & "" : Email = rs("Email") & "" : Keywords = rs("Keywords") & ""
+            Descriptions = rs("Descriptions") & "" : IcpNumber = rs("IcpNumber") & "" : SiteDetail = rs("SiteDetail") & ""
+            SiteJs = rs("SiteJs") & "" : FlashMusic = rs("FlashMusic") & "" : FlashSlideShow = rs("FlashSlideShow") & ""
+            FlashLogo = rs("FlashLogo") & "" : FlashVideoMain = rs("FlashVideoMain") & "" : textBgColor = rs("textBgColor") & ""
+            menuOverColor = rs("menuOverColor") & "" : menuOutColor = rs("menuOutColor") & "" : btnOverColor = rs("btnOverColor") & ""
+            btnOutColor = rs("btnOutColor") & "" : menuBgColor = rs("menuBgColor") & "" : menuMainOverColor = rs("menuMainOverColor") & ""
+            menuMainOutColor = rs("menuMainOutColor") & "" : htmlBgColor = rs("htmlBgColor") & "" : Copyright = rs("Copyright") & ""
+        End If
+        rs.Close()
+        rs = Nothing
+    End Sub
+    '字符串中是否有 ReplaceBadChar 要去掉的字符
+    Public Function CheckBadChar(ByRef strChar)
+        CheckBadChar = ReplaceBadChar(strChar) <> strChar & ""
+    End Function
+    '去掉可用于注入或脚本的字符(即 part 4 的 _Admin_Function.ReplaceBadChar)
+    Public Function ReplaceBadChar(ByRef strChar)
+        ReplaceBadChar = New Sytavex.Web._Admin_Function().ReplaceBadChar(strChar)
+    End Function
+    '文件存在返回 1, 否则 0 (路径相对站点)
+    Public Function CheckFile(ByRef FilePath)
+        CheckFile = New Sytavex.Web._Admin_Function().CheckFile(FilePath)
+    End Function
+    '读取文本文件(Charset 为空按 utf-8), 不存在时为空
+    Public Function ReadText(ByRef Fileurl, ByRef Charset)
+        ReadText = New Sytavex.Web._Admin_Function().ReadText(Fileurl, Charset)
+    End Function
+    '域名授权验证(即 part 4 的 CheckSytavexDomain): 本站域名未授权时返回 "Unlicensed" 供页面显示, 已授权时为空
     Public Function CheckFlashDomain()
+        CheckFlashDomain = New Sytavex.Web._Admin_Function().CheckSytavexDomain()
     End Function
     'Base64编码解码函数
     Public Function Base64Decode(ByVal asContents)

@@ -1,0 +1,25 @@
+-- Part 3 database: tables and seed rows. /Install.aspx makes the empty file data/SytavexFlash.db and
+-- runs this file through the connection, one statement per group of lines ending with ";".
+-- Administrators (_System_CheckAdmin, CheckLogin, AdminList, AdminEdit): password as its MD5, purview,
+-- note, working flag (-1 may sign in, 0 may not); CompanyLoginSystem counts the sign-ins; the login
+-- code and IP of the last sign-in are what the guard checks.
+CREATE TABLE FlashCompanyAdmin (ID INTEGER PRIMARY KEY AUTOINCREMENT, CompanyAdminName TEXT, CompanyAdminPassword TEXT, CompanyAdminPurview TEXT, CompanyAdminExplain TEXT, CompanyAdminWorking INTEGER DEFAULT -1, CompanyLoginSystem INTEGER DEFAULT 0, CompanyAdminLoginCode TEXT, CompanyAdminLoginIP TEXT, CompanyAdminLoginTime DATETIME, SiteManageCode INTEGER DEFAULT -1, AddTime DATETIME);
+-- Login log (CheckLogin writes one row a sign-in, ManageLog lists them).
+CREATE TABLE SytaVex_ManageLog (ID INTEGER PRIMARY KEY AUTOINCREMENT, UserName TEXT, LoginIP TEXT, LoginTime DATETIME, LoginSoft TEXT);
+-- Site settings (_Include_Function.SiteInfo), one row.
+CREATE TABLE SytaVex_Config (ID INTEGER PRIMARY KEY AUTOINCREMENT, SiteTitle TEXT, SiteUrl TEXT, ComName TEXT, Address TEXT, ZipCode TEXT, Telephone TEXT, Fax TEXT, Email TEXT, Keywords TEXT, Descriptions TEXT, IcpNumber TEXT, SiteDetail TEXT, SiteJs TEXT, FlashMusic TEXT, FlashSlideShow TEXT, FlashLogo TEXT, FlashVideoMain TEXT, textBgColor TEXT, menuOverColor TEXT, menuOutColor TEXT, btnOverColor TEXT, btnOutColor TEXT, menuBgColor TEXT, menuMainOverColor TEXT, menuMainOutColor TEXT, htmlBgColor TEXT, Copyright TEXT);
+INSERT INTO SytaVex_Config (SiteTitle, SiteUrl, ComName, Address, ZipCode, Telephone, Fax, Email, Keywords, Descriptions, IcpNumber, SiteDetail, SiteJs, FlashMusic, FlashSlideShow, FlashLogo, FlashVideoMain, textBgColor, menuOverColor, menuOutColor, btnOverColor, btnOutColor, menuBgColor, menuMainOverColor, menuMainOutColor, htmlBgColor, Copyright) VALUES ('Sytavex Flash', 'http://localhost/', 'Sytavex', '', '', '', '', 'webmaster@localhost', 'flash,company', 'A company site in Flash.', '', 'Welcome to our site.', '', '', '', 'images/logo.png', '', '0xFFFFFF', '0xFF6600', '0x333333', '0xFF6600', '0x666666', '0x000000', '0xFF6600', '0xFFFFFF', '#000000', 'Copyright Sytavex');
+-- Guest messages (MessageEdit, MessageOrder), with the admin's reply.
+CREATE TABLE SytaVex_Message (ID INTEGER PRIMARY KEY AUTOINCREMENT, mMesName TEXT, mContent TEXT, mLinkman TEXT, mAdminMark TEXT, mCompany TEXT, mAddress TEXT, mZipCode TEXT, mTelephone TEXT, mFax TEXT, mMobile TEXT, mEmail TEXT, mAddTime DATETIME, mReplyContent TEXT, mReplyTime DATETIME);
+-- The content tables below are created here because the welcome page counts them (SysCome): they
+-- belong to part 3's include issue, and the content admin adds columns to them by ALTER TABLE.
+-- Sequence is the order the admin gives (as FlashNavEdit's field); the feed lists by it.
+-- About pages (AboutEdit, AboutList).
+CREATE TABLE SytaVex_About (ID INTEGER PRIMARY KEY AUTOINCREMENT, AboutName TEXT, Content TEXT, AddTime DATETIME, UpdateTime DATETIME, ParentID INTEGER DEFAULT 0, SortPath TEXT, SeoKeywords TEXT, SeoDescription TEXT, ShortReadme TEXT, AboutImage TEXT, AboutType INTEGER DEFAULT 0, Sequence INTEGER DEFAULT 0);
+-- News (NewsEdit, NewsList); SortID and SortPath point at the news sorts.
+CREATE TABLE SytaVex_News (ID INTEGER PRIMARY KEY AUTOINCREMENT, NewsName TEXT, SortID INTEGER DEFAULT 0, SortPath TEXT, Content TEXT, AddTime DATETIME, SeoKeywords TEXT, SeoDescription TEXT, ShortReadme TEXT, FlashImageS TEXT, FlashImageB TEXT, FlashBrowse INTEGER DEFAULT 0, FlashWidth INTEGER DEFAULT 0, FlashHeight INTEGER DEFAULT 0, FlashUrl TEXT, Sequence INTEGER DEFAULT 0);
+-- Images, the cases the welcome page counts (ImageEdit, ImageList); SortID and SortPath point at the image sorts.
+CREATE TABLE SytaVex_Image (ID INTEGER PRIMARY KEY AUTOINCREMENT, ImageName TEXT, SortID INTEGER DEFAULT 0, SortPath TEXT, AddTime DATETIME, SeoKeywords TEXT, SeoDescription TEXT, Content TEXT, ShortReadme TEXT, FlashImageS TEXT, FlashImageB TEXT, FlashImgWidth INTEGER DEFAULT 0, FlashImgHeight INTEGER DEFAULT 0, Sequence INTEGER DEFAULT 0);
+-- Videos (VideoEdit, VideoList); SortID and SortPath point at the video sorts.
+CREATE TABLE SytaVex_Video (ID INTEGER PRIMARY KEY AUTOINCREMENT, VideoName TEXT, SortID INTEGER DEFAULT 0, SortPath TEXT, AddTime DATETIME, VideoImage TEXT, VideoUrl TEXT, ShortReadme TEXT, FlashVideo TEXT, FlashWidth INTEGER DEFAULT 0, FlashHeight INTEGER DEFAULT 0, FlashDisplay INTEGER DEFAULT 0, VideoType TEXT, VideoContent TEXT, Sequence INTEGER DEFAULT 0);
+-- Content admin.
