@@ -66,6 +66,62 @@ Partial Public Class _Install
         Flash_InitIncludeFiles()
         Flash_Page_Init()
     End Sub
+
+    '安装向导 Steps: 1 检查; 2 建立数据库 data/SytavexFlash.db 并执行 data/SytavexFlash.sql; 3 第一个管理员, 完成后到 step4.aspx
+    '数据库已存在时只允许第 3 步(尚无管理员时), 不覆盖已有数据库
+    Public Sub Flash_Page_Init()
+        Dim fso, HasDB, rs, cmd, sql
+        Steps = Request("Steps")
+        fso = CreateObject(_Include_Const.CE_FSO)
+        HasDB = ASPX_Include_ConnSiteData.HasDataBase()
+        If Steps <> "3" And HasDB Then
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("The database already exists: the site is installed.", "/System/Admin_Login.aspx")
+        ElseIf Steps = "2" Then
+            CreateObject("ADOX.Catalog").Create(ConnStr)
+            ASPX_Include_ConnSiteData.Flash_Page_Init()
+            For Each sql In Split(Replace(fso.OpenTextFile(Server.MapPath("~/data/SytavexFlash.sql")).ReadAll(), vbCr, ""), ";" & vbLf)
+                If Trim(sql) <> "" Then Conn.Execute(sql)
+            Next
+            Flash_UnloadIncludeFiles()
+            Response.Redirect("Install.aspx?Steps=3")
+        ElseIf Steps <> "3" Then
+            Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 1: check</h3>")
+            Response.Write("<p>Database " & _Include_ConnSiteData.DB & ": not there yet, it will be created.</p>")
+            Response.Write("<p>Schema data/SytavexFlash.sql: " & IIf(fso.FileExists(Server.MapPath("~/data/SytavexFlash.sql")), "found", "missing") & "</p>")
+            Response.Write("<form method=""post"" action=""Install.aspx?Steps=2""><input type=""submit"" value=""Create the database"" /></form></body></html>")
+        ElseIf Not HasDB Then
+            Call New Sytavex.Web._Function().ReturnMsgBox("Create the database first.", "Install.aspx")
+        Else
+            rs = CreateObject(_Include_Const.CE_RS)
+            rs.Open("select ID from FlashCompanyAdmin", Conn, 1, 1)
+            If Not rs.EOF Then
+                Steps = "0"
+            ElseIf Trim(Request.Form("AdminName")) <> "" And Request.Form("PassWord") <> "" And Request.Form("PassWord") = Request.Form("PassWord2") Then
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "insert into FlashCompanyAdmin (CompanyAdminName,CompanyAdminPassword,CompanyAdminPurview,CompanyAdminExplain,CompanyAdminWorking,CompanyLoginSystem,AddTime) values (?,?,'Administrator','First administrator',-1,0,Now())"
+                cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, Trim(Request.Form("AdminName"))))
+                cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(CStr(Request.Form("PassWord")))))
+                cmd.Execute()
+                Steps = "4"
+            End If
+            rs.Close()
+            Flash_UnloadIncludeFiles()
+            If Steps = "4" Then
+                Response.Redirect("step4.aspx")
+            ElseIf Steps = "0" Then
+                Call New Sytavex.Web._Function().ReturnMsgBox("An administrator already exists: the site is installed.", "/System/Admin_Login.aspx")
+            ElseIf Request.Form("AdminName") Is Nothing Then
+                Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 3: first administrator</h3>")
+                Response.Write("<form method=""post"" action=""Install.aspx?Steps=3""><p>Administrator name: <input type=""text"" name=""AdminName"" maxlength=""20"" /></p>")
+                Response.Write("<p>Password: <input type=""password"" name=""PassWord"" maxlength=""20"" /></p><p>Password again: <input type=""password"" name=""PassWord2"" maxlength=""20"" /></p>")
+                Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+            Else
+                Call New Sytavex.Web._Function().ReturnMsgBox("Enter the administrator name and the same password twice.", "")
+            End If
+        End If
+    End Sub
     ''============================================================
     ''CONST
     ''============================================================

@@ -4,6 +4,9 @@
 Partial Public Class _step4
 Inherits System.Web.UI.Page
 Dim Flash_Host_Class_Object
+Public ASPX_Include_Const As _Include_Const
+Public ASPX_Include_ConnSiteData As _Include_ConnSiteData
+Public ASPX_System_CheckAdmin As _System_CheckAdmin
 
     ''' <summary>
     ''' All three objects exist before the host is handed out. Only the site-data include is
@@ -42,5 +45,21 @@ Dim Flash_Host_Class_Object
         End If
     End Sub
 
-    
+    '安装向导的最后一步: 数据库与第一个管理员都已建立时显示完成, 否则回到安装向导
+    Public Sub Flash_Page_Init()
+        Dim rs
+        If Not ASPX_Include_ConnSiteData.HasDataBase() Then
+            Response.Redirect("Install.aspx", False)
+            Exit Sub
+        End If
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select ID from FlashCompanyAdmin", ASPX_Include_ConnSiteData.Conn, 1, 1)
+        If rs.EOF Then
+            Response.Redirect("Install.aspx?Steps=3", False)
+        Else
+            Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Install</title></head><body><h3>Step 4: done</h3>")
+            Response.Write("<p>The site is installed. <a href=""/System/Admin_Login.aspx"">Sign in to the admin back end</a></p></body></html>")
+        End If
+        rs.Close()
+    End Sub
 End Class

@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="true" Inherits="Sytavex.Flash._step4" %>
