@@ -1,7 +1,7 @@
 Imports System.Web.UI
 
 #Region "调用函数部分start"
-Partial Class _System_CheckLogin
+Partial Public Class _System_CheckLogin
     Inherits System.Web.UI.Page
 
     ' 调用函数部分 start
@@ -510,6 +510,59 @@ Partial Class _System_CheckLogin
         Flash_Page_Init()
     End Sub
 
+
+    '登录验证: 管理员名与密码(MD5)须相符且帐号在用; 通过后记下新的登录码、IP、时间与登录次数, 写登录日志(时间、IP、
+    '浏览器), 设 Cookies FlashAdmin (管理员名与登录码, 供 _System_CheckAdmin 验证)后进入后台框架
+    Public Sub Flash_Page_Init()
+        Dim cmd, LoginCode
+        LoginName = Trim(Request.Form("LoginName") & "")
+        LoginPassword = Request.Form("LoginPassword") & ""
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select CompanyAdminName,CompanyAdminPassword,CompanyAdminPurview,CompanyAdminWorking from FlashCompanyAdmin where CompanyAdminName=?"
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, LoginName))
+        rs = cmd.Execute()
+        If Not rs.EOF Then
+            AdminName = rs("CompanyAdminName")
+            Password = rs("CompanyAdminPassword")
+            AdminPurview = rs("CompanyAdminPurview")
+            Working = rs("CompanyAdminWorking")
+        End If
+        rs.Close()
+        If LoginName = "" Or LoginPassword = "" Or AdminName & "" = "" Or Password & "" <> MD5(LoginPassword) Then
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("The name or the password is wrong.", "/System/Admin_Login.aspx")
+        ElseIf Val(Working & "") = 0 Then
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("This account is not in use.", "/System/Admin_Login.aspx")
+        End If
+        UserName = AdminName
+        LoginCode = New Sytavex.Web._Admin_Function().randomStr(20)
+        LoginIP = Request.UserHostAddress
+        LoginTime = Now()
+        LoginSoft = Request.UserAgent & ""
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update FlashCompanyAdmin set CompanyAdminLoginCode=?,CompanyAdminLoginIP=?,CompanyAdminLoginTime=?,CompanyLoginSystem=CompanyLoginSystem+1 where CompanyAdminName=?"
+        cmd.Parameters.Append(cmd.CreateParameter("code", 202, 1, 50, LoginCode))
+        cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, LoginIP))
+        cmd.Parameters.Append(cmd.CreateParameter("time", 7, 1, 0, LoginTime))
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+        cmd.Execute()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into SytaVex_ManageLog (UserName,LoginIP,LoginTime,LoginSoft) values (?,?,?,?)"
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+        cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, LoginIP))
+        cmd.Parameters.Append(cmd.CreateParameter("time", 7, 1, 0, LoginTime))
+        cmd.Parameters.Append(cmd.CreateParameter("soft", 203, 1, 255, LoginSoft))
+        cmd.Execute()
+        Flash_UnloadIncludeFiles()
+        Response.Cookies("FlashAdmin")("CompanyAdminName") = UserName
+        Response.Cookies("FlashAdmin")("LoginCode") = LoginCode
+        Response.Cookies("FlashAdmin").Path = "/"
+        Response.Redirect("/System/Admin_Index.aspx")
+    End Sub
 
 End Class
     ' 调用函数部分 End

@@ -86,7 +86,7 @@ Partial Public Class _System_CheckAdmin
         Flash_Host_Class_Object.CompanyLoginSystem = CompanyLoginSystem
         Flash_Host_Class_Object.CompanyAdminLoginCode = CompanyAdminLoginCode
         Flash_Host_Class_Object.CompanyAdminLoginIP = CompanyAdminLoginIP
-        Flash_Host_Class_Object.EnableSiteManageCode = IsEnableSiteManageCode()
+        Flash_Host_Class_Object.EnableSiteManageCode = EnableSiteManageCode
         Flash_Host_Class_Object.SiteManageCode = SiteManageCode
     End Sub
     '未登录或登录已失效: 提示后转到登录页, 结束页面

@@ -7,7 +7,7 @@ Imports ADODB
 Imports ADOX
 Imports Microsoft.VisualBasic
 
-Partial Class _System_AdminList
+Partial Public Class _System_AdminList
 Inherits System.Web.UI.Page
 Public Flash_Host_Class_Object
 Public ASPX_Include_Const As _Include_Const
@@ -381,4 +381,24 @@ End Function
 Public Function ReplaceBadChar(ByRef strChar)
 ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
 End Function
+'管理员列表: 名称、权限、备注、是否在用、登录次数及最近一次登录, 每项可修改或删除
+Sub Flash_Page_Init()
+Dim rs
+ASPX_Include_Const.Flash_Page_Init()
+ASPX_System_CheckAdmin.Flash_Page_Init()
+rs = CreateObject(_Include_Const.CE_RS)
+rs.Open("select * from FlashCompanyAdmin order by ID", Conn, 1, 1)
+Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Administrators</title></head><body><h3>Administrators</h3><p><a href=""/System/AdminEdit.aspx"">Add an administrator</a></p>")
+Response.Write("<table border=""1""><tr><th>ID</th><th>Name</th><th>Purview</th><th>Note</th><th>Working</th><th>Sign-ins</th><th>Last sign-in</th><th>Last IP</th><th></th></tr>")
+Do While Not rs.EOF
+Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("CompanyAdminName") & "") & "</td><td>" & Server.HtmlEncode(rs("CompanyAdminPurview") & "") & "</td><td>" & Server.HtmlEncode(rs("CompanyAdminExplain") & "") & "</td>")
+Response.Write("<td>" & IIf(Val(rs("CompanyAdminWorking") & "") <> 0, "Yes", "No") & "</td><td>" & rs("CompanyLoginSystem") & "</td><td>" & rs("CompanyAdminLoginTime") & "</td><td>" & Server.HtmlEncode(rs("CompanyAdminLoginIP") & "") & "</td>")
+Response.Write("<td><a href=""/System/AdminEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/AdminEdit.aspx?Action=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this administrator?');"">Delete</a></td></tr>")
+rs.MoveNext()
+Loop
+rs.Close()
+Response.Write("</table></body></html>")
+Flash_UnloadIncludeFiles()
+End Sub
+
 End Class

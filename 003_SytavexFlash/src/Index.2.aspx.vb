@@ -55,4 +55,13 @@ Public CompanyAdminName, CompanyAdminPurview, CompanyLoginSystem, CompanyAdminLo
 		Return ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
 	End Function
 
+    '后台框架: 左边菜单 Admin_Index_Left.aspx, 右边 main 为欢迎页 SysCome.aspx; 未登录时由 _System_CheckAdmin 转到登录页
+    Public Sub Flash_Page_Init()
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Admin</title></head>")
+        Response.Write("<frameset cols=""180,*""><frame name=""left"" src=""/System/Admin_Index_Left.aspx"" /><frame name=""main"" src=""/System/SysCome.aspx"" /></frameset></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

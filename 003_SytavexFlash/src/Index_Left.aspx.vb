@@ -427,4 +427,21 @@ Partial Public Class _System_Admin_Index_Left
         Call Flash_InitIncludeFiles()
         Call Flash_Page_Init()
     End Sub
+    '后台菜单: 每个后台页面一项, 在右边框架 main 中打开
+    Public Sub Flash_Page_Init()
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Menu</title></head><body>")
+        Response.Write("<p>Signed in as " & Server.HtmlEncode(CompanyAdminName & "") & "</p><ul>")
+        Response.Write("<li><a href=""/System/SysCome.aspx"" target=""main"">Welcome</a></li>")
+        Response.Write("<li><a href=""/System/AdminList.aspx"" target=""main"">Administrators</a></li>")
+        Response.Write("<li><a href=""/System/AdminEdit.aspx"" target=""main"">Add an administrator</a></li>")
+        Response.Write("<li><a href=""/System/ManageLog.aspx"" target=""main"">Login log</a></li>")
+        ' Content admin
+        Response.Write("<li><a href=""/Index.aspx"" target=""_blank"">View the site</a></li>")
+        Response.Write("<li><a href=""/System/Admin_Login.aspx"" target=""_top"">Sign out</a></li>")
+        Response.Write("</ul></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

@@ -392,4 +392,82 @@ Partial Public Class _System_AdminEdit
     Public Function MD5(ByRef sMessage)
         MD5 = ASPX_System_MD5.MD5(sMessage)
     End Function
+    '管理员帐号: 无 Action 时为表单(有 ID 为修改, 否则添加); Action=Save 保存(修改时密码留空则不变); Action=Del 删除
+    Public Sub Flash_Page_Init()
+        Dim rs, cmd
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        UserName = CompanyAdminName
+        ID = Val(Request("ID") & "")
+        Select Case Request("Action") & ""
+            Case "Save"
+                AdminName = Trim(Request.Form("AdminName") & "")
+                Password = Request.Form("Password") & ""
+                vPassword = Request.Form("vPassword") & ""
+                Purview = Request.Form("Purview") & ""
+                Explain = Request.Form("Explain") & ""
+                Working = IIf(Request.Form("Working") & "" = "1", -1, 0)
+                If AdminName = "" Then
+                    Result = "Enter the administrator name."
+                ElseIf Password <> vPassword Or (ID = 0 And Password = "") Then
+                    Result = "Enter the password twice, the same."
+                End If
+                If Result <> "" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
+                End If
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                If ID = 0 Then
+                    cmd.CommandText = "insert into FlashCompanyAdmin (CompanyAdminName,CompanyAdminPurview,CompanyAdminExplain,CompanyAdminWorking,CompanyAdminPassword,CompanyLoginSystem,AddTime) values (?,?,?,?,?,0,Now())"
+                ElseIf Password = "" Then
+                    cmd.CommandText = "update FlashCompanyAdmin set CompanyAdminName=?,CompanyAdminPurview=?,CompanyAdminExplain=?,CompanyAdminWorking=? where ID=?"
+                Else
+                    cmd.CommandText = "update FlashCompanyAdmin set CompanyAdminName=?,CompanyAdminPurview=?,CompanyAdminExplain=?,CompanyAdminWorking=?,CompanyAdminPassword=? where ID=?"
+                End If
+                cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, AdminName))
+                cmd.Parameters.Append(cmd.CreateParameter("purview", 202, 1, 50, Purview))
+                cmd.Parameters.Append(cmd.CreateParameter("explain", 203, 1, 255, Explain))
+                cmd.Parameters.Append(cmd.CreateParameter("working", 3, 1, 0, Working))
+                If Password <> "" Then cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(Password)))
+                If ID <> 0 Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+                cmd.Execute()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/AdminList.aspx")
+            Case "Del"
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "delete from FlashCompanyAdmin where ID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+                cmd.Execute()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/AdminList.aspx")
+        End Select
+        Working = -1
+        If ID <> 0 Then
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select * from FlashCompanyAdmin where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+            rs = cmd.Execute()
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such administrator.", "/System/AdminList.aspx")
+            End If
+            AdminName = rs("CompanyAdminName") : Purview = rs("CompanyAdminPurview") : Explain = rs("CompanyAdminExplain")
+            Working = rs("CompanyAdminWorking") : AddTime = rs("AddTime")
+            rs.Close()
+        End If
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Administrator</title></head><body><h3>" & IIf(ID = 0, "Add an administrator", "Edit an administrator") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/AdminEdit.aspx?Action=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Name: <input type=""text"" name=""AdminName"" maxlength=""20"" value=""" & Server.HtmlEncode(AdminName & "") & """ /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""Password"" maxlength=""20"" />" & IIf(ID = 0, "", " (leave empty to keep it)") & "</p><p>Password again: <input type=""password"" name=""vPassword"" maxlength=""20"" /></p>")
+        Response.Write("<p>Purview: <select name=""Purview""><option value=""Administrator""" & IIf(Purview & "" = "Administrator", " selected=""selected""", "") & ">Administrator</option><option value=""Editor""" & IIf(Purview & "" = "Editor", " selected=""selected""", "") & ">Editor</option></select></p>")
+        Response.Write("<p>Note: <input type=""text"" name=""Explain"" maxlength=""200"" value=""" & Server.HtmlEncode(Explain & "") & """ /></p>")
+        Response.Write("<p><label><input type=""checkbox"" name=""Working"" value=""1""" & IIf(Val(Working & "") <> 0, " checked=""checked""", "") & " /> Working (may sign in)</label></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & "</p>") & "</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

@@ -424,4 +424,13 @@ End Function
 
 '-----------------------------------------------------------
 
+    '后台登录表单, 提交到 CheckLogin.aspx; 显示本页即清除原有的登录 Cookies (后台菜单的 "Sign out" 指向这里)
+    Public Sub Flash_Page_Init()
+        Response.Cookies("FlashAdmin").Expires = DateAdd("d", -1, Now())
+        Response.Cookies("FlashAdmin").Path = "/"
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Admin sign-in</title></head><body><h3>Admin sign-in</h3>")
+        Response.Write("<form method=""post"" action=""/System/CheckLogin.aspx""><p>Name: <input type=""text"" name=""LoginName"" maxlength=""20"" /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""LoginPassword"" maxlength=""20"" /></p><p><input type=""submit"" value=""Sign in"" /></p></form></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
 End Class

@@ -403,4 +403,22 @@ Partial Public Class _System_ManageLog : Inherits System.Web.UI.Page
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
 
+    '登录日志: 每次后台登录的时间、管理员、IP 与浏览器, 新的在前
+    Public Sub Flash_Page_Init()
+        Dim rs
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select * from SytaVex_ManageLog order by ID desc", Conn, 1, 1)
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Login log</title></head><body><h3>Login log</h3>")
+        Response.Write("<table border=""1""><tr><th>Time</th><th>Name</th><th>IP</th><th>Browser</th></tr>")
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & rs("LoginTime") & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & Server.HtmlEncode(rs("LoginIP") & "") & "</td><td>" & Server.HtmlEncode(rs("LoginSoft") & "") & "</td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

@@ -382,4 +382,36 @@ Partial Public Class _System_SysCome
 		' on this page reach through them.
 		Flash_Page_Init()
 	End Sub
+	'后台欢迎页: 管理员、留言、公司介绍、新闻、案例(图片)、视频的数目, 及服务器信息
+	Public Sub Flash_Page_Init()
+		ASPX_Include_Const.Flash_Page_Init()
+		ASPX_System_CheckAdmin.Flash_Page_Init()
+		m_ManageNumber = CountOf("FlashCompanyAdmin")
+		m_Message = CountOf("SytaVex_Message")
+		m_About = CountOf("SytaVex_About")
+		m_News = CountOf("SytaVex_News")
+		m_Case = CountOf("SytaVex_Image")
+		m_Videos = CountOf("SytaVex_Video")
+		thesoft = Request.ServerVariables("SERVER_SOFTWARE")
+		vOS = Environment.OSVersion.ToString()
+		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Welcome</title></head><body>")
+		Response.Write("<h3>Welcome, " & Server.HtmlEncode(CompanyAdminName & "") & "</h3><p>Signed in " & CompanyLoginSystem & " times, from " & Server.HtmlEncode(CompanyAdminLoginIP & "") & ".</p>")
+		Response.Write("<table border=""1""><tr><th>Administrators</th><td id=""admins"">" & m_ManageNumber & "</td></tr><tr><th>Messages</th><td id=""messages"">" & m_Message & "</td></tr>")
+		Response.Write("<tr><th>About pages</th><td id=""about"">" & m_About & "</td></tr><tr><th>News</th><td id=""news"">" & m_News & "</td></tr>")
+		Response.Write("<tr><th>Cases</th><td id=""cases"">" & m_Case & "</td></tr><tr><th>Videos</th><td id=""videos"">" & m_Videos & "</td></tr></table>")
+		Response.Write("<h3>Server</h3><table border=""1""><tr><th>Server software</th><td>" & Server.HtmlEncode(thesoft & "") & "</td></tr><tr><th>Operating system</th><td>" & Server.HtmlEncode(vOS & "") & "</td></tr>")
+		Response.Write("<tr><th>Server name</th><td>" & Server.HtmlEncode(Request.ServerVariables("SERVER_NAME") & "") & "</td></tr><tr><th>Server time</th><td>" & Now() & "</td></tr>")
+		Response.Write("<tr><th>Database</th><td>" & _Include_ConnSiteData.DB & "</td></tr></table></body></html>")
+		Flash_UnloadIncludeFiles()
+	End Sub
+
+	'表 sTable 的记录数
+	Private Function CountOf(sTable)
+		m_SQL = "select count(*) from " & sTable
+		rs = CreateObject(_Include_Const.CE_RS)
+		rs.Open(m_SQL, Conn, 1, 1)
+		CountOf = rs(0)
+		rs.Close()
+	End Function
+
 End Class
