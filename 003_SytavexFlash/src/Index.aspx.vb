@@ -369,4 +369,35 @@ Partial Public Class _Index
     Public Function strAnsi2Unicode(byRef asContents)
         strAnsi2Unicode = ASPX_Include_ConnSiteData.ASPX_Include_Function.ASPX_Include_Base64.strAnsi2Unicode(asContents)
     End Function
+    '网站首页: 数据库尚未建立时转到安装向导; 否则按网站设置嵌入 Flash 动画(文件名取自设置 FlashMovie, 动画的数据由
+    'GoXML.aspx 提供), 标题、关键字、描述与颜色取自网站设置; 域名未授权时在页面底部注明
+    Public Sub Flash_Page_Init()
+        Dim rs, FlashMovie, FlashVars
+        fso = CreateObject(_Include_Const.CE_FSO)
+        If Not fso.FileExists(Server.MapPath("~/" & _Include_ConnSiteData.DB)) Then
+            Flash_UnloadIncludeFiles()
+            Response.Redirect("/Install.aspx", False)
+            Exit Sub
+        End If
+        tempDomain = CheckFlashDomain()
+        SiteInfo()
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select FlashMovie from SytaVex_Config", Conn, 1, 1)
+        If Not rs.EOF Then FlashMovie = rs("FlashMovie") & ""
+        rs.Close()
+        FlashVars = "xml=" & HttpUtility.UrlEncode("/GoXML.aspx") & "&title=" & HttpUtility.UrlEncode(SiteTitle & "") & "&logo=" & HttpUtility.UrlEncode(FlashLogo & "") & "&music=" & HttpUtility.UrlEncode(FlashMusic & "") & "&video=" & HttpUtility.UrlEncode(FlashVideoMain & "") _
+            & "&textBgColor=" & HttpUtility.UrlEncode(textBgColor & "") & "&menuOverColor=" & HttpUtility.UrlEncode(menuOverColor & "") & "&menuOutColor=" & HttpUtility.UrlEncode(menuOutColor & "") & "&btnOverColor=" & HttpUtility.UrlEncode(btnOverColor & "") _
+            & "&btnOutColor=" & HttpUtility.UrlEncode(btnOutColor & "") & "&menuBgColor=" & HttpUtility.UrlEncode(menuBgColor & "") & "&menuMainOverColor=" & HttpUtility.UrlEncode(menuMainOverColor & "") & "&menuMainOutColor=" & HttpUtility.UrlEncode(menuMainOutColor & "")
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(SiteTitle & "") & "</title>")
+        Response.Write("<meta name=""keywords"" content=""" & Server.HtmlEncode(Keywords & "") & """ /><meta name=""description"" content=""" & Server.HtmlEncode(Descriptions & "") & """ /></head>")
+        Response.Write("<body style=""margin:0;background-color:" & Server.HtmlEncode(htmlBgColor & "") & """>")
+        Response.Write("<object id=""FlashMain"" type=""application/x-shockwave-flash"" data=""" & Server.HtmlEncode(FlashMovie & "") & """ width=""100%"" height=""600"">")
+        Response.Write("<param name=""movie"" value=""" & Server.HtmlEncode(FlashMovie & "") & """ /><param name=""FlashVars"" value=""" & Server.HtmlEncode(FlashVars) & """ /><param name=""wmode"" value=""transparent"" />")
+        Response.Write("<p>" & Server.HtmlEncode(SiteTitle & "") & ": this site needs the Flash player.</p><p>" & Server.HtmlEncode(SiteDetail & "") & "</p></object>")
+        Response.Write("<div id=""copyright"">" & Server.HtmlEncode(Copyright & "") & " " & Server.HtmlEncode(IcpNumber & "") & "</div>")
+        If tempDomain & "" <> "" Then Response.Write("<div id=""licence"">" & Server.HtmlEncode(tempDomain & "") & ": this domain has no licence for this site.</div>")
+        Response.Write(SiteJs & "</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class
