@@ -151,7 +151,7 @@ INSERT INTO Sytavex_Language (LangName, LangValue) VALUES
 ('LangFeedProNum','Quantity'),
 ('LangFeedBoxMsg','Please fill in the required fields.');
 -- Sections (Admin/CatalogUpdate.aspx).
-CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, ShowOrders INTEGER DEFAULT 0, orders INTEGER DEFAULT 0, titstyle TEXT, title TEXT, enname TEXT, likenum TEXT, linkurl TEXT, filename TEXT, filetype TEXT, Hide INTEGER DEFAULT 0, isbuilder INTEGER DEFAULT 0, showlist INTEGER DEFAULT 0, catalogtemp TEXT, listtemp TEXT, class TEXT, newinfo INTEGER DEFAULT 0, pagesize INTEGER DEFAULT 20, order_class TEXT, ColumnPower TEXT, isbottom INTEGER DEFAULT 0, accessorylist TEXT);
+CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, ShowOrders INTEGER DEFAULT 0, orders INTEGER DEFAULT 0, titstyle TEXT, title TEXT, enname TEXT, likenum TEXT, linkurl TEXT, filename TEXT, filetype TEXT, Hide INTEGER DEFAULT 0, isbuilder INTEGER DEFAULT 0, showlist INTEGER DEFAULT 0, catalogtemp TEXT, listtemp TEXT, class TEXT, newinfo INTEGER DEFAULT 0, pagesize INTEGER DEFAULT 20, order_class TEXT, ColumnPower TEXT, isbottom INTEGER DEFAULT 0, accessorylist TEXT, click INTEGER DEFAULT 0);
 -- Catalogs: the columns the catalog pages name go into sytavex_catalog above.
 -- Generator and front pages.
 -- Articles, products and images, job openings and applications, downloads.
