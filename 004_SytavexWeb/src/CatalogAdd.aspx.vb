@@ -95,6 +95,26 @@ Public Class _Admin_CatalogAdd
         ASPX_Admin_Function.Sytavex_Net_Page_Init()
         ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
         On Error GoTo 0 '取消此前所有错误
+        '添加栏目表单: 上级栏目 checkboxid 为 0 时是一级栏目, 否则为其下级栏目; 提交到 CatalogUpdate.aspx?RotType=1
+        boardnum = Val(Request.QueryString("MainID"))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add catalog</title></head><body>")
+        Response.Write("<form method=""post"" action=""CatalogUpdate.aspx?RotType=1""><p>Parent: <select name=""checkboxid""><option value=""0"">(top level)</option>")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & IIf(rs_c("ID") = boardnum, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></p>")
+        ' 名称, 标签, 默认值; 是否项填 1(是)或 0(否)
+        Dim fields = {{"title", "Title", ""}, {"enname", "English name", ""}, {"titstyle", "Title style", ""}, {"filename", "File name", ""}, {"filetype", "File type", FNExtName}, _
+            {"linkurl", "Link URL (instead of a page)", ""}, {"likenum", "Related", ""}, {"ShowOrders", "Order (top level)", "0"}, {"Hide", "Hidden (1/0)", "0"}, {"isbuilder", "Generate pages (1/0)", "1"}, _
+            {"showlist", "Show as list (1/0)", "1"}, {"catalogtemp", "Content template", ""}, {"listtemp", "List template", ""}, {"class", "Kind", ""}, {"newinfo", "Mark new items (1/0)", "0"}, _
+            {"pagesize", "Items per page", PerPageInfo & ""}, {"order_class", "Item order", ""}, {"ColumnPower", "Member levels (child)", ""}, {"isbottom", "In the bottom menu (1/0, child)", "0"}, {"accessorylist", "Attachments (child)", ""}}
+        For i = 0 To UBound(fields)
+            Response.Write("<p>" & fields(i, 1) & ": <input type=""text"" name=""" & fields(i, 0) & """ value=""" & Server.HtmlEncode(fields(i, 2)) & """ /></p>")
+        Next
+        Response.Write("<p><input type=""submit"" value=""Add"" /></p></form></body></html>")
     End Sub
     ''' <summary>
     ''' This has no As clause, so the property is Object and late bound. The page keeps no copy: get

@@ -40,7 +40,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
         CloseRs = ASPX_Conn.CloseRs()
     End Function
 
-    Public sql, rs, i, sql1, sql2
+    Public sql, rs, i, sql1, sql2, CatalogDir
 	Public IsSqlDataBase
 	'Common
     Public Shared ReadOnly Property CE_Conn() As Object
@@ -539,6 +539,14 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
     End Function
 
 	sub Sytavex_Net_Page_Init()
+                ASPX_Conn.Sytavex_Net_Page_Init()
+                ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+                ASPX_Admin_Function.Sytavex_Net_Page_Init()
+                ' The catalog pages are written at /<HtmlPath><filename>.<FNExtName> (site settings),
+                ' where Admin/RedirectPage.aspx looks for them.
+                rs = Conn.Execute("select HtmlPath,FNExtName from Sytavex_Setting")
+                HttpUrl = "/" : CatalogDir = rs("HtmlPath") : ExtName = rs("FNExtName")
+                rs.Close()
                 ' The action runs only when checkboxid does not contain "undefined". In every case
                 ' the request ends by closing the connection.
                 If Not Instr(Request.Form("checkboxid"),"undefined")>0 Then
@@ -574,10 +582,15 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
                 Dim k(20) : Sytavex_Net_Str = vbnullchar
                 Dim FatherStr : Sytavex_Net_Str = vbnullchar
                 Dim titstyle : Sytavex_Net_Str = ""
-                Dim Fso : Dim tchFile : Dim CatalogDir
+                Dim Fso : Dim tchFile
+                If Trim(Request.Form("title")) = "" Then
+                    Call ReturnErrMessage("Error", "The title must not be empty")
+                    Exit Sub
+                End If
 		    ' All generated files for a new section go into this folder, and every name is checked
 		    ' against it before any write.
-		    FatherStr = RD(server.MapPath(MapPath(HttpUrl.Path(CatalogDir))))
+		    FatherStr = Path(HttpUrl & CatalogDir)
+		    CreateFolder(HttpUrl & CatalogDir)
                 ' Both the section page and its _list twin must pass before anything is written,
                 ' so a rejected name leaves no database row and no files.
                 If Not IsInsideFolder(FatherStr, Request.Form("filename") & "." & ExtName) Or Not IsInsideFolder(FatherStr, Request.Form("filename") & "_list." & ExtName) Then
@@ -587,11 +600,10 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
                 ' A checkboxid of "0" means a new top-level section. Any other value is taken as
                 ' the parent ID of a child section.
                 If Request.Form("checkboxid")="0" Then
-                rs = Server.CreateObject(CE_RS)
-		    ' The new top-level ID is one more than the ID of the row with the highest orders
-		    ' value among rows with Mainid 0. For example, if that row has ID 7, the new row gets
-		    ' 8. An empty result starts at 1.
-		    Sql1 = "select ID frOM sytavex_catalog WHERE Mainid = 0  ORDER BY orders Desc"
+                rs = CreateObject(_Inc_Const.CE_RS)
+		    ' The new top-level ID is one more than the highest ID among rows with Mainid 0. For
+		    ' example, if that row has ID 7, the new row gets 8. An empty result starts at 1.
+		    Sql1 = "select ID frOM sytavex_catalog WHERE Mainid = 0  ORDER BY ID Desc"
 		    rs.open(sql1,conn,1,1)
 		    if not rs.eof then
 			   ' CDbl lets the next ID be computed even when the stored ID comes back as text.
@@ -605,7 +617,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 		    Sql = "INSERT INTO sytavex_catalog (ID,Mainid,ShowOrders,titstyle,title,enname,likenum,linkurl,filename,filetype,Hide,isbuilder,showlist,catalogtemp,listtemp,class,newinfo,pagesize,order_class) Values ('" & sql2 & "','0','" & SqlStr(Request.Form("ShowOrders")) & "','" & SqlStr(Request.Form("titstyle")) & "','" & SqlStr(Request.Form("title")) & "','" & SqlStr(Request.Form("enname")) & "','" & SqlStr(Request.Form("likenum")) & "','" & SqlStr(Request.Form("linkurl")) & "','" & SqlStr(Request.Form("filename")) & "','" & SqlStr(Request.Form("filetype")) & "','" & SqlStr(Request.Form("Hide")) & "','" & SqlStr(Request.Form("isbuilder")) & "','" & SqlStr(Request.Form("showlist")) & "','" & SqlStr(Request.Form("catalogtemp")) & "','" & SqlStr(Request.Form("listtemp")) & "','" & SqlStr(Request.Form("class")) & "','" & SqlStr(Request.Form("newinfo")) & "','" & SqlStr(Request.Form("pagesize")) & "','" & SqlStr(Request.Form("order_class")) & "')"
 		    conn.execute(sql)
                 Else
-                rs = Server.CreateObject(CE_RS)
+                rs = CreateObject(_Inc_Const.CE_RS)
 		    ' Val reads only the leading number of checkboxid, so text with no leading digits
 		    ' gives 0 here.
 		    Sql1 = "select ID frOM sytavex_catalog WHERE MainID =" & Val(Request.Form("checkboxid")) & "  ORDER BY ID Desc"
@@ -662,7 +674,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 
 
                     
-                Fso = Server.CreateObject( CE_FSO )
+                Fso = CreateObject(_Inc_Const.CE_FSO)
                 ' Overwrite is True, so an existing file with the same name is replaced without
                 ' warning. The page and its _list twin get identical content, which only redirects
                 ' to the site root.
@@ -682,7 +694,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
                     If ExtName = "asp" Then tchFile.WriteLine(k(11))
                 tchFile.Close
 
-                Fso = Server.CreateObject( CE_FSO )
+                Fso = CreateObject(_Inc_Const.CE_FSO)
                 tchFile = Fso.CreateTextFile(FatherStr & "/" & Request.Form("filename") & "_list." & ExtName, True)
                     tchFile.WriteLine(k(0))
                     tchFile.WriteLine(k(1))
@@ -700,7 +712,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 
                 ' Response.Redirect ends the response here, so the caller's CloseConn is not
                 ' reached after a save.
-                response.redirect("CatalogEmpty.aspx" & "")
+                response.redirect("CatalogList.aspx" & "")
 
                 
 
@@ -712,7 +724,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 	''' </summary>
 	Sub savedit() 
 		conn.execute("update sytavex_catalog SET order_class = '" & SqlStr(Request.Form("order_class")) & "',titstyle = '" & SqlStr(Request.Form("titstyle")) & "',ColumnPower = '" & SqlStr(Request.Form("ColumnPower")) & "',isbottom = '" & SqlStr(Request.Form("isbottom")) & "',title='" & SqlStr(Request.Form("title")) & "',enname='" & SqlStr(Request.Form("enname")) & "',likenum='" & SqlStr(Request.Form("likenum")) & "',linkurl='" & SqlStr(Request.Form("linkurl")) & "',filetype='" & SqlStr(Request.Form("filetype")) & "',Hide='" & SqlStr(Request.Form("Hide")) & "',catalogtemp='" & SqlStr(Request.Form("catalogtemp")) & "',listtemp='" & SqlStr(Request.Form("listtemp")) & "',showlist='" & SqlStr(Request.Form("showlist")) & "',class='" & SqlStr(Request.Form("class")) & "',newinfo='" & SqlStr(Request.Form("newinfo")) & "',pagesize='" & SqlStr(Request.Form("pagesize")) & "' where ID=" & Val(Request.Form("checkboxid")) )
-		response.redirect("CatalogEmpty.aspx")
+		response.redirect("CatalogList.aspx")
 	End Sub
 
 	''' <summary>
@@ -722,17 +734,17 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 	''' </summary>
 	Sub Del()  
         Dim IDString,ID : Dim i : Dim FileLocala : Dim WriteFile
-        Dim CatalogDir
         IDString = Request("checkboxid")
         ID = Split(IDString,",")
-        rs = Server.CreateObject(CE_RS)
-        FileLocala = RD(server.MapPath(MapPath(HttpUrl.Path(CatalogDir))))
+        rs = CreateObject(_Inc_Const.CE_RS)
+        ' A site path: DeleteFiles maps it to the disk itself.
+        FileLocala = HttpUrl & CatalogDir
         For i=0 To Ubound(ID)
-            ' The file lookup runs before the row is deleted, because the row holds the file name
-            ' and its extension.
-            Sql = "select filename,filetype from sytavex_catalog where id='" & CInt(ID(i)) & "'"
+            ' The file lookup runs before the rows are deleted, because each row holds its file
+            ' name and extension; the direct children's files go with the row's own.
+            Sql = "select filename,filetype from sytavex_catalog where id='" & CInt(ID(i)) & "' or mainid='" & CInt(ID(i)) & "'"
 		    rs = conn.Execute(Sql)
-		    If Not rs.eof Then
+		    Do While Not rs.eof
 
                 ' The extension comes from the stored filetype, not from ExtName. Each name is
                 ' checked against the folder first, so a stored name that resolves outside the
@@ -743,7 +755,8 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
                 If IsInsideFolder(FileLocala, rs("filename") & "_list." & rs("filetype")) Then
                     DeleteFiles(FileLocala & "\" & rs("filename") & "_list." & rs("filetype"))
                 End If
-            end if
+                rs.MoveNext
+            Loop
 		    conn.execute("Delete from sytavex_catalog where id='" & CInt(ID(i)) & "'")
             ' Removes the row's direct children, meaning rows whose mainid equals this ID.
             conn.execute("Delete from sytavex_catalog where mainid='" & CInt(ID(i)) & "'")
@@ -758,7 +771,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
         Dim IDString,ID : Dim i : Dim FileLocala : Dim WriteFile
         IDString = Request("checkboxid")
         ID = Split(IDString,",")
-        rs = Server.CreateObject(CE_RS)
+        rs = CreateObject(_Inc_Const.CE_RS)
         For i=0 To Ubound(ID)
 		' The ID in the where clause goes through Val, while the order value goes through CInt.
 		conn.execute("update sytavex_catalog SET showorders = '" & CInt(Request.Form("showorders" & ID(i) & "")) & "' where ID=" & Val(ID(i)))
@@ -799,9 +812,9 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 	End Sub
 
 	Sub Reset()
-		Dim xztable
+		Dim xztable = "sytavex_catalog"
 		conn.execute("update "& xztable &" SET click = 1")
-		response.redirect("javascript:history.back()")
+		response.redirect("CatalogList.aspx")
 	End Sub
 	  
 End Class

@@ -551,6 +551,8 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/AdminAdd.aspx"" target=""main"">Add administrator</a> | ")
         Response.Write("<a href=""/Admin/AdminEditPW.aspx"" target=""main"">Change password</a> | ")
         ' Catalogs
+        Response.Write("<a href=""/Admin/CatalogList.aspx"" target=""main"">Catalogs</a> | ")
+        Response.Write("<a href=""/Admin/CatalogAdd.aspx"" target=""main"">Add catalog</a> | ")
         ' Articles, products, jobs
         ' Links, ads, polls, feedback, mailing list
         ' Members and orders

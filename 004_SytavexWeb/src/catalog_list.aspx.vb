@@ -1,7 +1,7 @@
 Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
-Partial Class _Admin_CatalogList
+Partial Public Class _Admin_CatalogList
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' The page stores itself here in Page_Load. Every helper gets a copy of this reference before
@@ -92,6 +92,34 @@ Partial Class _Admin_CatalogList
         ' Called only after the helpers exist, since the page's forwarding members all dereference
         ' them.
         Sytavex_Net_Page_Init()
+    End Sub
+    '栏目列表: 一级栏目及其下级栏目(按 ShowOrders 排序), 勾选后删除(RotType=3); 点击数清零(RotType=7); 均提交到 CatalogUpdate.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Catalogs</title></head><body>")
+        Response.Write("<p><a href=""CatalogAdd.aspx"">Add catalog</a> | <a href=""CatalogOrder.aspx"">Order</a> | <a href=""CatalogCOrder.aspx"">Board order</a> | <a href=""CatalogNOrder.aspx"">Hand order</a></p>")
+        Response.Write("<form method=""post"" action=""CatalogUpdate.aspx""><table border=""1"">")
+        Response.Write("<tr><th></th><th>ID</th><th>Title</th><th>Page</th><th>Order</th><th>Hidden</th><th>Clicks</th><th></th></tr>")
+        CatalogRows(0, "")
+        Response.Write("</table><p><button type=""submit"" name=""RotType"" value=""3"">Delete checked (with their children)</button></p></form>")
+        Response.Write("<form method=""post"" action=""CatalogUpdate.aspx""><p><button type=""submit"" name=""RotType"" value=""7"">Reset clicks</button></p></form></body></html>")
+    End Sub
+    '写出 MainID 下的栏目行, 每个栏目后接它的下级栏目
+    Private Sub CatalogRows(ByVal MainID, ByVal indent)
+        Dim crs = CreateObject(_Inc_Const.CE_RS)
+        crs.Open("select ID,title,filename,filetype,ShowOrders,Hide,click from sytavex_catalog where MainID=" & MainID & " order by ShowOrders,ID", Conn, 1, 1)
+        Do While Not crs.EOF
+            i = crs("ID")
+            Response.Write("<tr><td><input type=""checkbox"" name=""checkboxid"" value=""" & i & """ /></td><td>" & i & "</td><td>" & indent & Server.HtmlEncode(crs("title") & "") & "</td>")
+            Response.Write("<td><a href=""RedirectPage.aspx?SID=" & i & """>" & Server.HtmlEncode(crs("filename") & "." & crs("filetype")) & "</a></td><td>" & crs("ShowOrders") & "</td><td>" & crs("Hide") & "</td><td>" & crs("click") & "</td>")
+            Response.Write("<td><a href=""CatalogEdit.aspx?ID=" & i & """>Edit</a> <a href=""CatalogAdd.aspx?MainID=" & i & """>Add child</a></td></tr>")
+            CatalogRows(i, indent & "&nbsp;&nbsp;- ")
+            crs.MoveNext()
+        Loop
+        crs.Close()
     End Sub
     ''' <summary>
     ''' Conn, ConnStr and DB keep no state on the page. Reads and writes go straight to the
