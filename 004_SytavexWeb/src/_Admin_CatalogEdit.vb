@@ -36,6 +36,32 @@ Partial Public Class _Admin_CatalogEdit
         Call Sytavex_Net_Page_Init()
     End Sub
 
+    '修改栏目表单: 按 ID 读出栏目, 提交到 CatalogUpdate.aspx?RotType=2(checkboxid 为栏目 ID); 文件名不能修改
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from sytavex_catalog where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID"))))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such catalog.", "CatalogList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit catalog</title></head><body>")
+        Response.Write("<form method=""post"" action=""CatalogUpdate.aspx?RotType=2""><input type=""hidden"" name=""checkboxid"" value=""" & rs("ID") & """ />")
+        Response.Write("<p>ID: " & rs("ID") & ", file name: " & Server.HtmlEncode(rs("filename") & "") & "</p>")
+        ' 名称, 标签; 是否项填 1(是)或 0(否)
+        Dim fields = {{"title", "Title"}, {"enname", "English name"}, {"titstyle", "Title style"}, {"filetype", "File type"}, {"linkurl", "Link URL (instead of a page)"}, {"likenum", "Related"}, _
+            {"Hide", "Hidden (1/0)"}, {"showlist", "Show as list (1/0)"}, {"catalogtemp", "Content template"}, {"listtemp", "List template"}, {"class", "Kind"}, {"newinfo", "Mark new items (1/0)"}, _
+            {"pagesize", "Items per page"}, {"order_class", "Item order"}, {"ColumnPower", "Member levels"}, {"isbottom", "In the bottom menu (1/0)"}}
+        For i = 0 To UBound(fields)
+            Response.Write("<p>" & fields(i, 1) & ": <input type=""text"" name=""" & fields(i, 0) & """ value=""" & Server.HtmlEncode(rs(fields(i, 0)) & "") & """ /></p>")
+        Next
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
     ''' <summary>
     ''' Forwards to the connection helper without keeping a copy. A value set here is the one every
     ''' other user of ASPX_Conn sees, and reading it before ASPX_Conn is created throws.
