@@ -1,6 +1,6 @@
 Imports System.Web.UI
 
-Partial Class _Admin_CatalogCOrder
+Partial Public Class _Admin_CatalogCOrder
    Inherits System.Web.UI.Page
    ''' <summary>
    ''' Holds the page itself once Page_Load has run and is Nothing before that. It is typed Object,
@@ -79,6 +79,32 @@ Partial Class _Admin_CatalogCOrder
       Sytavex_Net_InitIncludeFiles()
       Sytavex_Net_Page_Init()
    End Sub
+
+   '版块排序: 按一级栏目分组, 每个栏目一个排序框 order_<上级ID>_<ID>, oId 列出 <上级ID>_<ID>; 提交到 CatalogUpdate.aspx?RotType=5
+   Public Sub Sytavex_Net_Page_Init()
+      ASPX_Conn.Sytavex_Net_Page_Init()
+      ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+      ASPX_Admin_Function.Sytavex_Net_Page_Init()
+      Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Board order</title></head><body>")
+      Response.Write("<form method=""post"" action=""CatalogUpdate.aspx?RotType=5""><table border=""1""><tr><th>Catalog</th><th>Order</th></tr>")
+      sql = "select ID,MainID,title,ShowOrders from sytavex_catalog where MainID=0 order by ShowOrders,ID"
+      rs = Conn.Execute(sql)
+      Do While Not rs.EOF
+         RootID = rs("ID")
+         trs = CreateObject(_Inc_Const.CE_RS)
+         trs.Open("select ID,MainID,title,ShowOrders from sytavex_catalog where ID=" & RootID & " or MainID=" & RootID & " order by MainID,ShowOrders,ID", Conn, 1, 1)
+         Do While Not trs.EOF
+            i = trs("MainID") & "_" & trs("ID")
+            Response.Write("<tr><td>" & IIf(trs("MainID") = 0, "<b>", "&nbsp;&nbsp;- ") & Server.HtmlEncode(trs("title") & "") & IIf(trs("MainID") = 0, "</b>", "") & "<input type=""hidden"" name=""oId"" value=""" & i & """ /></td>")
+            Response.Write("<td><input type=""text"" name=""order_" & i & """ value=""" & trs("ShowOrders") & """ size=""4"" /></td></tr>")
+            trs.MoveNext()
+         Loop
+         trs.Close()
+         rs.MoveNext()
+      Loop
+      rs.Close()
+      Response.Write("</table><p><input type=""submit"" value=""Save order"" /></p></form></body></html>")
+   End Sub
 #Region "--------动态语句转化成静态语句"
    ''' <summary>
    ''' Conn, ConnStr and DB keep no copy on the page. Setting one writes into the connection
@@ -122,31 +148,31 @@ Partial Class _Admin_CatalogCOrder
    ''' </summary>
    Public Shared ReadOnly Property CE_Conn()
       Get
-         CE_Conn = CONST_CE_Conn
+         CE_Conn = _Inc_Const.CE_Conn
       End Get
    End Property
 
    Public Shared ReadOnly Property CE_RS()
       Get
-         CE_RS = CONST_CE_RS
+         CE_RS = _Inc_Const.CE_RS
       End Get
    End Property
 
    Public Shared ReadOnly Property CE_FSO()
       Get
-         CE_FSO = CONST_CE_FSO
+         CE_FSO = _Inc_Const.CE_FSO
       End Get
    End Property
 
    Public Shared ReadOnly Property CE_HTTP()
       Get
-         CE_HTTP = CONST_CE_HTTP
+         CE_HTTP = _Inc_Const.CE_HTTP
       End Get
    End Property
 
    Public Shared ReadOnly Property Charsetutf8()
       Get
-         Charsetutf8 = CONST_Charset_utf8
+         Charsetutf8 = _Inc_Const.Charsetutf8
       End Get
    End Property
 

@@ -66,6 +66,24 @@ Partial Public Class _Admin_CatalogNOrder
         Me.Sytavex_Net_InitIncludeFiles()
         Me.Sytavex_Net_Page_Init()
     End Sub
+    '手动排序: 按 "ID,排序|ID,排序" 填写 h_orders(已填好现有的排序); 提交到 CatalogUpdate.aspx?RotType=6
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Bn = ""
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Hand order</title></head><body>")
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Parent</th><th>Title</th><th>Order</th></tr>")
+        Trs = Conn.Execute("select ID,MainID,title,ShowOrders from sytavex_catalog order by MainID,ShowOrders,ID")
+        Do While Not Trs.EOF
+            Response.Write("<tr><td>" & Trs("ID") & "</td><td>" & Trs("MainID") & "</td><td>" & Server.HtmlEncode(Trs("title") & "") & "</td><td>" & Trs("ShowOrders") & "</td></tr>")
+            Bn = Bn & IIf(Bn = "", "", "|") & Trs("ID") & "," & Trs("ShowOrders")
+            Trs.MoveNext()
+        Loop
+        Trs.Close()
+        Response.Write("</table><form method=""post"" action=""CatalogUpdate.aspx?RotType=6""><p>ID,order pairs separated by |: <input type=""text"" name=""h_orders"" size=""80"" value=""" & Bn & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save order"" /></p></form></body></html>")
+    End Sub
     ''' <summary>
     ''' Each module receives the host reference before its own init call, so every init runs with
     ''' the host already set. Creation order is fixed: connection, then admin, then function

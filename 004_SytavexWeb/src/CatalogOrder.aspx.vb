@@ -61,6 +61,24 @@ Partial Public Class _Admin_CatalogOrder
         Sytavex_Net_Page_Init()
     End Sub
 
+    '栏目排序: 每个栏目一个排序框 showorders<ID>, checkboxid 列出全部栏目 ID; 提交到 CatalogUpdate.aspx?RotType=4
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Catalog order</title></head><body>")
+        Response.Write("<form method=""post"" action=""CatalogUpdate.aspx?RotType=4""><table border=""1""><tr><th>ID</th><th>Parent</th><th>Title</th><th>Order</th></tr>")
+        sql = "select ID,MainID,title,ShowOrders from sytavex_catalog order by MainID,ShowOrders,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            Response.Write("<tr><td><input type=""hidden"" name=""checkboxid"" value=""" & rs("ID") & """ />" & rs("ID") & "</td><td>" & rs("MainID") & "</td><td>" & Server.HtmlEncode(rs("title") & ""))
+            Response.Write("</td><td><input type=""text"" name=""showorders" & rs("ID") & """ value=""" & rs("ShowOrders") & """ size=""4"" /></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><p><input type=""submit"" value=""Save order"" /></p></form></body></html>")
+    End Sub
+
     '-------定义include文件常量
     Public Property Conn()
         Get
