@@ -24,3 +24,17 @@ CREATE TABLE SytaVex_Image (ID INTEGER PRIMARY KEY AUTOINCREMENT, ImageName TEXT
 -- Videos (VideoEdit, VideoList); SortID and SortPath point at the video sorts.
 CREATE TABLE SytaVex_Video (ID INTEGER PRIMARY KEY AUTOINCREMENT, VideoName TEXT, SortID INTEGER DEFAULT 0, SortPath TEXT, AddTime DATETIME, VideoImage TEXT, VideoUrl TEXT, ShortReadme TEXT, FlashVideo TEXT, FlashWidth INTEGER DEFAULT 0, FlashHeight INTEGER DEFAULT 0, FlashDisplay INTEGER DEFAULT 0, VideoType TEXT, VideoContent TEXT, Sequence INTEGER DEFAULT 0);
 -- Content admin.
+-- Sorts of news, images and videos (NewsSort, ImageSort, VideoSort; picked in SelectSort and FlashSort):
+-- a tree by ParentID; SortPath lists the IDs from the top down, as "0,3,7,", and an item keeps its
+-- sort's ID and path, so that a sort's list takes in its sub-sorts.
+CREATE TABLE SytaVex_NewsSort (ID INTEGER PRIMARY KEY AUTOINCREMENT, SortName TEXT, ParentID INTEGER DEFAULT 0, SortPath TEXT);
+CREATE TABLE SytaVex_ImageSort (ID INTEGER PRIMARY KEY AUTOINCREMENT, SortName TEXT, ParentID INTEGER DEFAULT 0, SortPath TEXT);
+CREATE TABLE SytaVex_VideoSort (ID INTEGER PRIMARY KEY AUTOINCREMENT, SortName TEXT, ParentID INTEGER DEFAULT 0, SortPath TEXT);
+-- Blocks (BlockList, BlockEdit): named pieces of text that the site shows.
+CREATE TABLE SytaVex_Block (ID INTEGER PRIMARY KEY AUTOINCREMENT, BlockName TEXT, Content TEXT);
+-- Flash navigation (FlashNavList, FlashNavEdit): the movie's menu, a tree by ParentID with SortPath as
+-- in the sorts; FlashMould names what an item opens (About, News, Image, Video or Link), SortID the
+-- about page or sort it opens (picked in FlashSort), NavUrl the address of a link.
+CREATE TABLE SytaVex_FlashNav (ID INTEGER PRIMARY KEY AUTOINCREMENT, NavName TEXT, NavOtherName TEXT, NavUrl TEXT, ParentID INTEGER DEFAULT 0, SortID INTEGER DEFAULT 0, FlashMould TEXT, SortPath TEXT, Sequence INTEGER DEFAULT 0, NavImage TEXT, AboutType INTEGER DEFAULT 0, ProductType INTEGER DEFAULT 0);
+-- Rotation slides (RotationEdit): FlashType is Image (FlashText is the file of the picture) or Text (FlashText is shown).
+CREATE TABLE SytaVex_Rotation (ID INTEGER PRIMARY KEY AUTOINCREMENT, FlashText TEXT, FlashType TEXT);
