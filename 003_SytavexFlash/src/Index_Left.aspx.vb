@@ -438,6 +438,9 @@ Partial Public Class _System_Admin_Index_Left
         Response.Write("<li><a href=""/System/AdminEdit.aspx"" target=""main"">Add an administrator</a></li>")
         Response.Write("<li><a href=""/System/ManageLog.aspx"" target=""main"">Login log</a></li>")
         ' Content admin
+        Response.Write("<li><a href=""/System/NewsList.aspx"" target=""main"">News</a></li>")
+        Response.Write("<li><a href=""/System/NewsEdit.aspx"" target=""main"">Add news</a></li>")
+        Response.Write("<li><a href=""/System/NewsSort.aspx"" target=""main"">News sorts</a></li>")
         Response.Write("<li><a href=""/Index.aspx"" target=""_blank"">View the site</a></li>")
         Response.Write("<li><a href=""/System/Admin_Login.aspx"" target=""_top"">Sign out</a></li>")
         Response.Write("</ul></body></html>")

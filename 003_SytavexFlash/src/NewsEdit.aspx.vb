@@ -431,4 +431,80 @@ Partial Public Class _System_NewsEdit
 #End Region
 
 
+    '新闻: 无 Result 时为表单(有 ID 为修改, 否则添加; 分类在 SelectSort 中选); Result=Save 保存(须有标题和分类); Result=Del 删除
+    Public Sub Flash_Page_Init()
+        Dim rs
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Result = Request("Result") & ""
+        ID = Val(Request("ID") & "")
+        Select Case Result
+            Case "Save"
+                NewsName = Trim(Request.Form("NewsName") & "")
+                SortID = Val(Request.Form("SortID") & "")
+                rs = Query("select SortPath from SytaVex_NewsSort where ID=?", SortID)
+                If Not rs.EOF Then SortPath = rs("SortPath") & ""
+                rs.Close()
+                If NewsName = "" Then
+                    Result = "Enter the news title."
+                ElseIf SortPath = "" Then
+                    Result = "Pick a sort."
+                End If
+                If Result <> "Save" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
+                End If
+                Content = Request.Form("Content") & "" : SeoKeywords = Request.Form("SeoKeywords") & "" : SeoDescription = Request.Form("SeoDescription") & ""
+                ShortReadme = Request.Form("ShortReadme") & "" : FlashImageS = Request.Form("FlashImageS") & "" : FlashImageB = Request.Form("FlashImageB") & ""
+                FlashBrowse = Val(Request.Form("FlashBrowse") & "") : FlashWidth = Val(Request.Form("FlashWidth") & "") : FlashHeight = Val(Request.Form("FlashHeight") & "")
+                FlashUrl = Request.Form("FlashUrl") & ""
+                If ID = 0 Then
+                    Query("insert into SytaVex_News (NewsName,SortID,SortPath,Content,SeoKeywords,SeoDescription,ShortReadme,FlashImageS,FlashImageB,FlashBrowse,FlashWidth,FlashHeight,FlashUrl,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?)", NewsName, SortID, SortPath, Content, SeoKeywords, SeoDescription, ShortReadme, FlashImageS, FlashImageB, FlashBrowse, FlashWidth, FlashHeight, FlashUrl, Now())
+                Else
+                    Query("update SytaVex_News set NewsName=?,SortID=?,SortPath=?,Content=?,SeoKeywords=?,SeoDescription=?,ShortReadme=?,FlashImageS=?,FlashImageB=?,FlashBrowse=?,FlashWidth=?,FlashHeight=?,FlashUrl=? where ID=?", NewsName, SortID, SortPath, Content, SeoKeywords, SeoDescription, ShortReadme, FlashImageS, FlashImageB, FlashBrowse, FlashWidth, FlashHeight, FlashUrl, ID)
+                End If
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/NewsList.aspx")
+            Case "Del"
+                Query("delete from SytaVex_News where ID=?", ID)
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/NewsList.aspx")
+        End Select
+        If ID <> 0 Then
+            rs = Query("select n.*,s.SortName from SytaVex_News n left join SytaVex_NewsSort s on n.SortID=s.ID where n.ID=?", ID)
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such news.", "/System/NewsList.aspx")
+            End If
+            NewsName = rs("NewsName") : SortID = rs("SortID") : SortName = rs("SortName") : Content = rs("Content") : AddTime = rs("AddTime")
+            SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme") : FlashImageS = rs("FlashImageS")
+            FlashImageB = rs("FlashImageB") : FlashBrowse = rs("FlashBrowse") : FlashWidth = rs("FlashWidth") : FlashHeight = rs("FlashHeight") : FlashUrl = rs("FlashUrl")
+            rs.Close()
+        End If
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>News</title></head><body><h3>" & IIf(ID = 0, "Add news", "Edit news") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/NewsEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Title: <input type=""text"" name=""NewsName"" size=""60"" value=""" & Server.HtmlEncode(NewsName & "") & """ /></p>")
+        Response.Write("<p>Sort: <input type=""hidden"" name=""SortID"" id=""SortID"" value=""" & SortID & """ /><input type=""text"" id=""SortName"" readonly=""readonly"" value=""" & Server.HtmlEncode(SortName & "") & """ /> <a href=""/System/SelectSort.aspx?Datafrom=News"" target=""_blank"" onclick=""window.open(this.href,'pick','width=400,height=500');return false;"">Pick a sort</a></p>")
+        Response.Write("<p>Keywords: <input type=""text"" name=""SeoKeywords"" size=""60"" value=""" & Server.HtmlEncode(SeoKeywords & "") & """ /></p>")
+        Response.Write("<p>Description: <input type=""text"" name=""SeoDescription"" size=""60"" value=""" & Server.HtmlEncode(SeoDescription & "") & """ /></p>")
+        Response.Write("<p>Summary: <textarea name=""ShortReadme"" rows=""3"" cols=""60"">" & Server.HtmlEncode(ShortReadme & "") & "</textarea></p>")
+        Response.Write("<p>Content: <textarea name=""Content"" rows=""12"" cols=""60"">" & Server.HtmlEncode(Content & "") & "</textarea></p>")
+        Response.Write("<p>Small picture: <input type=""text"" name=""FlashImageS"" value=""" & Server.HtmlEncode(FlashImageS & "") & """ /> Big picture: <input type=""text"" name=""FlashImageB"" value=""" & Server.HtmlEncode(FlashImageB & "") & """ /></p>")
+        Response.Write("<p>Flash file: <input type=""text"" name=""FlashUrl"" value=""" & Server.HtmlEncode(FlashUrl & "") & """ /> Width: <input type=""text"" name=""FlashWidth"" size=""5"" value=""" & FlashWidth & """ /> Height: <input type=""text"" name=""FlashHeight"" size=""5"" value=""" & FlashHeight & """ /> Views: <input type=""text"" name=""FlashBrowse"" size=""5"" value=""" & FlashBrowse & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & "</p>") & "</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Private Function Query(ByVal Text, ByVal ParamArray Values())
+        Dim cmd, v
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Query = cmd.Execute()
+    End Function
+
 End Class
