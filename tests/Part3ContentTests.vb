@@ -63,4 +63,26 @@ Public Class Part3ContentTests
         web.Get(edit & "?Result=Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from SytaVex_News where ID=?", id))
     End Sub
+
+    ' Images and videos: a sort of each kind, an item added in it (the title is required), found in
+    ' the list by its sort and word, edited and deleted.
+    <Theory>
+    <InlineData("Image", "ImageName", "FlashImgWidth")>
+    <InlineData("Video", "VideoName", "FlashWidth")>
+    Public Sub ImagesAndVideosAreAddedInTheirSortsListedEditedAndDeleted(kind As String, nameField As String, widthField As String)
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), title = Unique("i"), edit = Web.Part3 & "/System/" & kind & "Edit.aspx"
+        Assert.Contains("href=""/System/" & kind & "Sort.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Dim sortId = AddSort(web, kind, Unique("s"), 0)
+        Assert.Contains(">" & Sql("select SortName from SytaVex_" & kind & "Sort where ID=?", sortId) & "</a>", web.Get(Web.Part3 & "/System/SelectSort.aspx?Datafrom=" & kind))
+        Assert.Contains("Enter the " & LCase(kind) & " title.", web.Post(edit & "?Result=Save&ID=0", nameField, "", "SortID", CStr(sortId)))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", nameField, title, "SortID", CStr(sortId), widthField, "640"))
+        Dim id = CLng(Sql("select ID from SytaVex_" & kind & " where " & nameField & "=?", title))
+        Assert.Contains("<td>" & title & "</td>", web.Get(Web.Part3 & "/System/" & kind & "List.aspx?SortID=" & sortId & "&Keyword=" & title))
+        Assert.Contains("value=""640""", web.Get(edit & "?ID=" & id))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=" & id, nameField, title & "b", "SortID", CStr(sortId), widthField, "800"))
+        Assert.Equal(800L, Sql("select " & widthField & " from SytaVex_" & kind & " where ID=?", id))
+        web.Get(edit & "?Result=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_" & kind & " where ID=?", id))
+    End Sub
 End Class

@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic
 
-Partial Class _System_VideoEdit
+Partial Public Class _System_VideoEdit
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -462,6 +462,79 @@ Partial Class _System_VideoEdit
     ''' </summary>
     Public Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
+    End Function
+
+    '视频: 无 Result 时为表单(有 ID 为修改, 否则添加; 分类在 SelectSort 中选); Result=Save 保存(须有标题和分类); Result=Del 删除
+    Public Sub Flash_Page_Init()
+        Dim rs
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Result = Request("Result") & ""
+        ID = Val(Request("ID") & "")
+        Select Case Result
+            Case "Save"
+                VideoName = Trim(Request.Form("VideoName") & "")
+                SortID = Val(Request.Form("SortID") & "")
+                rs = Query("select SortPath from SytaVex_VideoSort where ID=?", SortID)
+                If Not rs.EOF Then SortPath = rs("SortPath") & ""
+                rs.Close()
+                If VideoName = "" Then
+                    Result = "Enter the video title."
+                ElseIf SortPath = "" Then
+                    Result = "Pick a sort."
+                End If
+                If Result <> "Save" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
+                End If
+                VideoImage = Request.Form("VideoImage") & "" : VideoUrl = Request.Form("VideoUrl") & "" : ShortReadme = Request.Form("ShortReadme") & ""
+                FlashVideo = Request.Form("FlashVideo") & "" : FlashWidth = Val(Request.Form("FlashWidth") & "") : FlashHeight = Val(Request.Form("FlashHeight") & "")
+                FlashDisplay = Val(Request.Form("FlashDisplay") & "") : VideoType = Request.Form("VideoType") & "" : VideoContent = Request.Form("VideoContent") & ""
+                If ID = 0 Then
+                    Query("insert into SytaVex_Video (VideoName,SortID,SortPath,VideoImage,VideoUrl,ShortReadme,FlashVideo,FlashWidth,FlashHeight,FlashDisplay,VideoType,VideoContent,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?,?)", VideoName, SortID, SortPath, VideoImage, VideoUrl, ShortReadme, FlashVideo, FlashWidth, FlashHeight, FlashDisplay, VideoType, VideoContent, Now())
+                Else
+                    Query("update SytaVex_Video set VideoName=?,SortID=?,SortPath=?,VideoImage=?,VideoUrl=?,ShortReadme=?,FlashVideo=?,FlashWidth=?,FlashHeight=?,FlashDisplay=?,VideoType=?,VideoContent=? where ID=?", VideoName, SortID, SortPath, VideoImage, VideoUrl, ShortReadme, FlashVideo, FlashWidth, FlashHeight, FlashDisplay, VideoType, VideoContent, ID)
+                End If
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/VideoList.aspx")
+            Case "Del"
+                Query("delete from SytaVex_Video where ID=?", ID)
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/VideoList.aspx")
+        End Select
+        If ID <> 0 Then
+            rs = Query("select n.*,s.SortName from SytaVex_Video n left join SytaVex_VideoSort s on n.SortID=s.ID where n.ID=?", ID)
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such video.", "/System/VideoList.aspx")
+            End If
+            VideoName = rs("VideoName") : SortID = rs("SortID") : SortName = rs("SortName") : AddTime = rs("AddTime") : VideoImage = rs("VideoImage")
+            VideoUrl = rs("VideoUrl") : ShortReadme = rs("ShortReadme") : FlashVideo = rs("FlashVideo") : FlashWidth = rs("FlashWidth") : FlashHeight = rs("FlashHeight")
+            FlashDisplay = rs("FlashDisplay") : VideoType = rs("VideoType") : VideoContent = rs("VideoContent")
+            rs.Close()
+        End If
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Videos</title></head><body><h3>" & IIf(ID = 0, "Add a video", "Edit a video") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/VideoEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Title: <input type=""text"" name=""VideoName"" size=""60"" value=""" & Server.HtmlEncode(VideoName & "") & """ /></p>")
+        Response.Write("<p>Sort: <input type=""hidden"" name=""SortID"" id=""SortID"" value=""" & SortID & """ /><input type=""text"" id=""SortName"" readonly=""readonly"" value=""" & Server.HtmlEncode(SortName & "") & """ /> <a href=""/System/SelectSort.aspx?Datafrom=Video"" target=""_blank"" onclick=""window.open(this.href,'pick','width=400,height=500');return false;"">Pick a sort</a></p>")
+        Response.Write("<p>Picture: <input type=""text"" name=""VideoImage"" value=""" & Server.HtmlEncode(VideoImage & "") & """ /> Address: <input type=""text"" name=""VideoUrl"" value=""" & Server.HtmlEncode(VideoUrl & "") & """ /> Type: <input type=""text"" name=""VideoType"" size=""8"" value=""" & Server.HtmlEncode(VideoType & "") & """ /></p>")
+        Response.Write("<p>Summary: <textarea name=""ShortReadme"" rows=""3"" cols=""60"">" & Server.HtmlEncode(ShortReadme & "") & "</textarea></p>")
+        Response.Write("<p>Text: <textarea name=""VideoContent"" rows=""8"" cols=""60"">" & Server.HtmlEncode(VideoContent & "") & "</textarea></p>")
+        Response.Write("<p>Video file: <input type=""text"" name=""FlashVideo"" value=""" & Server.HtmlEncode(FlashVideo & "") & """ /> Width: <input type=""text"" name=""FlashWidth"" size=""5"" value=""" & FlashWidth & """ /> Height: <input type=""text"" name=""FlashHeight"" size=""5"" value=""" & FlashHeight & """ /> Shown in the movie: <select name=""FlashDisplay""><option value=""0"">No</option><option value=""1""" & IIf(Val(FlashDisplay & "") <> 0, " selected=""selected""", "") & ">Yes</option></select></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & "</p>") & "</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Private Function Query(ByVal Text, ByVal ParamArray Values())
+        Dim cmd, v
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Query = cmd.Execute()
     End Function
 
 End Class

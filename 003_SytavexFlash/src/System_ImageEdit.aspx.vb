@@ -1,4 +1,4 @@
-Partial Class _System_ImageEdit
+Partial Public Class _System_ImageEdit
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' Holds the page itself once Page_Load has run, and Nothing before that. Each helper gets this
@@ -407,4 +407,79 @@ Partial Class _System_ImageEdit
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
 #End Region
+    '图片: 无 Result 时为表单(有 ID 为修改, 否则添加; 分类在 SelectSort 中选); Result=Save 保存(须有标题和分类); Result=Del 删除
+    Public Sub Flash_Page_Init()
+        Dim rs
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Result = Request("Result") & ""
+        ID = Val(Request("ID") & "")
+        Select Case Result
+            Case "Save"
+                ImageName = Trim(Request.Form("ImageName") & "")
+                SortID = Val(Request.Form("SortID") & "")
+                rs = Query("select SortPath from SytaVex_ImageSort where ID=?", SortID)
+                If Not rs.EOF Then SortPath = rs("SortPath") & ""
+                rs.Close()
+                If ImageName = "" Then
+                    Result = "Enter the image title."
+                ElseIf SortPath = "" Then
+                    Result = "Pick a sort."
+                End If
+                If Result <> "Save" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
+                End If
+                Content = Request.Form("Content") & "" : SeoKeywords = Request.Form("SeoKeywords") & "" : SeoDescription = Request.Form("SeoDescription") & ""
+                ShortReadme = Request.Form("ShortReadme") & "" : FlashImageS = Request.Form("FlashImageS") & "" : FlashImageB = Request.Form("FlashImageB") & ""
+                FlashImgWidth = Val(Request.Form("FlashImgWidth") & "") : FlashImgHeight = Val(Request.Form("FlashImgHeight") & "")
+                If ID = 0 Then
+                    Query("insert into SytaVex_Image (ImageName,SortID,SortPath,Content,SeoKeywords,SeoDescription,ShortReadme,FlashImageS,FlashImageB,FlashImgWidth,FlashImgHeight,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?)", ImageName, SortID, SortPath, Content, SeoKeywords, SeoDescription, ShortReadme, FlashImageS, FlashImageB, FlashImgWidth, FlashImgHeight, Now())
+                Else
+                    Query("update SytaVex_Image set ImageName=?,SortID=?,SortPath=?,Content=?,SeoKeywords=?,SeoDescription=?,ShortReadme=?,FlashImageS=?,FlashImageB=?,FlashImgWidth=?,FlashImgHeight=? where ID=?", ImageName, SortID, SortPath, Content, SeoKeywords, SeoDescription, ShortReadme, FlashImageS, FlashImageB, FlashImgWidth, FlashImgHeight, ID)
+                End If
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/ImageList.aspx")
+            Case "Del"
+                Query("delete from SytaVex_Image where ID=?", ID)
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/ImageList.aspx")
+        End Select
+        If ID <> 0 Then
+            rs = Query("select n.*,s.SortName from SytaVex_Image n left join SytaVex_ImageSort s on n.SortID=s.ID where n.ID=?", ID)
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such image.", "/System/ImageList.aspx")
+            End If
+            ImageName = rs("ImageName") : SortID = rs("SortID") : SortName = rs("SortName") : Content = rs("Content") : AddTime = rs("AddTime")
+            SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme") : FlashImageS = rs("FlashImageS")
+            FlashImageB = rs("FlashImageB") : FlashImgWidth = rs("FlashImgWidth") : FlashImgHeight = rs("FlashImgHeight")
+            rs.Close()
+        End If
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Images</title></head><body><h3>" & IIf(ID = 0, "Add an image", "Edit an image") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/ImageEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Title: <input type=""text"" name=""ImageName"" size=""60"" value=""" & Server.HtmlEncode(ImageName & "") & """ /></p>")
+        Response.Write("<p>Sort: <input type=""hidden"" name=""SortID"" id=""SortID"" value=""" & SortID & """ /><input type=""text"" id=""SortName"" readonly=""readonly"" value=""" & Server.HtmlEncode(SortName & "") & """ /> <a href=""/System/SelectSort.aspx?Datafrom=Image"" target=""_blank"" onclick=""window.open(this.href,'pick','width=400,height=500');return false;"">Pick a sort</a></p>")
+        Response.Write("<p>Keywords: <input type=""text"" name=""SeoKeywords"" size=""60"" value=""" & Server.HtmlEncode(SeoKeywords & "") & """ /></p>")
+        Response.Write("<p>Description: <input type=""text"" name=""SeoDescription"" size=""60"" value=""" & Server.HtmlEncode(SeoDescription & "") & """ /></p>")
+        Response.Write("<p>Summary: <textarea name=""ShortReadme"" rows=""3"" cols=""60"">" & Server.HtmlEncode(ShortReadme & "") & "</textarea></p>")
+        Response.Write("<p>Text: <textarea name=""Content"" rows=""12"" cols=""60"">" & Server.HtmlEncode(Content & "") & "</textarea></p>")
+        Response.Write("<p>Small picture: <input type=""text"" name=""FlashImageS"" value=""" & Server.HtmlEncode(FlashImageS & "") & """ /> Big picture: <input type=""text"" name=""FlashImageB"" value=""" & Server.HtmlEncode(FlashImageB & "") & """ /></p>")
+        Response.Write("<p>Picture width: <input type=""text"" name=""FlashImgWidth"" size=""5"" value=""" & FlashImgWidth & """ /> Height: <input type=""text"" name=""FlashImgHeight"" size=""5"" value=""" & FlashImgHeight & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & "</p>") & "</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Private Function Query(ByVal Text, ByVal ParamArray Values())
+        Dim cmd, v
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Query = cmd.Execute()
+    End Function
+
 End Class

@@ -422,4 +422,43 @@ Partial Public Class _System_VideoList
         Flash_Page_Init()
     End Sub
 
+    '视频列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除; 本文件为 Option Strict On, 记录集按 ADODB 的类型取用
+    Public Sub Flash_Page_Init()
+        Dim rs As ADODB.Recordset, Options As String = "", Depth As Integer
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Keyword = Trim(Request("Keyword") & "")
+        SortID = Val(Request("SortID") & "")
+        SortPath = ""
+        rs = Query("select * from SytaVex_VideoSort order by SortPath")
+        Do While Not CBool(rs.EOF)
+            Depth = UBound(Split(Convert.ToString(rs("SortPath")), ",")) - 2
+            If CDbl(rs("ID")) = CDbl(SortID) Then SortPath = Convert.ToString(rs("SortPath"))
+            Options = Options & "<option value=""" & Convert.ToString(rs("ID")) & """" & If(CDbl(rs("ID")) = CDbl(SortID), " selected=""selected""", "") & ">" & New String("-"c, 2 * Depth) & Server.HtmlEncode(Convert.ToString(rs("SortName"))) & "</option>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Videos</title></head><body><h3>Videos</h3>")
+        Response.Write("<form method=""get"" action=""/System/VideoList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(CStr(Keyword)) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/VideoEdit.aspx"">Add a video</a></form>")
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")
+        rs = Query("select n.ID,n.VideoName,n.AddTime,s.SortName from SytaVex_Video n left join SytaVex_VideoSort s on n.SortID=s.ID where (?='' or n.VideoName like ?) and (?='' or n.SortPath like ?) order by n.ID desc", Keyword, "%" & CStr(Keyword) & "%", SortPath, CStr(SortPath) & "%")
+        Do While Not CBool(rs.EOF)
+            Response.Write("<tr><td>" & Convert.ToString(rs("ID")) & "</td><td>" & Server.HtmlEncode(Convert.ToString(rs("VideoName"))) & "</td><td>" & Server.HtmlEncode(Convert.ToString(rs("SortName"))) & "</td><td>" & Convert.ToString(rs("AddTime")) & "</td><td><a href=""/System/VideoEdit.aspx?ID=" & Convert.ToString(rs("ID")) & """>Edit</a> <a href=""/System/VideoEdit.aspx?Result=Del&amp;ID=" & Convert.ToString(rs("ID")) & """ onclick=""return confirm('Delete this video?');"">Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Private Function Query(ByVal Text As String, ByVal ParamArray Values() As Object) As ADODB.Recordset
+        Dim cmd As ADODB.Command = CType(CreateObject("ADODB.Command"), ADODB.Command)
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v As Object In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Return CType(cmd.Execute(), ADODB.Recordset)
+    End Function
+
 End Class
