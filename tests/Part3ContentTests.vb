@@ -85,4 +85,37 @@ Public Class Part3ContentTests
         web.Get(edit & "?Result=Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from SytaVex_" & kind & " where ID=?", id))
     End Sub
+
+    <Fact>
+    Public Sub AboutPagesAreAddedUnderEachOtherEditedAndDeletedWithThePagesUnderThem()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), top = Unique("a"), child = Unique("b"), edit = Web.Part3 & "/System/AboutEdit.aspx"
+        Assert.Contains("href=""/System/AboutList.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Assert.Contains("Enter the page title.", web.Post(edit & "?Result=Save&ID=0", "AboutName", ""))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", "AboutName", top, "Content", "Who we are", "ParentID", "0"))
+        Dim topId = CLng(Sql("select ID from SytaVex_About where AboutName=?", top))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", "AboutName", child, "ParentID", CStr(topId)))
+        Dim childId = CLng(Sql("select ID from SytaVex_About where AboutName=?", child))
+        Assert.Contains("<td>--" & child & "</td>", web.Get(Web.Part3 & "/System/AboutList.aspx"))
+        Assert.Contains("Who we are</textarea>", web.Get(edit & "?ID=" & topId))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=" & topId, "AboutName", top, "Content", "Who we are now"))
+        Assert.Equal("Who we are now", Sql("select Content from SytaVex_About where ID=?", topId))
+        web.Get(edit & "?Result=Del&ID=" & topId)
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_About where ID in (?,?)", topId, childId))
+    End Sub
+
+    <Fact>
+    Public Sub BlocksAreAddedListedEditedAndDeleted()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), name = Unique("k"), edit = Web.Part3 & "/System/BlockEdit.aspx"
+        Assert.Contains("href=""/System/BlockList.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Assert.Contains("Enter the block name.", web.Post(edit & "?Result=Save&ID=0", "BlockName", "", "Content", "x"))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", "BlockName", name, "Content", "Footer text"))
+        Dim id = CLng(Sql("select ID from SytaVex_Block where BlockName=?", name))
+        Assert.Contains("<td>" & name & "</td><td>Footer text</td>", web.Get(Web.Part3 & "/System/BlockList.aspx"))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=" & id, "BlockName", name, "Content", "New footer"))
+        Assert.Contains("New footer</textarea>", web.Get(edit & "?ID=" & id))
+        web.Get(edit & "?Result=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_Block where ID=?", id))
+    End Sub
 End Class

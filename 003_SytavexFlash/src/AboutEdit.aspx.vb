@@ -400,4 +400,91 @@ Flash_InitIncludeFiles()
 Flash_Page_Init()
 
 	End Sub
+	'关于我们页面: 无 Result 时为表单(有 ID 为修改, 否则添加, 添加时可选上级页面); Result=Save 保存(须有标题); Result=Del 删除(连同下级页面)
+	Public Sub Flash_Page_Init()
+		Dim rs, Options
+		ASPX_Include_Const.Flash_Page_Init()
+		ASPX_System_CheckAdmin.Flash_Page_Init()
+		Result = Request("Result") & ""
+		ID = Val(Request("ID") & "")
+		Select Case Result
+			Case "Save"
+				AboutName = Trim(Request.Form("AboutName") & "")
+				If AboutName = "" Then
+					Flash_UnloadIncludeFiles()
+					Call New Sytavex.Web._Function().ReturnMsgBox("Enter the page title.", "")
+				End If
+				Content = Request.Form("Content") & "" : SeoKeywords = Request.Form("SeoKeywords") & "" : SeoDescription = Request.Form("SeoDescription") & ""
+				ShortReadme = Request.Form("ShortReadme") & "" : AboutImage = Request.Form("AboutImage") & "" : AboutType = Val(Request.Form("AboutType") & "")
+				If ID = 0 Then
+					ParentID = Val(Request.Form("ParentID") & "")
+					SortPath = "0,"
+					rs = Query("select SortPath from SytaVex_About where ID=?", ParentID)
+					If rs.EOF Then ParentID = 0 Else SortPath = rs("SortPath") & ""
+					rs.Close()
+					Query("insert into SytaVex_About (AboutName,Content,SeoKeywords,SeoDescription,ShortReadme,AboutImage,AboutType,ParentID,SortPath,AddTime,UpdateTime) values (?,?,?,?,?,?,?,?,?,?,?)", AboutName, Content, SeoKeywords, SeoDescription, ShortReadme, AboutImage, AboutType, ParentID, SortPath, Now(), Now())
+					rs = Query("select max(ID) as NewID from SytaVex_About")
+					ID = rs("NewID")
+					rs.Close()
+					Query("update SytaVex_About set SortPath=? where ID=?", SortPath & ID & ",", ID)
+				Else
+					Query("update SytaVex_About set AboutName=?,Content=?,SeoKeywords=?,SeoDescription=?,ShortReadme=?,AboutImage=?,AboutType=?,UpdateTime=? where ID=?", AboutName, Content, SeoKeywords, SeoDescription, ShortReadme, AboutImage, AboutType, Now(), ID)
+				End If
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/AboutList.aspx")
+			Case "Del"
+				rs = Query("select SortPath from SytaVex_About where ID=?", ID)
+				If Not rs.EOF Then
+					SortPath = rs("SortPath") & ""
+					rs.Close()
+					Query("delete from SytaVex_About where SortPath like ?", SortPath & "%")
+				Else
+					rs.Close()
+				End If
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/AboutList.aspx")
+		End Select
+		Options = ""
+		If ID <> 0 Then
+			rs = Query("select * from SytaVex_About where ID=?", ID)
+			If rs.EOF Then
+				rs.Close()
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("There is no such page.", "/System/AboutList.aspx")
+			End If
+			AboutName = rs("AboutName") : Content = rs("Content") : SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme")
+			AboutImage = rs("AboutImage") : AboutType = rs("AboutType") : AddTime = rs("AddTime") : UpdateTime = rs("UpdateTime")
+			rs.Close()
+		Else
+			rs = Query("select ID,AboutName,SortPath from SytaVex_About order by SortPath")
+			Do While Not rs.EOF
+				Options = Options & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("AboutName") & "") & "</option>"
+				rs.MoveNext()
+			Loop
+			rs.Close()
+		End If
+		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>About page</title></head><body><h3>" & IIf(ID = 0, "Add an about page", "Edit an about page") & "</h3>")
+		Response.Write("<form method=""post"" action=""/System/AboutEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+		Response.Write("<p>Title: <input type=""text"" name=""AboutName"" size=""60"" value=""" & Server.HtmlEncode(AboutName & "") & """ /></p>")
+		If ID = 0 Then Response.Write("<p>Under: <select name=""ParentID""><option value=""0"">(top level)</option>" & Options & "</select></p>")
+		Response.Write("<p>Type: <input type=""text"" name=""AboutType"" size=""3"" value=""" & Val(AboutType & "") & """ /> Picture: <input type=""text"" name=""AboutImage"" value=""" & Server.HtmlEncode(AboutImage & "") & """ /></p>")
+		Response.Write("<p>Keywords: <input type=""text"" name=""SeoKeywords"" size=""60"" value=""" & Server.HtmlEncode(SeoKeywords & "") & """ /></p>")
+		Response.Write("<p>Description: <input type=""text"" name=""SeoDescription"" size=""60"" value=""" & Server.HtmlEncode(SeoDescription & "") & """ /></p>")
+		Response.Write("<p>Summary: <textarea name=""ShortReadme"" rows=""3"" cols=""60"">" & Server.HtmlEncode(ShortReadme & "") & "</textarea></p>")
+		Response.Write("<p>Content: <textarea name=""Content"" rows=""12"" cols=""60"">" & Server.HtmlEncode(Content & "") & "</textarea></p>")
+		Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & ", updated " & UpdateTime & "</p>") & "</body></html>")
+		Flash_UnloadIncludeFiles()
+	End Sub
+	'执行带参数的 SQL(? 依次取 Values), 返回记录集
+	Private Function Query(ByVal Text, ByVal ParamArray Values())
+		Dim cmd, v
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = Text
+		For Each v In Values
+			cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+		Next
+		Query = cmd.Execute()
+	End Function
+
 End Class

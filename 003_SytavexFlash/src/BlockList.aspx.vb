@@ -387,4 +387,22 @@ Partial Public Class _System_BlockList
     Public Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
+    '区块列表: 每个区块可修改、删除
+    Public Sub Flash_Page_Init()
+        Dim rs
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Blocks</title></head><body><h3>Blocks</h3><p><a href=""/System/BlockEdit.aspx"">Add a block</a></p>")
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Name</th><th>Text</th><th></th></tr>")
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select * from SytaVex_Block order by ID", Conn, 1, 1)
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("BlockName") & "") & "</td><td>" & Server.HtmlEncode(Left(rs("Content") & "", 80)) & "</td><td><a href=""/System/BlockEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/BlockEdit.aspx?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this block?');"">Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

@@ -355,4 +355,22 @@ End Function
 Public Function [ReplaceBadChar](Byref strChar)
  [ReplaceBadChar] = ASPX_System_CheckAdmin.[ReplaceBadChar](strChar)
 End Function
+'关于我们页面列表: 按 SortPath 列成树, 每页可修改、删除(连同下级页面)
+Public Sub Flash_Page_Init()
+ Dim rs, Depth
+ ASPX_Include_Const.Flash_Page_Init()
+ ASPX_System_CheckAdmin.Flash_Page_Init()
+ Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>About pages</title></head><body><h3>About pages</h3><p><a href=""/System/AboutEdit.aspx"">Add an about page</a></p>")
+ Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Updated</th><th></th></tr>")
+ rs = CreateObject(_Include_Const.CE_RS)
+ rs.Open("select ID,AboutName,SortPath,UpdateTime from SytaVex_About order by SortPath", Conn, 1, 1)
+ Do While Not rs.EOF
+  Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
+  Response.Write("<tr><td>" & rs("ID") & "</td><td>" & New String("-"c, 2 * Depth) & Server.HtmlEncode(rs("AboutName") & "") & "</td><td>" & rs("UpdateTime") & "</td><td><a href=""/System/AboutEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/AboutEdit.aspx?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this page and the pages under it?');"">Delete</a></td></tr>")
+  rs.MoveNext()
+ Loop
+ rs.Close()
+ Response.Write("</table></body></html>")
+ Flash_UnloadIncludeFiles()
+End Sub
 End Class

@@ -568,4 +568,56 @@ Partial Public Class _System_BlockEdit
 #End Region
 
 
+#Region "区块的表单、保存和删除"
+	'无 Result 时为表单(有 ID 为修改, 否则添加); Result=Save 保存(须有名称); Result=Del 删除
+	Public Sub Flash_Page_Init()
+		Dim cmd, rs
+		ASPX_Include_Const.Flash_Page_Init()
+		ASPX_System_CheckAdmin.Flash_Page_Init()
+		Result = Request("Result") & ""
+		ID = Val(Request("ID") & "")
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		Select Case Result
+			Case "Save"
+				BlockName = Trim(Request.Form("BlockName") & "")
+				Content = Request.Form("Content") & ""
+				If BlockName = "" Then
+					Flash_UnloadIncludeFiles()
+					Call New Sytavex.Web._Function().ReturnMsgBox("Enter the block name.", "")
+				End If
+				cmd.CommandText = IIf(ID = 0, "insert into SytaVex_Block (BlockName,Content) values (?,?)", "update SytaVex_Block set BlockName=?,Content=? where ID=?")
+				cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, BlockName))
+				cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, Len(Content) + 1, Content))
+				If ID <> 0 Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+				cmd.Execute()
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/BlockList.aspx")
+			Case "Del"
+				cmd.CommandText = "delete from SytaVex_Block where ID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+				cmd.Execute()
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/BlockList.aspx")
+		End Select
+		If ID <> 0 Then
+			cmd.CommandText = "select * from SytaVex_Block where ID=?"
+			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+			rs = cmd.Execute()
+			If rs.EOF Then
+				rs.Close()
+				Flash_UnloadIncludeFiles()
+				Call New Sytavex.Web._Function().ReturnMsgBox("There is no such block.", "/System/BlockList.aspx")
+			End If
+			BlockName = rs("BlockName") : Content = rs("Content")
+			rs.Close()
+		End If
+		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Block</title></head><body><h3>" & IIf(ID = 0, "Add a block", "Edit a block") & "</h3>")
+		Response.Write("<form method=""post"" action=""/System/BlockEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+		Response.Write("<p>Name: <input type=""text"" name=""BlockName"" value=""" & Server.HtmlEncode(BlockName & "") & """ /></p>")
+		Response.Write("<p>Text: <textarea name=""Content"" rows=""12"" cols=""60"">" & Server.HtmlEncode(Content & "") & "</textarea></p>")
+		Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+		Flash_UnloadIncludeFiles()
+	End Sub
+#End Region
 End Class
