@@ -470,4 +470,77 @@ Partial Public Class _GoXML
         Return ASPX_Include_ConnSiteData.ASPX_Include_Function.ASPX_Include_Base64.strAnsi2Unicode(asContents)
     End Function
 
+    '动画读取的 XML 数据: 网站设置(标题、标志、音乐、颜色与域名授权), 及新闻、公司介绍、图片、视频, 各按管理员排定的
+    '顺序(Sequence, 其次 ID); Type 只取其中一类, ID 只取该类中的一项
+    Public Sub Flash_Page_Init()
+        Dim xml
+        sType = LCase(Request("Type") & "")
+        sID = Val(Request("ID") & "")
+        tempDomain = CheckFlashDomain()
+        SiteInfo()
+        Response.ContentType = "text/xml"
+        xml = System.Xml.XmlWriter.Create(Response.Output)
+        xml.WriteStartElement("site")
+        xml.WriteAttributeString("title", SiteTitle & "")
+        xml.WriteAttributeString("url", SiteUrl & "")
+        xml.WriteAttributeString("logo", FlashLogo & "")
+        xml.WriteAttributeString("music", FlashMusic & "")
+        xml.WriteAttributeString("video", FlashVideoMain & "")
+        xml.WriteAttributeString("copyright", Copyright & "")
+        xml.WriteAttributeString("domain", tempDomain & "")
+        If sType = "" Or sType = "news" Then
+            tempSQL = "select ID,NewsName,ShortReadme,Content,FlashImageS,FlashImageB,FlashUrl,FlashBrowse from SytaVex_News"
+            Items(xml, "news", tempSQL, "NewsName", "FlashImageB", "FlashUrl")
+        End If
+        If sType = "" Or sType = "about" Then
+            tempSQL = "select ID,AboutName,ShortReadme,Content,AboutImage,ParentID from SytaVex_About"
+            Items(xml, "about", tempSQL, "AboutName", "AboutImage", "")
+        End If
+        If sType = "" Or sType = "image" Then
+            tempSQL = "select ID,ImageName,ShortReadme,Content,FlashImageS,FlashImageB,FlashImgWidth,FlashImgHeight from SytaVex_Image"
+            Items(xml, "images", tempSQL, "ImageName", "FlashImageB", "")
+        End If
+        If sType = "" Or sType = "video" Then
+            tempSQL = "select ID,VideoName,ShortReadme,VideoContent as Content,VideoImage,VideoUrl,VideoType,FlashWidth,FlashHeight from SytaVex_Video"
+            Items(xml, "videos", tempSQL, "VideoName", "VideoImage", "VideoUrl")
+        End If
+        xml.WriteEndElement()
+        xml.Close()
+        Flash_UnloadIncludeFiles()
+    End Sub
+
+    '一类内容: 每项一个 item (编号、标题、图片、链接、打开方式、简介及其余各列), 内容为元素文本
+    Private Sub Items(xml, section, sqlText, titleField, imageField, urlField)
+        Dim cmd, n
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sqlText & IIf(sID > 0, " where ID=?", "") & " order by Sequence,ID"
+        If sID > 0 Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, sID))
+        rs = cmd.Execute()
+        xml.WriteStartElement(section)
+        Do While Not rs.EOF
+            tempID = rs("ID")
+            fileURL = rs(imageField) & ""
+            tempShortReadme = rs("ShortReadme") & ""
+            tempContent = rs("Content") & ""
+            tempTarget = "_self"
+            If section = "news" Then If Val(rs("FlashBrowse") & "") <> 0 Then tempTarget = "_blank"
+            xml.WriteStartElement("item")
+            xml.WriteAttributeString("id", tempID & "")
+            xml.WriteAttributeString("title", rs(titleField) & "")
+            xml.WriteAttributeString("image", fileURL)
+            If urlField <> "" Then xml.WriteAttributeString("url", rs(urlField) & "")
+            xml.WriteAttributeString("target", tempTarget)
+            xml.WriteAttributeString("readme", tempShortReadme)
+            For n = 0 To rs.Fields.Count - 1
+                If InStr(1, "|ID|Content|ShortReadme|" & titleField & "|" & imageField & "|" & urlField & "|", "|" & rs.Fields(n).Name & "|", CompareMethod.Text) = 0 Then xml.WriteAttributeString(rs.Fields(n).Name, rs(n) & "")
+            Next
+            xml.WriteString(tempContent)
+            xml.WriteEndElement()
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        xml.WriteEndElement()
+    End Sub
+
 End Class
