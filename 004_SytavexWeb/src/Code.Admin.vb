@@ -129,44 +129,205 @@ End Sub
     ''' member with a matching parameter count.
     ''' </summary>
     Public Function CreateDir(ByRef sPATH as Object) as Object
-        CreateDir = Sytavex_Net_Host_Class_Object.bwrupvowjsog(sPATH)
+        CreateDir = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.CreateDir(sPATH)
         end function
     Public Function CreateFolder(ByRef sPATH as Object) as Object
-        CreateFolder = Sytavex_Net_Host_Class_Object.wwouwvwwuigu(sPATH)
+        CreateFolder = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.CreateFolder(sPATH)
         end function
     Public Function rannumkey(ByRef digits as Object) as Object
-        rannumkey = Sytavex_Net_Host_Class_Object.ojgxkjdvjgmu(digits)
+        rannumkey = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.rannumkey(digits)
         end function
     Public Function FormatDate(ByRef sTime as Object, ByRef Types as Object) as Object
-        FormatDate = Sytavex_Net_Host_Class_Object.kmoyqovudnjidoonx(sTime, Types)
+        FormatDate = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.FormatDate(sTime, Types)
         end function
     Public Function gotTopic(ByRef Sytavex_Net_Str as Object, ByRef strlen as Object) as Object
-        gotTopic = Sytavex_Net_Host_Class_Object.vpddxdwggkpx(Sytavex_Net_Str, strlen)
+        gotTopic = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.gotTopic(Sytavex_Net_Str, strlen)
         end function
     Public Function GetContent(ByRef Sytavex_Net_Str as Object, ByRef start as Object, ByRef last as Object, ByRef n as Object) as Object
-        GetContent = Sytavex_Net_Host_Class_Object.jkcvmnvdisgbioynocw(Sytavex_Net_Str, start, last, n)
+        GetContent = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.GetContent(Sytavex_Net_Str, start, last, n)
         end function
     Public Function addzero(ByRef ID as Object) as Object
-        addzero = Sytavex_Net_Host_Class_Object.ugqfqgmgroa(ID)
+        addzero = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.addzero(ID)
         end function
     Public Function MD5(ByRef sMessage as Object, ByRef stype as Object) as Object
-        MD5 = Sytavex_Net_Host_Class_Object.wnggx(sMessage, stype)
+        MD5 = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.ASPX_Inc_MD5.MD5(sMessage, stype)
         end function
     ''' <summary>
     ''' These three take ByVal, unlike their neighbours. The caller's variables never change
     ''' whatever the host does with the arguments.
     ''' </summary>
     Public Function InStrCheck(ByVal cValue as Object, ByVal iValue as Object) as Object
-        InStrCheck = Sytavex_Net_Host_Class_Object.yejwawgayximpo(cValue, iValue)
+        InStrCheck = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.ASPX_Inc_Function.InStrCheck(cValue, iValue)
         end function
     Public Function CheckNull(ByVal sValue as Object, ByVal cValue as Object) as Object
-        CheckNull = Sytavex_Net_Host_Class_Object.jwqoxqdorrs(sValue, cValue)
+        CheckNull = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.ASPX_Inc_Function.CheckNull(sValue, cValue)
         end function
     Public Function TitleSignIcon(ByVal tValue as Object) as Object
-        TitleSignIcon = Sytavex_Net_Host_Class_Object.xowoemteiimtmiloq(tValue)
+        TitleSignIcon = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.ASPX_Inc_Function.TitleSignIcon(tValue)
         end function
     Public Function IsNewIcon(ByRef sTime as Object, ByRef sShow as Object, ByRef sDay as Object) as Object
-        IsNewIcon = Sytavex_Net_Host_Class_Object.jhnolpkv(sTime, sShow, sDay)
+        IsNewIcon = Sytavex_Net_Host_Class_Object.ASPX_Admin_Function.ASPX_Inc_Function.IsNewIcon(sTime, sShow, sDay)
         end function
 
+    Public Sub runsub(ByRef label as Object, ByRef pagelabel as Object)
+    End Sub
+    Public Function CreatHtmlC(ByRef ID as Object) as Object
+        CreatHtmlC = ""
+    End Function
+    Public Function CreatHtmlCS(ByRef CID as Object) as Object
+        CreatHtmlCS = ""
+    End Function
+    Public Function CreatHtmlS(ByRef ID as Object) as Object
+        CreatHtmlS = ""
+    End Function
+    Public Function CreatHtmlL(ByRef ParentID as Object, ByRef DataTable as Object, ByRef PerPage as Object) as Object
+        CreatHtmlL = ""
+    End Function
+    Public Function CreatHtmlPC(ByRef ID as Object) as Object
+        CreatHtmlPC = ""
+    End Function
+    Public Function CreatHtmlDownC(ByRef ID as Object) as Object
+        CreatHtmlDownC = ""
+    End Function
+    Public Function CreatHtmlDownL(ByRef ParentID as Object) as Object
+        CreatHtmlDownL = ""
+    End Function
+    Public Function CreatHtmlProC(ByRef ID as Object) as Object
+        CreatHtmlProC = ""
+    End Function
+    Public Function CreatHtmlProL(ByRef ParentID as Object) as Object
+        CreatHtmlProL = ""
+    End Function
+    Public Function CreatHtmlShopC(ByRef ID as Object) as Object
+        CreatHtmlShopC = ""
+    End Function
+    Public Function CreatHtmlShopL(ByRef ParentID as Object) as Object
+        CreatHtmlShopL = ""
+    End Function
+    Public Function CreatHtmlJobC(ByRef ID as Object) as Object
+        CreatHtmlJobC = ""
+    End Function
+    Public Function CreatHtmlJobL() as Object
+        CreatHtmlJobL = ""
+    End Function
+    Public Function CreatHtmlPicL(ByRef ParentID as Object) as Object
+        CreatHtmlPicL = ""
+    End Function
+    Public Function LoadIndexTemplate() as Object
+        LoadIndexTemplate = ""
+    End Function
+    Public Function LoadSearchTemplate() as Object
+        LoadSearchTemplate = ""
+    End Function
+    Public Function LoadSitemapTemplate() as Object
+        LoadSitemapTemplate = ""
+    End Function
+    Public Function makefndiy(ByRef fstr as Object, ByRef catalogid as Object) as Object
+        makefndiy = ""
+    End Function
+    Public Function makefntype(ByRef datestr as Object, ByRef types as Object, ByRef catalogid as Object, ByRef ID as Object) as Object
+        makefntype = ""
+    End Function
+    Public Function Keyword(ByRef Sytavex_Net_Str as Object) as Object
+        Keyword = ""
+    End Function
+    Public Function AddToDic(ByRef reg as Object, ByRef Key as Object, ByRef Index as Object, ByRef Sytavex_Net_Str as Object, ByRef dic as Object) as Object
+        AddToDic = ""
+    End Function
+    Public Function GetExtName(ByRef SetName as Object) as Object
+        GetExtName = ""
+    End Function
+    Public Function ReplaceBadChar(ByRef strChar as Object) as Object
+        ReplaceBadChar = ""
+    End Function
+    Public Function show_nav(ByRef menuid as Object) as Object
+        show_nav = ""
+    End Function
+    Public Function show_subnav(ByRef topid as Object, ByRef curid as Object, ByRef rnum as Object) as Object
+        show_subnav = ""
+    End Function
+    Public Function show_sitemap() as Object
+        show_sitemap = ""
+    End Function
+    Public Function show_ad(ByRef aid as Object) as Object
+        show_ad = ""
+    End Function
+    Public Function show_vote(ByRef vid as Object, ByRef vstyle as Object) as Object
+        show_vote = ""
+    End Function
+    Public Function show_link(ByRef cid as Object, ByRef n as Object, ByRef showid as Object) as Object
+        show_link = ""
+    End Function
+    Public Function show_feedback(ByRef id as Object, ByRef linkurl as Object) as Object
+        show_feedback = ""
+    End Function
+    Public Function show_maillist() as Object
+        show_maillist = ""
+    End Function
+    Public Function show_applyjob() as Object
+        show_applyjob = ""
+    End Function
+    Public Function show_skinlist() as Object
+        show_skinlist = ""
+    End Function
+    Public Function show_loginbox(ByRef styleid as Object) as Object
+        show_loginbox = ""
+    End Function
+    Public Function show_search(ByRef styleid as Object, ByRef pid as Object) as Object
+        show_search = ""
+    End Function
+    Public Function show_listinfo(ByRef parentid as Object, ByRef strlen as Object, ByRef timeshow as Object, ByRef ispic as Object, ByRef listpage as Object) as Object
+        show_listinfo = ""
+    End Function
+    Public Function show_listpic(ByRef parentid as Object, ByRef listpage as Object) as Object
+        show_listpic = ""
+    End Function
+    Public Function show_listpro(ByRef parentid as Object, ByRef showwhat as Object, ByRef listpage as Object) as Object
+        show_listpro = ""
+    End Function
+    Public Function show_listshop(ByRef parentid as Object, ByRef showwhat as Object, ByRef listpage as Object) as Object
+        show_listshop = ""
+    End Function
+    Public Function show_listdown(ByRef parentid as Object, ByRef listpage as Object) as Object
+        show_listdown = ""
+    End Function
+    Public Function show_listjob(ByRef listpage as Object) as Object
+        show_listjob = ""
+    End Function
+    Public Function show_topinfo(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object, ByRef strlen as Object, ByRef timeshow as Object, ByRef ispic as Object, ByRef showid as Object) as Object
+        show_topinfo = ""
+    End Function
+    Public Function show_toppic(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object, ByRef showid as Object) as Object
+        show_toppic = ""
+    End Function
+    Public Function show_toppro(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object, ByRef showwhat as Object, ByRef showid as Object) as Object
+        show_toppro = ""
+    End Function
+    Public Function show_topshop(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object, ByRef showwhat as Object, ByRef showid as Object) as Object
+        show_topshop = ""
+    End Function
+    Public Function show_topdown(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object) as Object
+        show_topdown = ""
+    End Function
+    Public Function show_topjob(ByRef n as Object, ByRef timeshow as Object) as Object
+        show_topjob = ""
+    End Function
+    Public Function show_extclass(ByRef classid as Object) as Object
+        show_extclass = ""
+    End Function
+    Public Function show_productclass(ByRef topid as Object, ByRef styleid as Object, ByRef rnum as Object) as Object
+        show_productclass = ""
+    End Function
+    Public Function show_proimage(ByRef pid as Object, ByRef sid as Object) as Object
+        show_proimage = ""
+    End Function
+    Public Function show_proslider(ByRef topid as Object, ByRef parentid as Object, ByRef sid as Object, ByRef n as Object) as Object
+        show_proslider = ""
+    End Function
+    Public Function show_text(ByRef contentid as Object) as Object
+        show_text = ""
+    End Function
+    Public Function showstarsign(ByRef fillstr as Object, ByRef curfillstr as Object) as Object
+        showstarsign = ""
+    End Function
 End Class

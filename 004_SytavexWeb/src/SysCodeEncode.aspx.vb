@@ -123,4 +123,148 @@ Partial Public Class _Admin_SysCodeEncode
 
     End Function
 
+    Public Function LoadTemplate(ByRef ParentID, ByRef Types) As Object
+
+        LoadTemplate = ""
+
+    End Function
+
+    Public Function LoadTemplateID(ByRef ID, ByRef CatalogID) As Object
+
+        LoadTemplateID = ""
+
+    End Function
+
+    Public Function LoadFName(ByRef ParentID, ByRef Types) As Object
+
+        LoadFName = ""
+
+    End Function
+
+    Public Function LoadAdTemplate(ByRef SID) As Object
+
+        LoadAdTemplate = ""
+
+    End Function
+
+    Public Function LoadShowTemplate(ByRef SID) As Object
+
+        LoadShowTemplate = ""
+
+    End Function
+
+    Public Function ShowHtml(ByRef cpage) As Object
+
+        ShowHtml = ""
+
+    End Function
+
+    Public Function GetSkinCID(ByRef ID, ByRef SysSkinID) As Object
+
+        GetSkinCID = ""
+
+    End Function
+
+    Public Function GetSkinLID(ByRef ID, ByRef SysSkinID) As Object
+
+        GetSkinLID = ""
+
+    End Function
+
+    Public Function GetSkinSID(ByRef ID, ByRef SysSkinID) As Object
+
+        GetSkinSID = ""
+
+    End Function
+
+    Public Function GetCatalogName(ByRef ID) As Object
+
+        GetCatalogName = ""
+
+    End Function
+
+    Public Function GetCatalogName2(ByRef ID) As Object
+
+        GetCatalogName2 = ""
+
+    End Function
+
+    Public Function GetSFName(ByRef CatalogID) As Object
+
+        GetSFName = ""
+
+    End Function
+
+    Public Function GetLFName(ByRef CatalogID) As Object
+
+        GetLFName = ""
+
+    End Function
+
+    Public Function GetDFName(ByRef CatalogID) As Object
+
+        GetDFName = ""
+
+    End Function
+
+    Public Function GetFolderName(ByRef ID) As Object
+
+        GetFolderName = ""
+
+    End Function
+
+    Public Function GetLinkUrl(ByRef CID) As Object
+
+        GetLinkUrl = ""
+
+    End Function
+
+    Public Function makesfntype(ByRef CatalogID) As Object
+
+        makesfntype = ""
+
+    End Function
+
+    Public Function show_prenextinfo(ByRef parentid, ByRef ID) As Object
+
+        show_prenextinfo = ""
+
+    End Function
+
+    Public Function show_prenextpro(ByRef parentid, ByRef ID) As Object
+
+        show_prenextpro = ""
+
+    End Function
+
+    Public Function w(ByRef a, ByRef b) As Object
+
+        w = ""
+
+    End Function
+
+    Public Function CreatHtmlIndex() As Object
+
+        CreatHtmlIndex = ""
+
+    End Function
+
+    Public Function CreatHtmlIndex2(ByRef CID) As Object
+
+        CreatHtmlIndex2 = ""
+
+    End Function
+
+    Public Function CreatHtmlSearch() As Object
+
+        CreatHtmlSearch = ""
+
+    End Function
+
+    Public Function CreatHtmlSitemap() As Object
+
+        CreatHtmlSitemap = ""
+
+    End Function
+
 End Class
