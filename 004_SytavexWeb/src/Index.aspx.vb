@@ -216,6 +216,23 @@ Partial Public Class _Index
 
 	End Sub
 
+	'网站首页: 输出生成器写好的首页文件(设置中 HtmlPath 下的 IndexFileName.FNExtName); 尚未生成时提示
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		rs = CreateObject(_Inc_Const.CE_RS)
+		rs.Open("select HtmlPath,IndexFileName,FNExtName from Sytavex_Setting", Conn, 1, 1)
+		sql = Server.MapPath("~/" & rs("HtmlPath") & rs("IndexFileName") & "." & rs("FNExtName"))
+		rs.Close()
+		CloseConn()
+		Response.ContentType = "text/html"
+		Response.Charset = "utf-8"
+		If System.IO.File.Exists(sql) Then
+			Response.Write(System.IO.File.ReadAllText(sql, System.Text.Encoding.UTF8))
+		Else
+			Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & LangSkinResult & "</title></head><body><p>" & LangSkinMessage & "</p></body></html>")
+		End If
+	End Sub
 	'注意:请不要删除或者修改这下面的注释，否则将不能进行下载安装和正常更新。
 	'depend on begin
 	Public Property Conn() As Object

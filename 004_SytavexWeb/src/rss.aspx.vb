@@ -202,6 +202,43 @@ Partial Public Class _Rss
         Me.ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
         Me.ASPX_Inc_ConfigSetting = Nothing
     End Sub
+    ''' <summary>
+    ''' The RSS 2.0 feed of the newest RssRows articles (SID 2: products), each linked to its
+    ''' generated page.
+    ''' </summary>
+    Public Sub Sytavex_Net_Page_Init()
+        Dim gen As New _Admin_SysCode, xml As New System.Text.StringBuilder, types
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        SID = IIf(Val(Request("SID") & "") = 2, 2, 1)
+        DataTable = IIf(SID = 2, "Sytavex_Product", "Sytavex_Info")
+        types = IIf(SID = 2, ProFNType, FNType)
+        RssRows = 20
+        PageUrl = Request.Url.GetLeftPart(UriPartial.Authority)
+        RssTitle = SiteName & ""
+        gen.Sytavex_Net_Host_Class_Object = Me
+        gen.Sytavex_Net_InitIncludeFiles()
+        SQL = "select top " & RssRows & " ID,ParentID,Title,Content,AddTime from " & DataTable & " order by AddTime desc,ID desc"
+        RS = CreateObject(_Inc_Const.CE_RS)
+        RS.Open(SQL, Conn, 1, 1)
+        xml.Append("<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<rss version=""2.0""><channel>")
+        xml.Append("<title>" & HttpUtility.HtmlEncode(RssTitle) & "</title><link>" & HttpUtility.HtmlEncode(PageUrl & "/") & "</link><description>" & HttpUtility.HtmlEncode(IndexDescription & "") & "</description><language>" & HttpUtility.HtmlEncode(SytavexLanguage & "") & "</language>")
+        Do While Not RS.EOF
+            xml.Append("<item><title>" & HttpUtility.HtmlEncode(RS("Title") & "") & "</title><link>" & HttpUtility.HtmlEncode(PageUrl & "/" & HtmlPath & gen.makefntype((RS("AddTime")), types, (RS("ParentID")), (RS("ID"))) & "." & FNExtName) & "</link>")
+            xml.Append("<description>" & HttpUtility.HtmlEncode(RS("Content") & "") & "</description>")
+            If IsDate(RS("AddTime")) Then xml.Append("<pubDate>" & CDate(RS("AddTime")).ToUniversalTime().ToString("r") & "</pubDate>")
+            xml.Append("</item>")
+            RS.MoveNext()
+        Loop
+        RS.Close()
+        xml.Append("</channel></rss>")
+        gen.Sytavex_Net_UnloadIncludeFiles()
+        Call CloseConn()
+        Response.ContentType = "text/xml"
+        Response.Charset = "utf-8"
+        Response.Write(xml.ToString())
+    End Sub
     '-------------------Start------------------
     '子类自动生成事件,用于初始化包含文件
     '-------------------End--------------------

@@ -59,6 +59,60 @@ Partial Public Class _Search
         Call Sytavex_Net_Page_Init()
     End Sub
 
+    ''' <summary>
+    ''' Searches articles (SType 1) or products (SType 2) whose title or text holds Keyword, in
+    ''' catalog ParentID when given, newest first, PerPageInfo/PerPagePro to a page (P), each linked
+    ''' to its generated page; an empty Keyword is refused with LangSearchErr.
+    ''' </summary>
+    Public Sub Sytavex_Net_Page_Init()
+        Dim gen As New _Admin_SysCode, cmd, perpage, types, url
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        keyword = Trim(Request("Keyword") & "")
+        If keyword = "" Then
+            Call ReturnMsgBox(LangSearchErr, "")
+            Exit Sub
+        End If
+        SID = IIf(Val(Request("SType") & "") = 2, 2, 1)
+        CID = Val(Request("ParentID") & "")
+        DataTable = IIf(SID = 2, "Sytavex_Product", "Sytavex_Info")
+        perpage = Math.Max(1, Val(IIf(SID = 2, PerPagePro, PerPageInfo) & ""))
+        types = IIf(SID = 2, ProFNType, FNType)
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,ParentID,Title,AddTime from " & DataTable & " where (Title like ? or Content like ?)" & IIf(CID > 0, " and ParentID=?", "") & " order by AddTime desc,ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("t", 200, 1, 255, "%" & keyword & "%"))
+        cmd.Parameters.Append(cmd.CreateParameter("c", 200, 1, 255, "%" & keyword & "%"))
+        If CID > 0 Then cmd.Parameters.Append(cmd.CreateParameter("p", 3, 1, 0, CID))
+        Rs = cmd.Execute()
+        Total = Rs.RecordCount
+        Num = Math.Max(1, CInt(Math.Ceiling(Total / perpage)))
+        P = Math.Min(Math.Max(1, Val(Request("P") & "")), Num)
+        gen.Sytavex_Net_Host_Class_Object = Me
+        gen.Sytavex_Net_InitIncludeFiles()
+        showstr = "<h2>" & IIf(SID = 2, LangSearchPro, LangSearchInfo) & ": " & HttpUtility.HtmlEncode(keyword) & "</h2><p>" & LangSearchNumber & ": " & Total & "</p><ul class=""list"">"
+        If Total > 0 Then
+            Rs.PageSize = perpage
+            Rs.AbsolutePage = P
+        End If
+        For i = 1 To perpage
+            If Rs.EOF Then Exit For
+            url = "/" & HtmlPath & gen.makefntype((Rs("AddTime")), types, (Rs("ParentID")), (Rs("ID"))) & "." & FNExtName
+            showstr = showstr & "<li><a href=""" & url & """>" & HttpUtility.HtmlEncode(Rs("Title") & "") & "</a> " & FormatDate((Rs("AddTime")), 2) & "</li>"
+            Rs.MoveNext()
+        Next
+        If Total = 0 Then showstr = showstr & "<li>" & LangNothing & "</li>"
+        showstr = showstr & "</ul><div class=""pages"">"
+        url = "?Keyword=" & HttpUtility.UrlEncode(keyword) & "&amp;SType=" & SID & "&amp;ParentID=" & CID & "&amp;P="
+        If P > 1 Then showstr = showstr & "<a href=""" & url & "1"">" & LangPageFirst & "</a> <a href=""" & url & (P - 1) & """>" & LangPagePrev & "</a> "
+        If P < Num Then showstr = showstr & "<a href=""" & url & (P + 1) & """>" & LangPageNext & "</a> <a href=""" & url & Num & """>" & LangPageLast & "</a>"
+        showstr = showstr & " " & P & "/" & Num & "</div>"
+        Response.Write(gen.ASPX_Admin_SysCodeEncode.Frame(LangSearchInfo, showstr))
+        gen.Sytavex_Net_UnloadIncludeFiles()
+        Call CloseConn()
+    End Sub
+
 #Region "回调对象"
     ''' <summary>
     ''' These members store nothing on the page. Each reads or writes straight through to a module,
