@@ -481,10 +481,8 @@ End Sub
         CreatHtmlPicL = WriteList(ParentID, "Sytavex_Info", 4, Sytavex_Net_Host_Class_Object.PerPagePic, " and Pic<>''")
     End Function
 
-    ''' <summary>
-    ''' The template tags (README: template tags). A catalog or item argument of 0 means the one
-    ''' being written.
-    ''' </summary>
+    ' The template tags (README: template tags). A catalog or item argument of 0 means the one
+    ' being written.
     ''' <summary>
     ''' The top catalogs as links after the home link; menuid (0: the catalog being written, or the
     ''' top catalog above it) is marked current.
