@@ -281,7 +281,7 @@ End Sub
     End Function
     Private Function ShopItem(ByVal rs as Object, ByVal showwhat as Object) as String
         Dim host = Sytavex_Net_Host_Class_Object
-        ShopItem = ProItem(rs, showwhat) & "<br />" & host.LangPrice & ": " & H(rs("Price")) & " " & host.LangRMB & " <a href=""/MemberCENTER/Shopping.aspx?ID=" & rs("ID") & """>" & host.LangOrder & "</a>"
+        ShopItem = ProItem(rs, showwhat) & "<br />" & host.LangPrice & ": " & H(rs("Price")) & " " & host.LangRMB & " <a href=""/MemberCENTER/ShoppingSave.aspx?Action=Add&amp;ID=" & rs("ID") & """>" & host.LangOrder & "</a>"
     End Function
     Private Function DownItem(ByVal rs as Object) as String
         DownItem = "<a href=""" & ItemUrl(rs, Sytavex_Net_Host_Class_Object.FNType) & """>" & H(rs("Title")) & "</a> <span class=""num"">" & Sytavex_Net_Host_Class_Object.LangdownNum & ": " & Val(rs("Clicks") & "") & "</span>"
@@ -545,8 +545,8 @@ End Sub
         End Select
     End Function
     ''' <summary>
-    ''' Poll vid (0: the newest shown) as a form to /Submit_Vote.aspx: VoteID and the chosen
-    ''' VoteItem(s); vstyle 1 puts the options on one line.
+    ''' Poll vid (0: the newest shown) as a form to /SubmitVote.aspx?id=: the chosen option IDs as v,
+    ''' and the link to its results; vstyle 1 puts the options on one line.
     ''' </summary>
     Public Function show_vote(ByRef vid as Object, ByRef vstyle as Object) as Object
         Dim rs, items
@@ -554,13 +554,13 @@ End Sub
         rs = IIf(Val(vid & "") = 0, Rows("select * from Sytavex_Vote where IsShow=1 order by ID desc"), Rows("select * from Sytavex_Vote where ID=? and IsShow=1", Val(vid & "")))
         show_vote = ""
         If rs.EOF Then Exit Function
-        show_vote = "<form action=""/Submit_Vote.aspx"" method=""post""><input type=""hidden"" name=""VoteID"" value=""" & rs("ID") & """ /><div class=""vote"">" & H(rs("Title")) & "</div>"
+        show_vote = "<form action=""/SubmitVote.aspx?id=" & rs("ID") & """ method=""post""><div class=""vote"">" & H(rs("Title")) & "</div>"
         items = Rows("select ID,ItemName from Sytavex_VoteItem where VoteID=? order by OrderID,ID", (rs("ID")))
         Do While Not items.EOF
-            show_vote = show_vote & "<label><input type=""" & IIf(Val(rs("VoteType") & "") = 1, "checkbox", "radio") & """ name=""VoteItem"" value=""" & items("ID") & """ /> " & H(items("ItemName")) & "</label>" & sep
+            show_vote = show_vote & "<label><input type=""" & IIf(Val(rs("VoteType") & "") = 1, "checkbox", "radio") & """ name=""v"" value=""" & items("ID") & """ /> " & H(items("ItemName")) & "</label>" & sep
             items.MoveNext()
         Loop
-        show_vote = show_vote & "<input type=""submit"" value=""" & host.LangVoteSubmit & """ /> <a href=""/Vote.aspx?ID=" & rs("ID") & """>" & host.LangVoteView & "</a></form>"
+        show_vote = show_vote & "<input type=""submit"" value=""" & host.LangVoteSubmit & """ /> <a href=""/SubmitVote.aspx?id=" & rs("ID") & "&amp;Action=View"">" & host.LangVoteView & "</a></form>"
     End Function
     ''' <summary>
     ''' Up to n links (0: all) of link class cid (0: any); showid 1 shows the logos, 0 the text links.
@@ -571,15 +571,18 @@ End Sub
         show_link = TopList(rs, IIf(Val(n & "") = 0, rs.RecordCount, n), Function(r) "<a href=""" & H(r("LinkUrl")) & """ target=""_blank"">" & IIf(Val(showid_ & "") = 1, "<img src=""" & H(r("LogoUrl")) & """ alt=""" & H(r("Title")) & """ />", H(r("Title"))) & "</a>")
     End Function
     ''' <summary>
-    ''' Feedback form id (Sytavex_FeedClass) with its fields, posted to /SubmitFeedBack.aspx: ClassID,
-    ''' Title, Content, one Item&lt;field ID&gt; per field, and linkurl to return to.
+    ''' Feedback form id (Sytavex_FeedClass) with its fields (one Item&lt;field ID&gt; each), posted to
+    ''' /SubmitFeedBack.aspx?CID=; linkurl 1 shows only a link to that page's own form.
     ''' </summary>
     Public Function show_feedback(ByRef id as Object, ByRef linkurl as Object) as Object
         Dim host = Sytavex_Net_Host_Class_Object, rs = Rows("select * from Sytavex_FeedClass where ID=?", Val(id & "")), items, v, t
         show_feedback = ""
         If rs.EOF Then Exit Function
-        show_feedback = "<form action=""/SubmitFeedBack.aspx"" method=""post""><input type=""hidden"" name=""ClassID"" value=""" & rs("ID") & """ /><input type=""hidden"" name=""linkurl"" value=""" & H(linkurl) & """ /><h3>" & H(rs("ClassName")) & "</h3>" & _
-            "<p>" & host.LangTitle & showstarsign(1, "*") & " <input type=""text"" name=""Title"" /></p>"
+        If Val(linkurl & "") = 1 Then
+            show_feedback = "<a href=""/SubmitFeedBack.aspx?CID=" & rs("ID") & """>" & H(rs("ClassName")) & "</a>"
+            Exit Function
+        End If
+        show_feedback = "<form action=""/SubmitFeedBack.aspx?CID=" & rs("ID") & """ method=""post""><h3>" & H(rs("ClassName")) & "</h3>"
         items = Rows("select * from Sytavex_FeedItem where ClassID=? order by OrderID,ID", (rs("ID")))
         Do While Not items.EOF
             t = "<p>" & H(items("ItemName")) & showstarsign((items("IsMust")), "*") & " "
@@ -596,20 +599,20 @@ End Sub
             show_feedback = show_feedback & t & "</p>"
             items.MoveNext()
         Loop
-        show_feedback = show_feedback & "<p>" & host.LangContent & " <textarea name=""Content""></textarea></p><p><input type=""submit"" value=""" & host.LangSubmit & """ /> <input type=""reset"" value=""" & host.LangReset & """ /></p></form>"
+        show_feedback = show_feedback & "<p><input type=""submit"" value=""" & host.LangSubmit & """ /> <input type=""reset"" value=""" & host.LangReset & """ /></p></form>"
     End Function
     ''' <summary>
-    ''' The mailing-list form, posted to /Submit_MailList.aspx: Email, ClassID and Action (submit or
-    ''' cancel).
+    ''' The mailing-list form, posted to /SubmitMailList.aspx: Email and the chosen classes as CID;
+    ''' the cancel button sends Action=Del.
     ''' </summary>
     Public Function show_maillist() as Object
         Dim host = Sytavex_Net_Host_Class_Object, rs = Rows("select ID,ClassName from Sytavex_MailListClass order by OrderID,ID")
-        show_maillist = "<form action=""/Submit_MailList.aspx"" method=""post"">" & host.LangMailValue & " <input type=""text"" name=""Email"" /> <select name=""ClassID"">"
+        show_maillist = "<form action=""/SubmitMailList.aspx"" method=""post"">" & host.LangMailValue & " <input type=""text"" name=""Email"" />"
         Do While Not rs.EOF
-            show_maillist = show_maillist & "<option value=""" & rs("ID") & """>" & H(rs("ClassName")) & "</option>"
+            show_maillist = show_maillist & " <label><input type=""checkbox"" name=""CID"" value=""" & rs("ID") & """ /> " & H(rs("ClassName")) & "</label>"
             rs.MoveNext()
         Loop
-        show_maillist = show_maillist & "</select> <button type=""submit"" name=""Action"" value=""submit"">" & host.LangMailSubmit & "</button> <button type=""submit"" name=""Action"" value=""cancel"">" & host.LangMailCancel & "</button></form>"
+        show_maillist = show_maillist & " <button type=""submit"">" & host.LangMailSubmit & "</button> <button type=""submit"" name=""Action"" value=""Del"">" & host.LangMailCancel & "</button></form>"
     End Function
     ''' <summary>
     ''' The application form of the job being written, posted to /SubmitApplyJob.aspx: JobID and
