@@ -155,6 +155,18 @@ CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, 
 -- Catalogs: the columns the catalog pages name go into sytavex_catalog above.
 -- Generator and front pages.
 -- Articles, products and images, job openings and applications, downloads.
+-- Articles (Admin/InfoList.aspx, InfoAdd.aspx, InfoUpdate.aspx): ParentID is the catalog; Pic an image URL (picture lists); IsTop 1 lists it first; Hits counts views.
+CREATE TABLE Sytavex_Info (ID INTEGER PRIMARY KEY AUTOINCREMENT, ParentID INTEGER DEFAULT 0, Title TEXT, TitStyle TEXT, Author TEXT, Source TEXT, Keywords TEXT, Description TEXT, Pic TEXT, Content TEXT, IsTop INTEGER DEFAULT 0, Hits INTEGER DEFAULT 0, AddTime DATETIME);
+-- Products (Admin/ProShowList.aspx, ProShowAdd.aspx, ProShowEdit.aspx, ProShowUpdate.aspx): ParentID is the catalog; CodeID the product code; Price the price, MPrice the member price; FileUrl1 the small image, FileUrl2 the large one, FileUrl3 an attachment; ProPara the parameters, Intro the summary.
+CREATE TABLE Sytavex_Product (ID INTEGER PRIMARY KEY AUTOINCREMENT, ParentID INTEGER DEFAULT 0, Title TEXT, TitStyle TEXT, CodeID TEXT, Price REAL DEFAULT 0, MPrice REAL DEFAULT 0, FileUrl1 TEXT, FileUrl2 TEXT, FileUrl3 TEXT, Keywords TEXT, Description TEXT, ProPara TEXT, Intro TEXT, Content TEXT, IsTop INTEGER DEFAULT 0, Hits INTEGER DEFAULT 0, AddTime DATETIME);
+-- Product images (Admin/ProImage.aspx): ProID names a Sytavex_Product row; FileUrl the image URL.
+CREATE TABLE Sytavex_ProImage (ID INTEGER PRIMARY KEY AUTOINCREMENT, ProID INTEGER DEFAULT 0, Title TEXT, FileUrl TEXT, AddTime DATETIME);
+-- Job openings (Admin/JobList.aspx, JobAdd.aspx, JobEdit.aspx, JobUpdate.aspx); their list and pages go into the catalog CateJobID of the settings.
+CREATE TABLE Sytavex_Job (ID INTEGER PRIMARY KEY AUTOINCREMENT, JobName TEXT, JobNum TEXT, JobZone TEXT, JobSalary TEXT, JobStart DATETIME, JobEnd DATETIME, JobDetail TEXT, Hits INTEGER DEFAULT 0, AddTime DATETIME);
+-- Job applications (the show_applyjob form, /SubmitApplyJob.aspx; Admin/JobApplyList.aspx, JobApplyShow.aspx): JobID names a Sytavex_Job row; Gender 1 male, 0 female; Marry 0 single, 1 married; StateID 0 new, 1 read.
+CREATE TABLE Sytavex_JobApply (ID INTEGER PRIMARY KEY AUTOINCREMENT, JobID INTEGER DEFAULT 0, JobName TEXT, TrueName TEXT, Gender INTEGER DEFAULT 1, Birthday TEXT, IDNum TEXT, Marry INTEGER DEFAULT 0, Height TEXT, Location TEXT, WorkYear TEXT, EnLevel TEXT, EnClass TEXT, Language TEXT, PCLevel TEXT, EduLevel TEXT, EduIntro TEXT, WorkIntro TEXT, Special TEXT, JobFunction TEXT, Salary TEXT, AvaliDay TEXT, SelfIntro TEXT, Mobile TEXT, Tel TEXT, Email TEXT, QQ TEXT, MSN TEXT, Address TEXT, PostCode TEXT, StateID INTEGER DEFAULT 0, AddTime DATETIME, AddIP TEXT);
+-- Downloads (saved through Admin/InfoUpdate.aspx in a download catalog; /DownLoad.aspx, /DownLoadNum.aspx): FilePath the file URL; LevelID the Sytavex_MemberLevel a visitor needs (0 everybody); Clicks counts downloads.
+CREATE TABLE Sytavex_Down (ID INTEGER PRIMARY KEY AUTOINCREMENT, ParentID INTEGER DEFAULT 0, Title TEXT, TitStyle TEXT, FilePath TEXT, FileSize TEXT, LevelID INTEGER DEFAULT 0, Keywords TEXT, Description TEXT, Content TEXT, IsTop INTEGER DEFAULT 0, Clicks INTEGER DEFAULT 0, Hits INTEGER DEFAULT 0, AddTime DATETIME);
 -- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
 -- Members, member levels, messages to members and orders.
 -- Member centre (shopping cart).
