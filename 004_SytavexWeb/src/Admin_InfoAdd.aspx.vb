@@ -1,4 +1,4 @@
-Partial Class _Admin_InfoAdd
+Partial Public Class _Admin_InfoAdd
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -72,6 +72,40 @@ Partial Class _Admin_InfoAdd
         ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles
         ASPX_Inc_ConfigSetting = Nothing
     End Sub
+    '添加文章表单(cid 预选栏目), 带 ID 时为该文章的修改表单; 提交到 InfoUpdate.aspx?Action=Add 或 Action=Edit&ID=
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Info where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs = cmd.Execute()
+        If i > 0 And rs.EOF Then ReturnMsgBox("No such article.", "InfoList.aspx")
+        Dim edit As Boolean = Not rs.EOF
+        Dim v = Function(name) If(edit, Server.HtmlEncode(rs(name) & ""), "")
+        cid = If(edit, rs("ParentID"), Val(Request.QueryString("cid")))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & If(edit, "Edit article", "Add article") & "</title></head><body>")
+        Response.Write("<form method=""post"" action=""InfoUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
+        Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></td></tr>")
+        Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
+        Response.Write(row("Title", "Title") & row("TitStyle", "Title style") & row("Author", "Author") & row("Source", "Source"))
+        Response.Write(row("Keywords", "Keywords") & row("Description", "Meta description") & row("Pic", "Picture") & row("ShowClass", "Display class"))
+        Response.Write("<tr><td>On top</td><td><input type=""checkbox"" name=""IsTop"" value=""1""" & If(v("IsTop") = "1", " checked=""checked""", "") & " /></td></tr>")
+        Response.Write("<tr><td>Content</td><td><textarea name=""Content"" rows=""15"" cols=""80"">" & v("Content") & "</textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""" & If(edit, "Save article", "Add article") & """ /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
     ''' <summary>
     ''' Web Forms creates a new page object for each request, so the include modules are rebuilt on
     ''' every request, postbacks included. Their instance fields start over each time.

@@ -1,4 +1,4 @@
-Partial Class _Admin_JobApplyShow
+Partial Public Class _Admin_JobApplyShow
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' This is set to Me in Page_Load and handed to every helper. It is Nothing until then.
@@ -64,6 +64,37 @@ Partial Class _Admin_JobApplyShow
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
     End Sub
+    '查看一份应聘(ID), 打开后标为已读(StateID=1)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_JobApply where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID"))))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such application.", "JobApplyList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Job application</title></head><body><table border=""1"">")
+        Dim fields = New String() {"JobName", "Job", "TrueName", "Name", "Gender", "Gender", "Birthday", "Birthday", "IDNum", "ID number", "Marry", "Married", "Height", "Height", "Location", "Location", _
+            "WorkYear", "Years of work", "EnLevel", "English level", "EnClass", "English certificate", "Language", "Other languages", "PCLevel", "Computer skills", "EduLevel", "Education", _
+            "EduIntro", "Education history", "WorkIntro", "Work history", "Special", "Special skills", "JobFunction", "Job wanted", "Salary", "Salary wanted", "AvaliDay", "Available from", _
+            "SelfIntro", "About me", "Mobile", "Mobile", "Tel", "Phone", "Email", "E-mail", "QQ", "QQ", "MSN", "MSN", "Address", "Address", "PostCode", "Post code", "AddTime", "Sent", "AddIP", "Sent from"}
+        For n = 0 To UBound(fields) Step 2
+            Dim value = rs(fields(n)) & ""
+            If fields(n) = "Gender" Then value = If(value = "0", "Female", "Male")
+            If fields(n) = "Marry" Then value = If(value = "1", "Yes", "No")
+            Response.Write("<tr><th>" & fields(n + 1) & "</th><td>" & Replace(Server.HtmlEncode(value), vbLf, "<br />") & "</td></tr>")
+        Next
+        Response.Write("</table><p><a href=""JobApplyList.aspx?JobID=" & rs("JobID") & """>Back to the applications</a></p></body></html>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update Sytavex_JobApply set StateID=1 where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, rs("ID")))
+        rs.Close()
+        cmd.Execute()
+    End Sub
+
     ''' <summary>
     ''' Order matters here. The host reference must be set before the helpers are built, because
     ''' init copies it into each one. The helpers then exist before Sytavex_Net_Page_Init runs, so

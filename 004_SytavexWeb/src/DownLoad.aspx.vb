@@ -2,7 +2,7 @@ Imports System
 Imports System.Web
 Imports System.configuration
 
-Partial Class _DownLoad
+Partial Public Class _DownLoad
   Inherits System.Web.UI.Page
   ''' <summary>
   ''' Nothing until Page_Load sets it to Me. Each helper is handed this same reference when
@@ -182,6 +182,33 @@ Partial Class _DownLoad
     If 1 = 1 Then ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
     If 1 = 1 Then ASPX_Function = Nothing
   End Sub
+  '下载: ID 为下载项; 所需会员等级 LevelID 为 0 时人人可下载, 否则读会员登录 Cookie, 会员等级的 Orders 低于所需等级时拒绝; 通过后转到文件地址 FilePath
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Function.Sytavex_Net_Page_Init()
+    ID = Val(Request.QueryString("ID"))
+    Dim cmd = CreateObject("ADODB.Command")
+    cmd.ActiveConnection = Conn
+    cmd.CommandText = "select D.FilePath,D.LevelID,L.LevelName,L.Orders from Sytavex_Down D left join Sytavex_MemberLevel L on D.LevelID=L.ID where D.ID=?"
+    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+    rs = cmd.Execute()
+    If rs.EOF Then ReturnMsgBox("No such download.", "")
+    FilePath = rs("FilePath") & "" : LevelID = Val(rs("LevelID") & "") : LevelName = rs("LevelName") & ""
+    Dim need = Val(rs("Orders") & "")
+    rs.Close()
+    If LevelID > 0 Then
+      cmd = CreateObject("ADODB.Command")
+      cmd.ActiveConnection = Conn
+      cmd.CommandText = "select L.Orders from Sytavex_Member M inner join Sytavex_MemberLevel L on M.LevelID=L.ID where M.UserName=? and M.PassWord=? and M.IsLock=0"
+      cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserName")))
+      cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "PassWord")))
+      rs = cmd.Execute()
+      If rs.EOF OrElse Val(rs("Orders") & "") < need Then ReturnMsgBox("This download is for members of the level " & LevelName & " and above. Please sign in.", "")
+      rs.Close()
+    End If
+    Response.Redirect(FilePath)
+  End Sub
+
   ''' <summary>
   ''' Order matters: the host object must be Me before the helpers are built, because
   ''' InitIncludeFiles copies it into each one. Page setup runs last so that it can use the

@@ -3,7 +3,7 @@ Imports System.Object
 Imports System.Math
 Imports System.Web.HttpUtility
 
-Partial Class _DownLoadNum
+Partial Public Class _DownLoadNum
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' This is set to the page itself in Page_Load and handed to each helper before that helper
@@ -189,6 +189,26 @@ Partial Class _DownLoadNum
         ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Function = Nothing
     End Sub
+    '下载次数: ID 为下载项, 次数 Clicks 加一后以 document.write 显示
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ID = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update Sytavex_Down set Clicks=Clicks+1 where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+        cmd.Execute()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select Clicks from Sytavex_Down where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+        rs = cmd.Execute()
+        clicks = If(rs.EOF, 0, Val(rs("Clicks") & ""))
+        rs.Close()
+        Response.Write("document.write('" & clicks & "');")
+    End Sub
+
     ''' <summary>
     ''' Me must be stored before Sytavex_Net_InitIncludeFiles runs, because that sub copies this
     ''' field's current value into each helper. If the two lines were swapped, the helpers would

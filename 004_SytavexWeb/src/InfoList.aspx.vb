@@ -1,4 +1,4 @@
-Partial Class _Admin_InfoList
+Partial Public Class _Admin_InfoList
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' Set to this page in Page_Load and copied into each helper during
@@ -92,6 +92,48 @@ Partial Class _Admin_InfoList
         '卸载文件 Admin/Page.aspx.vb
         ASPX_Admin_Page.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Page = Nothing
+    End Sub
+
+    '文章列表: cid 按栏目筛选, KeyWord 按标题查找, 每页 Max 条; 修改在 InfoAdd.aspx?ID=, 删除 InfoUpdate.aspx?Action=Del&ID=, 预览 RedirectPage.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        cid = Val(Request.QueryString("cid"))
+        KeyWord = Trim(Request.QueryString("KeyWord") & "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Articles</title></head><body>")
+        Response.Write("<form method=""get"" action=""InfoList.aspx"">Catalog <select name=""cid""><option value=""0"">All</option>")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select> Title <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></form>")
+        Response.Write("<p><a href=""InfoAdd.aspx?cid=" & cid & """>Add article</a></p>")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select I.ID,I.ParentID,I.Title,I.Hits,I.AddTime,C.title as CatalogName from Sytavex_Info I left join sytavex_catalog C on I.ParentID=C.ID where (?=0 or I.ParentID=?) and I.Title like ? order by I.IsTop desc,I.ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, cid))
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, cid))
+        cmd.Parameters.Append(cmd.CreateParameter("key", 202, 1, 255, "%" & KeyWord & "%"))
+        rs = cmd.Execute()
+        rs.PageSize = Max
+        P = Val(Request.QueryString("page")) : Total = rs.RecordCount : Num = 0
+        Response.Write("<p>" & ShowPage(Total, rs.PageSize, P, Num) & "</p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Catalog</th><th>Title</th><th>Hits</th><th>Added</th><th></th></tr>")
+        If P > Num Then P = Num
+        If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+        iii = 0
+        Do While Not rs.EOF And iii < rs.PageSize
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("CatalogName") & "") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & rs("Hits") & "</td><td>" & rs("AddTime"))
+            Response.Write("</td><td><a href=""InfoAdd.aspx?ID=" & i & """>Edit</a> <a href=""InfoUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a> <a href=""RedirectPage.aspx?SID=" & rs("ParentID") & "&amp;PostID=" & i & """ target=""_blank"">Preview</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
     End Sub
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

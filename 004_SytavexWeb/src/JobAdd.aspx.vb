@@ -67,6 +67,20 @@ Partial Public Class _Admin_JobAdd
     End Sub
 
 #End Region
+    '添加招聘职位表单, 提交到 JobUpdate.aspx?Action=Add
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add job opening</title></head><body>")
+        Response.Write("<form method=""post"" action=""JobUpdate.aspx?Action=Add""><table>")
+        Dim row = Function(name, label, value) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & value & """ /></td></tr>"
+        Response.Write(row("Title", "Job title", "") & row("JobNum", "Openings", "") & row("JobZone", "Location", "") & row("JobSalary", "Salary", ""))
+        Response.Write(row("JobStart", "Starts", FormatDate(Now(), 2)) & row("JobEnd", "Ends", FormatDate(DateAdd("m", 1, Now()), 2)))
+        Response.Write("<tr><td>Description</td><td><textarea name=""Content"" rows=""15"" cols=""80""></textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""Add job opening"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The page must be stored as the host before the helpers are created, because each helper
         ' copies this field when it is built; running the helper setup first would hand every

@@ -58,6 +58,44 @@ Partial Public Class _Admin_JobApplyList
 		ASPX_Admin_Page.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Admin_Page = nothing
 	End Sub
+	'应聘列表: JobID 按职位, StateID 按状态(0 未读, 1 已读), KeyWord 按姓名筛选, 每页 Max 条; 查看 JobApplyShow.aspx?ID=
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		i = Val(Request.QueryString("JobID"))
+		StateID = Trim(Request.QueryString("StateID") & "")
+		KeyWord = Trim(Request.QueryString("KeyWord") & "")
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Job applications</title></head><body>")
+		Response.Write("<form method=""get"" action=""JobApplyList.aspx""><input type=""hidden"" name=""JobID"" value=""" & i & """ />State <select name=""StateID""><option value="""">All</option>")
+		Response.Write("<option value=""0""" & If(StateID = "0", " selected=""selected""", "") & ">New</option><option value=""1""" & If(StateID = "1", " selected=""selected""", "") & ">Read</option></select>")
+		Response.Write(" Name <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></form>")
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID,JobName,TrueName,Tel,Email,StateID,AddTime from Sytavex_JobApply where (?=0 or JobID=?) and (?='' or StateID=?) and TrueName like ? order by ID desc"
+		cmd.Parameters.Append(cmd.CreateParameter("job", 3, 1, 4, i))
+		cmd.Parameters.Append(cmd.CreateParameter("job", 3, 1, 4, i))
+		cmd.Parameters.Append(cmd.CreateParameter("state", 202, 1, 10, StateID))
+		cmd.Parameters.Append(cmd.CreateParameter("state", 3, 1, 4, Val(StateID)))
+		cmd.Parameters.Append(cmd.CreateParameter("key", 202, 1, 255, "%" & KeyWord & "%"))
+		rs = cmd.Execute()
+		rs.PageSize = Max
+		P = Val(Request.QueryString("page")) : Total = rs.RecordCount : Num = 0
+		Response.Write("<p>" & ShowPage(Total, rs.PageSize, P, Num) & "</p><table border=""1"">")
+		Response.Write("<tr><th>ID</th><th>Job</th><th>Name</th><th>Phone</th><th>E-mail</th><th>State</th><th>Sent</th><th></th></tr>")
+		If P > Num Then P = Num
+		If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+		iii = 0
+		Do While Not rs.EOF And iii < rs.PageSize
+			Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("JobName") & "") & "</td><td>" & Server.HtmlEncode(rs("TrueName") & "") & "</td><td>" & Server.HtmlEncode(rs("Tel") & "") & "</td><td>" & Server.HtmlEncode(rs("Email") & ""))
+			Response.Write("</td><td>" & If(rs("StateID") & "" = "1", "Read", "New") & "</td><td>" & rs("AddTime") & "</td><td><a href=""JobApplyShow.aspx?ID=" & rs("ID") & """>Open</a></td></tr>")
+			iii = iii + 1
+			rs.MoveNext()
+		Loop
+		rs.Close()
+		Response.Write("</table></body></html>")
+	End Sub
+
 	''' <summary>
 	''' The order matters. The host must be set before the helpers are created, and the page setup
 	''' must run only after all four helpers exist.

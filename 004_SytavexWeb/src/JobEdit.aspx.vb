@@ -38,6 +38,32 @@ Public Partial Class _Admin_JobEdit
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
     End Sub
+    '修改招聘职位表单, 提交到 JobUpdate.aspx?Action=Edit&ID=
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Job where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID"))))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such job opening.", "JobList.aspx")
+        Dim v = Function(name)
+                    Dim value = rs(name)
+                    If (name = "JobStart" Or name = "JobEnd") And IsDate(value) Then value = FormatDate(value, 2)
+                    Return Server.HtmlEncode(value & "")
+                End Function
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit job opening</title></head><body>")
+        Response.Write("<form method=""post"" action=""JobUpdate.aspx?Action=Edit&amp;ID=" & rs("ID") & """><table>")
+        Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
+        Response.Write(row("Title", "Job title") & row("JobNum", "Openings") & row("JobZone", "Location") & row("JobSalary", "Salary") & row("JobStart", "Starts") & row("JobEnd", "Ends"))
+        Response.Write("<tr><td>Description</td><td><textarea name=""Content"" rows=""15"" cols=""80"">" & v("Content") & "</textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""Save job opening"" /></p></form>")
+        Response.Write("<p><a href=""JobApplyList.aspx?JobID=" & rs("ID") & """>Applications for this opening</a></p></body></html>")
+        rs.Close()
+    End Sub
+
     ''' <summary>
     ''' Web Forms builds a new page instance for each request, so the modules and all public fields
     ''' here live for one request only.

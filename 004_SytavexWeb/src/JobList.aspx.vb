@@ -1,4 +1,4 @@
-Partial Class _Admin_JobList
+Partial Public Class _Admin_JobList
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -29,6 +29,33 @@ Partial Class _Admin_JobList
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles() : ASPX_Admin_Function = Nothing
         ASPX_Admin_Page.Sytavex_Net_UnloadIncludeFiles() : ASPX_Admin_Page = Nothing
     End Sub
+    '招聘职位列表, 每页 Max 条; 修改 JobEdit.aspx?ID=, 应聘 JobApplyList.aspx?JobID=, 删除 JobUpdate.aspx?Action=Del&ID=
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Job openings</title></head><body>")
+        Response.Write("<p><a href=""JobAdd.aspx"">Add job opening</a> | <a href=""JobApplyList.aspx"">All applications</a></p>")
+        sql = "select J.ID,J.Title,J.JobNum,J.JobZone,J.JobEnd,(select count(*) from Sytavex_JobApply A where A.JobID=J.ID) as Applies from Sytavex_Job J order by J.ID desc"
+        rs = Conn.Execute(sql)
+        rs.PageSize = Max
+        P = Val(Request.QueryString("page")) : Total = rs.RecordCount : Num = 0
+        Response.Write("<p>" & ShowPage(Total, rs.PageSize, P, Num) & "</p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Job title</th><th>Openings</th><th>Location</th><th>Ends</th><th>Applications</th><th></th></tr>")
+        If P > Num Then P = Num
+        If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+        iii = 0
+        Do While Not rs.EOF And iii < rs.PageSize
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & Server.HtmlEncode(rs("JobNum") & "") & "</td><td>" & Server.HtmlEncode(rs("JobZone") & "") & "</td><td>" & rs("JobEnd"))
+            Response.Write("</td><td><a href=""JobApplyList.aspx?JobID=" & i & """>" & rs("Applies") & "</a></td><td><a href=""JobEdit.aspx?ID=" & i & """>Edit</a> <a href=""JobUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
+
     ''' <summary>
     ''' The order of these steps matters. The host must be assigned before the modules are created,
     ''' because the modules copy this field when they are built.

@@ -535,6 +535,58 @@ ASPX_Admin_Function = Nothing
 		strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 	End Function
          
+    '产品图片: ID 为产品; 列出其图片并可添加(Action=Add, 图片地址不能为空)和删除(Action=Del&ImgID=)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        cid = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select Title from Sytavex_Product where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, cid))
+        rsc = cmd.Execute()
+        If rsc.EOF Then ReturnMsgBox("No such product.", "ProShowList.aspx")
+        proname = rsc("Title") & ""
+        rsc.Close()
+        If Request.QueryString("Action") = "Add" Then
+            If Trim(Request.Form("FileUrl") & "") = "" Then ReturnMsgBox("The image address must not be empty.", "")
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "insert into Sytavex_ProImage (ProID,Title,FileUrl,AddTime) values (?,?,?,Now())"
+            cmd.Parameters.Append(cmd.CreateParameter("pid", 3, 1, 4, cid))
+            cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Trim(Request.Form("Title") & "")))
+            cmd.Parameters.Append(cmd.CreateParameter("url", 202, 1, 255, Trim(Request.Form("FileUrl") & "")))
+            cmd.Execute()
+            ReturnMsgBox("Image added.", "ProImage.aspx?ID=" & cid)
+        ElseIf Request.QueryString("Action") = "Del" Then
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "delete from Sytavex_ProImage where ID=? and ProID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ImgID"))))
+            cmd.Parameters.Append(cmd.CreateParameter("pid", 3, 1, 4, cid))
+            cmd.Execute()
+            ReturnMsgBox("Image deleted.", "ProImage.aspx?ID=" & cid)
+        End If
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Product images</title></head><body>")
+        Response.Write("<p>Images of <a href=""ProShowEdit.aspx?ID=" & cid & """>" & Server.HtmlEncode(proname) & "</a></p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Title</th><th>Image</th><th></th></tr>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,Title,FileUrl from Sytavex_ProImage where ProID=? order by ID"
+        cmd.Parameters.Append(cmd.CreateParameter("pid", 3, 1, 4, cid))
+        rs = cmd.Execute()
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td><img src=""" & Server.HtmlEncode(rs("FileUrl") & "") & """ height=""60"" alt="""" /> " & Server.HtmlEncode(rs("FileUrl") & ""))
+            Response.Write("</td><td><a href=""ProImage.aspx?Action=Del&amp;ID=" & cid & "&amp;ImgID=" & i & """>Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><form method=""post"" action=""ProImage.aspx?Action=Add&amp;ID=" & cid & """>")
+        Response.Write("<p>Title <input type=""text"" name=""Title"" /> Image address <input type=""text"" name=""FileUrl"" /> <input type=""submit"" value=""Add image"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The host must be set before Sytavex_Net_InitIncludeFiles, which copies this field into
         ' every module. Setting it later would leave each module holding Nothing.

@@ -95,6 +95,41 @@ ASPX_Admin_Function = Nothing
 Call ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
 ASPX_Inc_ConfigSetting = Nothing
 End Sub
+    '修改产品表单, 提交到 ProShowUpdate.aspx?Action=Edit&ID=
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Product where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such product.", "ProShowList.aspx")
+        Dim v = Function(name) Server.HtmlEncode(rs(name) & "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit product</title></head><body>")
+        Response.Write("<p><a href=""ProImage.aspx?ID=" & i & """>Images of this product</a></p>")
+        Response.Write("<form method=""post"" action=""ProShowUpdate.aspx?Action=Edit&amp;ID=" & i & """><table>")
+        Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = rs("ParentID"), " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></td></tr>")
+        Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
+        Response.Write(row("Title", "Name") & row("TitStyle", "Name style") & row("CodeID", "Code") & row("Price", "Price") & row("MPrice", "Member price"))
+        Response.Write(row("FileUrl1", "Small image") & row("FileUrl2", "Large image") & row("FileUrl3", "Attachment") & row("Keywords", "Keywords") & row("Description", "Meta description") & row("ShowClass", "Display class"))
+        Response.Write("<tr><td>On top</td><td><input type=""checkbox"" name=""IsTop"" value=""1""" & If(v("IsTop") = "1", " checked=""checked""", "") & " /></td></tr>")
+        Response.Write("<tr><td>Parameters</td><td><textarea name=""ProPara"" rows=""5"" cols=""80"">" & v("ProPara") & "</textarea></td></tr>")
+        Response.Write("<tr><td>Summary</td><td><textarea name=""Intro"" rows=""5"" cols=""80"">" & v("Intro") & "</textarea></td></tr>")
+        Response.Write("<tr><td>Description</td><td><textarea name=""Content"" rows=""15"" cols=""80"">" & v("Content") & "</textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""Save product"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
 ''' <summary>
 ''' Order matters here. The host must be Me before the components are built, because each one is
 ''' handed Sytavex_Net_Host_Class_Object during init. The page's own start-up runs last, once every

@@ -61,6 +61,32 @@ Partial Public Class _Admin_ProShowAdd
         ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Inc_ConfigSetting = Nothing
     End Sub
+    '添加产品表单(cid 预选栏目), 提交到 ProShowUpdate.aspx?Action=Add
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        cid = Val(Request.QueryString("cid"))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add product</title></head><body>")
+        Response.Write("<form method=""post"" action=""ProShowUpdate.aspx?Action=Add""><table>")
+        Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></td></tr>")
+        Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value="""" /></td></tr>"
+        Response.Write(row("Title", "Name") & row("TitStyle", "Name style") & row("CodeID", "Code") & row("Price", "Price") & row("MPrice", "Member price"))
+        Response.Write(row("FileUrl1", "Small image") & row("FileUrl2", "Large image") & row("FileUrl3", "Attachment") & row("Keywords", "Keywords") & row("Description", "Meta description") & row("ShowClass", "Display class"))
+        Response.Write("<tr><td>On top</td><td><input type=""checkbox"" name=""IsTop"" value=""1"" /></td></tr>")
+        Response.Write("<tr><td>Parameters</td><td><textarea name=""ProPara"" rows=""5"" cols=""80""></textarea></td></tr>")
+        Response.Write("<tr><td>Summary</td><td><textarea name=""Intro"" rows=""5"" cols=""80""></textarea></td></tr>")
+        Response.Write("<tr><td>Description</td><td><textarea name=""Content"" rows=""15"" cols=""80""></textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""Add product"" /></p></form></body></html>")
+    End Sub
+
     ''' <summary>
     ''' Nothing here checks IsPostBack, so this runs on every request, postbacks included. Web Forms
     ''' creates a new page instance per request, so the modules are rebuilt each time.

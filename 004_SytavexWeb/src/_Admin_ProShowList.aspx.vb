@@ -575,6 +575,48 @@ Partial Public Class _Admin_ProShowList
     ''' </summary>
     Public Sytavex_Net_Host_Class_Object As Object
 
+    '产品列表: cid 按栏目筛选, KeyWord 按名称查找, 每页 Max 条; 修改 ProShowEdit.aspx?ID=, 图片 ProImage.aspx?ID=, 删除 ProShowUpdate.aspx?Action=Del&ID=, 预览 RedirectPage.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        cid = Val(Request.QueryString("cid"))
+        KeyWord = Trim(Request.QueryString("KeyWord") & "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Products</title></head><body>")
+        Response.Write("<form method=""get"" action=""ProShowList.aspx"">Catalog <select name=""cid""><option value=""0"">All</option>")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select> Name <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></form>")
+        Response.Write("<p><a href=""ProShowAdd.aspx?cid=" & cid & """>Add product</a></p>")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select P.ID,P.ParentID,P.Title,P.CodeID,P.Price,P.Hits,C.title as CatalogName from Sytavex_Product P left join sytavex_catalog C on P.ParentID=C.ID where (?=0 or P.ParentID=?) and P.Title like ? order by P.IsTop desc,P.ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, cid))
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, cid))
+        cmd.Parameters.Append(cmd.CreateParameter("key", 202, 1, 255, "%" & KeyWord & "%"))
+        rs = cmd.Execute()
+        rs.PageSize = Max
+        P = Val(Request.QueryString("page")) : Total = rs.RecordCount : Num = 0
+        Response.Write("<p>" & ShowPage(Total, rs.PageSize, P, Num) & "</p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Catalog</th><th>Name</th><th>Code</th><th>Price</th><th>Hits</th><th></th></tr>")
+        If P > Num Then P = Num
+        If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+        iii = 0
+        Do While Not rs.EOF And iii < rs.PageSize
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("CatalogName") & "") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & Server.HtmlEncode(rs("CodeID") & "") & "</td><td>" & rs("Price") & "</td><td>" & rs("Hits"))
+            Response.Write("</td><td><a href=""ProShowEdit.aspx?ID=" & i & """>Edit</a> <a href=""ProImage.aspx?ID=" & i & """>Images</a> <a href=""ProShowUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a> <a href=""RedirectPage.aspx?SID=" & rs("ParentID") & "&amp;PostID=" & i & """ target=""_blank"">Preview</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
+
     ''' <summary>
     ''' Runs on every page load, postbacks included. The host reference must be set before
     ''' Sytavex_Net_InitIncludeFiles, because that routine copies it into each helper; if the order

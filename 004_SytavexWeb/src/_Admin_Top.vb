@@ -552,6 +552,13 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/AdminEditPW.aspx"" target=""main"">Change password</a> | ")
         ' Catalogs
         ' Articles, products, jobs
+        Response.Write("<a href=""/Admin/InfoList.aspx"" target=""main"">Articles</a> | ")
+        Response.Write("<a href=""/Admin/InfoAdd.aspx"" target=""main"">Add article</a> | ")
+        Response.Write("<a href=""/Admin/ProShowList.aspx"" target=""main"">Products</a> | ")
+        Response.Write("<a href=""/Admin/ProShowAdd.aspx"" target=""main"">Add product</a> | ")
+        Response.Write("<a href=""/Admin/JobList.aspx"" target=""main"">Job openings</a> | ")
+        Response.Write("<a href=""/Admin/JobAdd.aspx"" target=""main"">Add job opening</a> | ")
+        Response.Write("<a href=""/Admin/JobApplyList.aspx"" target=""main"">Job applications</a> | ")
         ' Links, ads, polls, feedback, mailing list
         ' Members and orders
         ' Skins, settings and database
