@@ -6,7 +6,7 @@ INSERT INTO Sytavex_Setting (SiteName, SiteIsClose, CloseIntro, CompanyName, Cre
 -- Skins (_Inc_ConfigSetting, _Inc_ConfigSkin): SysSkinID of the settings row picks one.
 CREATE TABLE Sytavex_Skin (ID INTEGER PRIMARY KEY AUTOINCREMENT, SkinName TEXT, cssjs TEXT, header TEXT, bottom TEXT, indextemplate TEXT, searchtemplate TEXT, sitemaptemplate TEXT);
 INSERT INTO Sytavex_Skin (SkinName, cssjs, header, bottom, indextemplate, searchtemplate, sitemaptemplate) VALUES ('Default', '<style type="text/css">body{font-family:Arial,sans-serif}</style>', '<div id="header"><a href="/">Home</a></div>', '<div id="bottom">Sytavex</div>', '<div id="main"></div>', '<div id="search"></div>', '<div id="sitemap"></div>');
--- Member settings (_Inc_ConfigMember).
+-- Member settings (_Inc_ConfigMember): IsReg 1 registration open; IsLogin 1 a new member may sign in at once, 0 it waits for the admin's approval (Sytavex_Member.IsCheck 0); RegMail 1 mails WelcomeInfo on registration; IsLock 1 locks member sign-in for everybody.
 CREATE TABLE Sytavex_MemberConfig (ID INTEGER PRIMARY KEY AUTOINCREMENT, TermTitle TEXT, WelcomeInfo TEXT, TermContent TEXT, IsReg INTEGER DEFAULT 1, RegMail INTEGER DEFAULT 0, IsLock INTEGER DEFAULT 0, IsLogin INTEGER DEFAULT 1);
 INSERT INTO Sytavex_MemberConfig (TermTitle, WelcomeInfo, TermContent, IsReg, RegMail, IsLock, IsLogin) VALUES ('Member terms', 'Welcome to our site.', 'Please respect the rules of this site.', 1, 0, 0, 1);
 -- Filter lists (_Inc_ConfigFilter), entries separated by "|".
@@ -157,6 +157,17 @@ CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, 
 -- Articles, products and images, job openings and applications, downloads.
 -- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
 -- Members, member levels, messages to members and orders.
+-- Member levels: a member's LevelID names one; Orders sorts them.
+CREATE TABLE Sytavex_MemberLevel (ID INTEGER PRIMARY KEY AUTOINCREMENT, LevelName TEXT, Orders INTEGER DEFAULT 0);
+INSERT INTO Sytavex_MemberLevel (LevelName, Orders) VALUES ('Member', 1);
+-- Members: PassWord is the lower-case 32-hex MD5 of the password; Gender 1 male, 0 female; sign-in needs IsCheck 1 (approved) and IsLock 0 (not locked).
+CREATE TABLE Sytavex_Member (ID INTEGER PRIMARY KEY AUTOINCREMENT, UserName TEXT, PassWord TEXT, LevelID INTEGER DEFAULT 1, TrueName TEXT, Gender INTEGER DEFAULT 1, Email TEXT, Tel TEXT, Mobile TEXT, QQ TEXT, MSN TEXT, Company TEXT, Address TEXT, PostCode TEXT, Http TEXT, IsCheck INTEGER DEFAULT 1, IsLock INTEGER DEFAULT 0, LoginTimes INTEGER DEFAULT 0, LastLoginTime DATETIME, LastLoginIP TEXT, AddTime DATETIME);
+-- Messages from the admin to members: MemberID names the member; IsRead 1 once the member has opened it.
+CREATE TABLE Sytavex_Message (ID INTEGER PRIMARY KEY AUTOINCREMENT, MemberID INTEGER, Title TEXT, Content TEXT, IsRead INTEGER DEFAULT 0, AddTime DATETIME);
+-- Orders: MemberID names the member; State 0 new, 1 confirmed, 2 shipped, 3 finished, 4 cancelled; TotalPrice is the sum of the lines' Price * Amount.
+CREATE TABLE Sytavex_Order (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderNo TEXT, MemberID INTEGER, TrueName TEXT, Email TEXT, Tel TEXT, Address TEXT, PostCode TEXT, Remark TEXT, TotalPrice REAL DEFAULT 0, State INTEGER DEFAULT 0, AddTime DATETIME);
+-- Order lines: ProductID names a Sytavex_Product row; ProductName and Price are copied from it when the order is placed.
+CREATE TABLE Sytavex_OrderItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderID INTEGER, ProductID INTEGER, ProductName TEXT, Price REAL DEFAULT 0, Amount INTEGER DEFAULT 1);
 -- Member centre (shopping cart).
 -- Skin sets, display and extension classes, keywords, service numbers.
 -- Administrators: PassWord is the lower-case 32-hex MD5 of the password; /Install.aspx adds the first.
