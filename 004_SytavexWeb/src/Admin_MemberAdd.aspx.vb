@@ -44,6 +44,32 @@ Partial Public Class _Admin_MemberAdd
     End Sub
 
 
+    '添加会员表单, 提交到 MemberUpdate.aspx?Action=Add; 后台添加的会员直接通过审核
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add member</title></head><body>")
+        Response.Write("<form method=""post"" action=""MemberUpdate.aspx?Action=Add"">")
+        Response.Write("<p>User name: <input type=""text"" name=""UserName"" maxlength=""50"" /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+        Response.Write("<p>Level: <select name=""LevelID"">")
+        sqlc = "select ID,LevelName from Sytavex_MemberLevel order by Orders,ID"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """>" & Server.HtmlEncode(rsc("LevelName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select></p>")
+        Response.Write("<p>Real name: <input type=""text"" name=""TrueName"" /></p>")
+        Response.Write("<p>Gender: <input type=""radio"" name=""Gender"" value=""1"" checked=""checked"" />Male <input type=""radio"" name=""Gender"" value=""0"" />Female</p>")
+        Response.Write("<p>E-mail: <input type=""text"" name=""Email"" /></p><p>Telephone: <input type=""text"" name=""Tel"" /></p><p>Mobile: <input type=""text"" name=""Mobile"" /></p>")
+        Response.Write("<p>QQ: <input type=""text"" name=""QQ"" /></p><p>MSN: <input type=""text"" name=""MSN"" /></p><p>Company: <input type=""text"" name=""Company"" /></p>")
+        Response.Write("<p>Address: <input type=""text"" name=""Address"" /></p><p>Post code: <input type=""text"" name=""PostCode"" /></p><p>Home page: <input type=""text"" name=""Http"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must stay before Sytavex_Net_InitIncludeFiles. Each helper is handed whatever this
         ' field holds at the moment it is created, so setting the field afterwards would hand

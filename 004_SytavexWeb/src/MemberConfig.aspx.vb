@@ -63,6 +63,43 @@ Partial Public Class _Admin_MemberConfig
 		
 	End Sub
     
+	'会员设置: 注册条款、欢迎信息、是否开放注册、新会员是否需审核(IsLogin)、注册时是否发欢迎邮件、是否锁定会员登录; Action=Save 保存
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		If Request.QueryString("Action") = "Save" Then
+			Dim cmd = CreateObject("ADODB.Command")
+			cmd.ActiveConnection = Conn
+			cmd.CommandText = "update Sytavex_MemberConfig set TermTitle=?,TermContent=?,WelcomeInfo=?,IsReg=?,IsLogin=?,RegMail=?,IsLock=?"
+			cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Trim(Request.Form("TermTitle") & "")))
+			cmd.Parameters.Append(cmd.CreateParameter("terms", 203, 1, 0, Request.Form("TermContent") & ""))
+			cmd.Parameters.Append(cmd.CreateParameter("welcome", 203, 1, 0, Request.Form("WelcomeInfo") & ""))
+			For Each f In New String() {"IsReg", "IsLogin", "RegMail", "IsLock"}
+				cmd.Parameters.Append(cmd.CreateParameter(f, 3, 1, 4, Val(Request.Form(f) & "")))
+			Next
+			cmd.Execute()
+			ReturnMsgBox("Saved.", "MemberConfig.aspx")
+		End If
+		sql = "select * from Sytavex_MemberConfig"
+		rs = Conn.Execute(sql)
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Member settings</title></head><body><form method=""post"" action=""MemberConfig.aspx?Action=Save"">")
+		Response.Write("<p>Terms title: <input type=""text"" name=""TermTitle"" size=""50"" value=""" & Server.HtmlEncode(rs("TermTitle") & "") & """ /></p>")
+		Response.Write("<p>Terms:<br /><textarea name=""TermContent"" rows=""8"" cols=""70"">" & Server.HtmlEncode(rs("TermContent") & "") & "</textarea></p>")
+		Response.Write("<p>Welcome text:<br /><textarea name=""WelcomeInfo"" rows=""4"" cols=""70"">" & Server.HtmlEncode(rs("WelcomeInfo") & "") & "</textarea></p>")
+		Response.Write("<p>Registration open: " & YesNo("IsReg", rs("IsReg")) & "</p>")
+		Response.Write("<p>New members may sign in at once (No: they wait for approval): " & YesNo("IsLogin", rs("IsLogin")) & "</p>")
+		Response.Write("<p>Mail the welcome text on registration: " & YesNo("RegMail", rs("RegMail")) & "</p>")
+		Response.Write("<p>Member sign-in locked: " & YesNo("IsLock", rs("IsLock")) & "</p>")
+		Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+		rs.Close()
+	End Sub
+	'是/否单选按钮
+	Private Function YesNo(ByVal name, ByVal value)
+		YesNo = "<input type=""radio"" name=""" & name & """ value=""1""" & CheckRadio(value & "", "1") & " />Yes <input type=""radio"" name=""" & name & """ value=""0""" & CheckRadio(value & "", "0") & " />No"
+	End Function
+
 	Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 		
 		' The page must be stored as host before the helpers are built, because

@@ -538,6 +538,44 @@ Partial Public Class _Admin_MemberEdit
 ''' exist before the page's own init runs, since the delegating members above throw
 ''' NullReferenceException until then.
 ''' </summary>
+    '修改会员表单, 提交到 MemberUpdate.aspx?Action=Edit&ID=; 密码留空则不变
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        sql = "select * from Sytavex_Member where ID=?"
+        cmd.CommandText = sql
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such member.", "MemberList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit member</title></head><body>")
+        Response.Write("<form method=""post"" action=""MemberUpdate.aspx?Action=Edit&amp;ID=" & rs("ID") & """>")
+        Response.Write("<p>User name: <input type=""text"" name=""UserName"" maxlength=""50"" value=""" & Server.HtmlEncode(rs("UserName") & "") & """ /></p>")
+        Response.Write("<p>New password (empty keeps the old one): <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+        Response.Write("<p>Level: <select name=""LevelID"">")
+        sqlc = "select ID,LevelName from Sytavex_MemberLevel order by Orders,ID"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """" & CheckSelect(rsc("ID") & "", rs("LevelID") & "") & ">" & Server.HtmlEncode(rsc("LevelName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select></p>")
+        Response.Write("<p>Real name: <input type=""text"" name=""TrueName"" value=""" & Server.HtmlEncode(rs("TrueName") & "") & """ /></p>")
+        Response.Write("<p>Gender: <input type=""radio"" name=""Gender"" value=""1""" & CheckRadio(rs("Gender") & "", "1") & " />Male <input type=""radio"" name=""Gender"" value=""0""" & CheckRadio(rs("Gender") & "", "0") & " />Female</p>")
+        For Each f In New String() {"Email|E-mail", "Tel|Telephone", "Mobile|Mobile", "QQ|QQ", "MSN|MSN", "Company|Company", "Address|Address", "PostCode|Post code", "Http|Home page"}
+            Dim pair = Split(f, "|")
+            Response.Write("<p>" & pair(1) & ": <input type=""text"" name=""" & pair(0) & """ value=""" & Server.HtmlEncode(rs(pair(0)) & "") & """ /></p>")
+        Next
+        Response.Write("<p>Approved: <input type=""radio"" name=""IsCheck"" value=""1""" & CheckRadio(rs("IsCheck") & "", "1") & " />Yes <input type=""radio"" name=""IsCheck"" value=""0""" & CheckRadio(rs("IsCheck") & "", "0") & " />No</p>")
+        Response.Write("<p>Locked: <input type=""radio"" name=""IsLock"" value=""1""" & CheckRadio(rs("IsLock") & "", "1") & " />Yes <input type=""radio"" name=""IsLock"" value=""0""" & CheckRadio(rs("IsLock") & "", "0") & " />No</p>")
+        Response.Write("<p>Logins: " & rs("LoginTimes") & ", last " & rs("LastLoginTime") & " from " & Server.HtmlEncode(rs("LastLoginIP") & "") & "; added " & rs("AddTime") & "</p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
 Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 Sytavex_Net_Host_Class_Object = Me
 Sytavex_Net_InitIncludeFiles()

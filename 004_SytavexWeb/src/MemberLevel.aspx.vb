@@ -635,6 +635,26 @@ Partial Public Class _Admin_MemberLevel
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
 
+    '会员级别: 列出各级别及其修改表单, 下面是添加表单; 都提交到 MemberLevelAdd.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Member levels</title></head><body><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Name, order</th><th>Members</th><th></th></tr>")
+        sql = "select l.ID,l.LevelName,l.Orders,(select count(*) from Sytavex_Member m where m.LevelID=l.ID) as Members from Sytavex_MemberLevel l order by l.Orders,l.ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td><form method=""post"" action=""MemberLevelAdd.aspx?Action=Edit&amp;ID=" & i & """><input type=""text"" name=""LevelName"" value=""" & Server.HtmlEncode(rs("LevelName") & "") & """ />")
+            Response.Write(" <input type=""text"" name=""Orders"" size=""4"" value=""" & rs("Orders") & """ /> <input type=""submit"" value=""Save"" /></form></td><td>" & rs("Members") & "</td>")
+            Response.Write("<td><a href=""MemberLevelAdd.aspx?Action=Del&amp;ID=" & i & """ onclick=""return confirm('Delete this level?');"">Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><form method=""post"" action=""MemberLevelAdd.aspx?Action=Add""><p>New level: <input type=""text"" name=""LevelName"" /> Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /> <input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The host must be set before Sytavex_Net_InitIncludeFiles, because that is where each
         ' module is handed it. Swapping these two lines would give every module Nothing.

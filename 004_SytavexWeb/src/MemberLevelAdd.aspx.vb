@@ -1,7 +1,8 @@
-Partial Class _Admin_MemberLevelAdd
+Partial Public Class _Admin_MemberLevelAdd
 	Inherits System.Web.UI.Page
 	Public Sytavex_Net_Host_Class_Object
 	Public AdminCheckID,AdminCheckUserName,AdminCheckPassWord,AdminCheckIsAdmin,AdminCheckLoginState
+	Public ASPX_Conn As _Conn
 	Public ASPX_Admin_Admin As _Admin_Admin
 	Public ASPX_Admin_Function As _Admin_Function
 	''' <summary>
@@ -9,6 +10,9 @@ Partial Class _Admin_MemberLevelAdd
 	''' own init call, so that call can already use it.
 	''' </summary>
 	Sub Sytavex_Net_InitIncludeFiles()
+		ASPX_Conn = new _Conn()
+		ASPX_Conn.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+		call ASPX_Conn.Sytavex_Net_InitIncludeFiles()
 		ASPX_Admin_Admin = new _Admin_Admin()
 		' Must come before the init call on the next line, for the same reason as in Page_Load.
 		ASPX_Admin_Admin.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
@@ -25,10 +29,40 @@ Partial Class _Admin_MemberLevelAdd
 	Sub Sytavex_Net_UnloadIncludeFiles()
 		' Each helper's own unload runs before the field is cleared, since the call needs the live
 		' reference.
+		call ASPX_Conn.Sytavex_Net_UnloadIncludeFiles()
+		ASPX_Conn = nothing
 		call ASPX_Admin_Admin.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Admin_Admin = nothing
 		call ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Admin_Function = nothing
+	End Sub
+
+	'保存会员级别: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(还有会员属于它时不删); 名称不能为空
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		Dim Action = Request.QueryString("Action") & "", LevelName = Trim(Request.Form("LevelName") & ""), ID = Val(Request.QueryString("ID") & "")
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		If Action = "Del" Then
+			cmd.CommandText = "select count(*) from Sytavex_Member where LevelID=?"
+			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+			If cmd.Execute()(0) > 0 Then ReturnMsgBox("Members still belong to this level.", "MemberLevel.aspx")
+			cmd.CommandText = "delete from Sytavex_MemberLevel where ID=?"
+		Else
+			If LevelName = "" Then ReturnMsgBox("The level name must not be empty.", "")
+			cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, LevelName))
+			cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, Val(Request.Form("Orders") & "")))
+			If Action = "Add" Then
+				cmd.CommandText = "insert into Sytavex_MemberLevel (LevelName,Orders) values (?,?)"
+			Else
+				cmd.CommandText = "update Sytavex_MemberLevel set LevelName=?,Orders=? where ID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+			End If
+		End If
+		cmd.Execute()
+		ReturnMsgBox("Saved.", "MemberLevel.aspx")
 	End Sub
 
 	Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -40,6 +74,16 @@ Partial Class _Admin_MemberLevelAdd
 		' member below.
 		call Sytavex_Net_Page_Init()
 	End Sub
+
+	'数据库连接在 ASPX_Conn 中
+	Public Property Conn()
+		Get
+			Conn = ASPX_Conn.Conn
+		End Get
+		Set(ByVal value)
+			ASPX_Conn.Conn = value
+		End Set
+	End Property
 
 	public shared readonly property CE_Conn as object
 		get

@@ -51,6 +51,58 @@ Partial Public Class _Admin_MemberList
         ASPX_Admin_Page.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Page = Nothing
     End Sub
+    '会员列表: KeyWord 查用户名或姓名, LevelID 只列该级别; 每页 Max 条, 可修改、审核、锁定/解锁、删除(提交到 MemberUpdate.aspx)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        KeyWord = Trim(Request.QueryString("KeyWord") & "")
+        LevelID = Val(Request.QueryString("LevelID") & "")
+        P = Val(Request.QueryString("page") & "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Members</title></head><body>")
+        Response.Write("<form method=""get"" action=""MemberList.aspx"">Name: <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> Level: <select name=""LevelID""><option value=""0"">All</option>")
+        sqlc = "select ID,LevelName from Sytavex_MemberLevel order by Orders,ID"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """" & IIf(rsc("ID") = LevelID, " selected=""selected""", "") & ">" & Server.HtmlEncode(rsc("LevelName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select> <input type=""submit"" value=""Search"" /> &nbsp; <a href=""MemberAdd.aspx"">Add member</a></form>")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        sqlcon = " where (m.UserName like ? or m.TrueName like ?)"
+        cmd.Parameters.Append(cmd.CreateParameter("k1", 202, 1, 50, "%" & KeyWord & "%"))
+        cmd.Parameters.Append(cmd.CreateParameter("k2", 202, 1, 50, "%" & KeyWord & "%"))
+        If LevelID > 0 Then
+            sqlcon = sqlcon & " and m.LevelID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("level", 3, 1, 4, LevelID))
+        End If
+        sql = "select m.ID,m.UserName,m.TrueName,m.Email,m.IsCheck,m.IsLock,m.AddTime,l.LevelName from Sytavex_Member m left join Sytavex_MemberLevel l on m.LevelID=l.ID" & sqlcon & " order by m.ID desc"
+        cmd.CommandText = sql
+        rs = cmd.Execute()
+        Total = rs.RecordCount
+        Response.Write("<p>" & ShowPage(Total, Max, P, Num) & "</p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>User name</th><th>Real name</th><th>Level</th><th>E-mail</th><th>Approved</th><th>Locked</th><th>Added</th><th></th></tr>")
+        If Total > 0 Then
+            rs.PageSize = Max
+            rs.AbsolutePage = IIf(P < 1, 1, IIf(P > Num, Num, P))
+        End If
+        iii = 0
+        Do While Not rs.EOF And iii < Max
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & Server.HtmlEncode(rs("TrueName") & "") & "</td><td>" & Server.HtmlEncode(rs("LevelName") & "") & "</td><td>" & Server.HtmlEncode(rs("Email") & ""))
+            Response.Write("</td><td>" & IIf(Val(rs("IsCheck") & "") = 1, "Yes", "No") & "</td><td>" & IIf(Val(rs("IsLock") & "") = 1, "Yes", "No") & "</td><td>" & rs("AddTime") & "</td><td><a href=""MemberEdit.aspx?ID=" & i & """>Edit</a>")
+            If Val(rs("IsCheck") & "") <> 1 Then Response.Write(" | <a href=""MemberUpdate.aspx?Action=Check&amp;ID=" & i & """>Approve</a>")
+            Response.Write(" | <a href=""MemberUpdate.aspx?Action=" & IIf(Val(rs("IsLock") & "") = 1, "UnLock&amp;ID=" & i & """>Unlock", "Lock&amp;ID=" & i & """>Lock") & "</a>")
+            Response.Write(" | <a href=""MemberMessage.aspx?MemberID=" & i & """>Message</a> | <a href=""MemberUpdate.aspx?Action=Del&amp;ID=" & i & """ onclick=""return confirm('Delete this member?');"">Delete</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The host object must be set before Sytavex_Net_InitIncludeFiles runs, because each helper
         ' is handed Sytavex_Net_Host_Class_Object when it is created. If this line moved below,

@@ -45,6 +45,45 @@ Partial Public Class _Admin_MemberMail
         ASPX_Admin_Function = Nothing
     End Sub
 
+    '给会员发邮件: LevelID 为 0 时发给全部会员, 否则只发给该级别的会员(每人一封, 没有 E-mail 的跳过); Action=Send 发送
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Mail to members</title></head><body>")
+        If Request.QueryString("Action") = "Send" Then
+            Dim Subject = Trim(Request.Form("Subject") & ""), Content = Request.Form("Content") & "", LevelID = Val(Request.Form("LevelID") & "")
+            If Subject = "" Or Trim(Content) = "" Then ReturnMsgBox("The subject and the text must not be empty.", "")
+            Dim cmd = CreateObject("ADODB.Command"), sent = 0, failed = ""
+            cmd.ActiveConnection = Conn
+            sqlc = "select UserName,Email from Sytavex_Member where Email<>''"
+            If LevelID > 0 Then
+                sqlc = sqlc & " and LevelID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("level", 3, 1, 4, LevelID))
+            End If
+            cmd.CommandText = sqlc & " order by ID"
+            rsc = cmd.Execute()
+            Do While Not rsc.EOF
+                Dim result = SendMyMail("", CStr(rsc("Email")), Subject, Content)
+                If TypeOf result Is Boolean Then sent = sent + 1 Else failed = failed & "<li>" & Server.HtmlEncode(rsc("UserName") & ": " & result) & "</li>"
+                rsc.MoveNext()
+            Loop
+            rsc.Close()
+            Response.Write("<p>Mail sent to " & sent & " member(s).</p>" & IIf(failed = "", "", "<p>Not sent:</p><ul>" & failed & "</ul>"))
+            Response.Write("<p><a href=""MemberMail.aspx"">Back</a></p></body></html>")
+            Exit Sub
+        End If
+        Response.Write("<form method=""post"" action=""MemberMail.aspx?Action=Send""><p>To: <select name=""LevelID""><option value=""0"">All members</option>")
+        sqlc = "select ID,LevelName from Sytavex_MemberLevel order by Orders,ID"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """>" & Server.HtmlEncode(rsc("LevelName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select></p><p>Subject: <input type=""text"" name=""Subject"" size=""50"" /></p>")
+        Response.Write("<p><textarea name=""Content"" rows=""10"" cols=""70""></textarea></p><p><input type=""submit"" value=""Send"" /></p></form></body></html>")
+    End Sub
+
     Protected Sub Page_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' This must come before init, because InitIncludeFiles copies this field into each module.
         ' If it were set afterwards, the modules would keep Nothing as their host.

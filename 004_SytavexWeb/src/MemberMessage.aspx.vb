@@ -1,4 +1,4 @@
-Partial Class _Admin_MemberMessage
+Partial Public Class _Admin_MemberMessage
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -53,6 +53,24 @@ Partial Class _Admin_MemberMessage
         ASPX_Admin_Admin = Nothing
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
+    End Sub
+
+    '发送短消息的表单: MemberID 预选收件会员; 提交到 MemberMessageList.aspx?Action=Add
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Send a message</title></head><body>")
+        Response.Write("<form method=""post"" action=""MemberMessageList.aspx?Action=Add""><p>To: <select name=""MemberID""><option value=""0"">Choose a member</option>")
+        sqlc = "select ID,UserName from Sytavex_Member order by UserName"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """" & CheckSelect(rsc("ID") & "", Request.QueryString("MemberID") & "") & ">" & Server.HtmlEncode(rsc("UserName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select></p><p>Title: <input type=""text"" name=""Title"" size=""50"" /></p>")
+        Response.Write("<p><textarea name=""Content"" rows=""8"" cols=""70""></textarea></p><p><input type=""submit"" value=""Send"" /></p></form></body></html>")
     End Sub
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load

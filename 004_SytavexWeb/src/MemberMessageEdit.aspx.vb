@@ -1,4 +1,4 @@
-Partial Class _Admin_MemberMessageEdit
+Partial Public Class _Admin_MemberMessageEdit
 	Inherits System.Web.UI.Page
 	''' <summary>
 	''' Like most fields here it has no type, so it is Object and calls through it are late bound.
@@ -507,6 +507,32 @@ Partial Class _Admin_MemberMessageEdit
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
     End Sub
+	'修改短消息的表单, 提交到 MemberMessageList.aspx?Action=Edit&ID=
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		sql = "select ID,MemberID,Title,Content from Sytavex_Message where ID=?"
+		cmd.CommandText = sql
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+		rs = cmd.Execute()
+		If rs.EOF Then ReturnMsgBox("No such message.", "MemberMessageList.aspx")
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit message</title></head><body>")
+		Response.Write("<form method=""post"" action=""MemberMessageList.aspx?Action=Edit&amp;ID=" & rs("ID") & """><p>To: <select name=""MemberID"">")
+		sqlc = "select ID,UserName from Sytavex_Member order by UserName"
+		rsc = Conn.Execute(sqlc)
+		Do While Not rsc.EOF
+			Response.Write("<option value=""" & rsc("ID") & """" & CheckSelect(rsc("ID") & "", rs("MemberID") & "") & ">" & Server.HtmlEncode(rsc("UserName") & "") & "</option>")
+			rsc.MoveNext()
+		Loop
+		rsc.Close()
+		Response.Write("</select></p><p>Title: <input type=""text"" name=""Title"" size=""50"" value=""" & Server.HtmlEncode(rs("Title") & "") & """ /></p>")
+		Response.Write("<p><textarea name=""Content"" rows=""8"" cols=""70"">" & Server.HtmlEncode(rs("Content") & "") & "</textarea></p><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+		rs.Close()
+	End Sub
+
 	Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' This must come before Sytavex_Net_InitIncludeFiles, which copies this field into every
 		' helper. If the two lines are swapped, each helper gets Nothing instead of the page.

@@ -69,6 +69,56 @@ Partial Public Class _Admin_MemberMessageList
 			ASPX_Admin_Page = Nothing
 		End Sub
 	
+		'给会员的短消息: Action=Add 发送, Action=Edit&ID= 修改, Action=Del&ID= 删除(表单在 MemberMessage.aspx 和 MemberMessageEdit.aspx); 然后分页列出, 每页 Max 条
+		Public Sub Sytavex_Net_Page_Init()
+			ASPX_Conn.Sytavex_Net_Page_Init()
+			ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+			ASPX_Admin_Function.Sytavex_Net_Page_Init()
+			Dim Action = Request.QueryString("Action") & "", cmd = Interaction.CreateObject("ADODB.Command")
+			cmd.ActiveConnection = Conn
+			If Action = "Del" Then
+				cmd.CommandText = "delete from Sytavex_Message where ID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+				cmd.Execute()
+				ReturnMsgBox("Deleted.", "MemberMessageList.aspx")
+			ElseIf Action = "Add" Or Action = "Edit" Then
+				Dim Title = Trim(Request.Form("Title") & "")
+				cmd.CommandText = "select ID from Sytavex_Member where ID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("member", 3, 1, 4, Val(Request.Form("MemberID") & "")))
+				If cmd.Execute().EOF Then ReturnMsgBox("Choose the member who gets the message.", "")
+				If Title = "" Then ReturnMsgBox("The title must not be empty.", "")
+				cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Title))
+				cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, Request.Form("Content") & ""))
+				If Action = "Add" Then
+					cmd.CommandText = "insert into Sytavex_Message (MemberID,Title,Content,IsRead,AddTime) values (?,?,?,0,Now())"
+				Else
+					cmd.CommandText = "update Sytavex_Message set MemberID=?,Title=?,Content=? where ID=?"
+					cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+				End If
+				cmd.Execute()
+				ReturnMsgBox(IIf(Action = "Add", "Sent.", "Saved."), "MemberMessageList.aspx")
+			End If
+			P = Val(Request.QueryString("page") & "")
+			sql = "select g.ID,g.Title,g.IsRead,g.AddTime,m.UserName from Sytavex_Message g left join Sytavex_Member m on g.MemberID=m.ID order by g.ID desc"
+			rs = Conn.Execute(sql)
+			Total = rs.RecordCount
+			Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Messages to members</title></head><body><p><a href=""MemberMessage.aspx"">Send a message</a></p>")
+			Response.Write("<p>" & ShowPage(Total, Max, P, Num) & "</p><table border=""1""><tr><th>ID</th><th>To</th><th>Title</th><th>Read</th><th>Sent</th><th></th></tr>")
+			If Total > 0 Then
+				rs.PageSize = Max
+				rs.AbsolutePage = IIf(P < 1, 1, IIf(P > Num, Num, P))
+			End If
+			For n = 1 To Max
+				If rs.EOF Then Exit For
+				i = rs("ID")
+				Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & IIf(Val(rs("IsRead") & "") = 1, "Yes", "No") & "</td><td>" & rs("AddTime"))
+				Response.Write("</td><td><a href=""MemberMessageEdit.aspx?ID=" & i & """>Edit</a> | <a href=""MemberMessageList.aspx?Action=Del&amp;ID=" & i & """ onclick=""return confirm('Delete this message?');"">Delete</a></td></tr>")
+				rs.MoveNext()
+			Next
+			rs.Close()
+			Response.Write("</table></body></html>")
+		End Sub
+
 		Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 			' The host must be set before InitIncludeFiles, because each component is handed this
 			' field during that call. With these two lines swapped, every component would get

@@ -1,6 +1,6 @@
 Imports System.Web.UI
 
-Partial Class _Admin_OrderList
+Partial Public Class _Admin_OrderList
     Inherits Page
 
     ''' <summary>
@@ -577,6 +577,44 @@ Partial Class _Admin_OrderList
 
 
 
+
+    '订单列表: State 为空时列出全部, 否则只列该状态(0 新订单, 1 已确认, 2 已发货, 3 已完成, 4 已取消); 每页 Max 条
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim States = Split("New|Confirmed|Shipped|Finished|Cancelled", "|"), State = Request.QueryString("State") & ""
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        sqlcon = ""
+        If State <> "" Then
+            sqlcon = " where o.State=?"
+            cmd.Parameters.Append(cmd.CreateParameter("state", 3, 1, 4, Val(State)))
+        End If
+        sql = "select o.ID,o.OrderNo,o.TrueName,o.TotalPrice,o.State,o.AddTime,m.UserName from Sytavex_Order o left join Sytavex_Member m on o.MemberID=m.ID" & sqlcon & " order by o.ID desc"
+        cmd.CommandText = sql
+        rs = cmd.Execute()
+        Total = rs.RecordCount
+        P = Val(Request.QueryString("page") & "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Orders</title></head><body><p>State: <a href=""OrderList.aspx"">All</a>")
+        For i = 0 To UBound(States)
+            Response.Write(" | <a href=""OrderList.aspx?State=" & i & """>" & States(i) & "</a>")
+        Next
+        Response.Write("</p><p>" & ShowPage(Total, Max, P, Num) & "</p><table border=""1""><tr><th>ID</th><th>Order no.</th><th>Member</th><th>Name</th><th>Total</th><th>State</th><th>Date</th><th></th></tr>")
+        If Total > 0 Then
+            rs.PageSize = Max
+            rs.AbsolutePage = IIf(P < 1, 1, IIf(P > Num, Num, P))
+        End If
+        For n = 1 To Max
+            If rs.EOF Then Exit For
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("OrderNo") & "") & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & Server.HtmlEncode(rs("TrueName") & "") & "</td><td>" & FormatNumber(Val(rs("TotalPrice") & ""), 2, , , TriState.False))
+            Response.Write("</td><td>" & States(Val(rs("State") & "")) & "</td><td>" & rs("AddTime") & "</td><td><a href=""OrderShow.aspx?ID=" & i & """>Open</a></td></tr>")
+            rs.MoveNext()
+        Next
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 

@@ -569,6 +569,41 @@ Public Class _Admin_OrderShow
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Admin_Admin.Sytavex_Net_Page_Init()
         ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ' 以下出错时照常报错, 不再跳过
+        On Error GoTo 0
+        '订单详情: 订单信息、各订货行及小计、总计; 下面是改状态的表单(提交到 OrderUpdate.aspx?Action=State&ID=)和删除
+        Dim States = Split("New|Confirmed|Shipped|Finished|Cancelled", "|"), ID = Val(Request.QueryString("ID") & ""), Sum = 0.0
+        Dim cmd = Interaction.CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        sql = "select o.*,m.UserName from Sytavex_Order o left join Sytavex_Member m on o.MemberID=m.ID where o.ID=?"
+        cmd.CommandText = sql
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such order.", "OrderList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Order " & Server.HtmlEncode(rs("OrderNo") & "") & "</title></head><body><table border=""1"">")
+        Response.Write("<tr><th>Order no.</th><td>" & Server.HtmlEncode(rs("OrderNo") & "") & "</td></tr><tr><th>Member</th><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td></tr>")
+        Response.Write("<tr><th>Name</th><td>" & Server.HtmlEncode(rs("TrueName") & "") & "</td></tr><tr><th>E-mail</th><td>" & Server.HtmlEncode(rs("Email") & "") & "</td></tr><tr><th>Telephone</th><td>" & Server.HtmlEncode(rs("Tel") & "") & "</td></tr>")
+        Response.Write("<tr><th>Address</th><td>" & Server.HtmlEncode(rs("Address") & "") & " " & Server.HtmlEncode(rs("PostCode") & "") & "</td></tr><tr><th>Remark</th><td>" & Server.HtmlEncode(rs("Remark") & "") & "</td></tr>")
+        Response.Write("<tr><th>Date</th><td>" & rs("AddTime") & "</td></tr><tr><th>State</th><td>" & States(Val(rs("State") & "")) & "</td></tr></table>")
+        Dim State = Val(rs("State") & "")
+        rs.Close()
+        sql = "select ProductID,ProductName,Price,Amount from Sytavex_OrderItem where OrderID=? order by ID"
+        cmd.CommandText = sql
+        rs = cmd.Execute()
+        Response.Write("<table border=""1""><tr><th>Product</th><th>Price</th><th>Quantity</th><th>Subtotal</th></tr>")
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & Server.HtmlEncode(rs("ProductName") & "") & " (" & rs("ProductID") & ")</td><td>" & FormatNumber(Val(rs("Price") & ""), 2, , , TriState.False) & "</td><td>" & rs("Amount") & "</td><td>" & FormatNumber(Val(rs("Price") & "") * Val(rs("Amount") & ""), 2, , , TriState.False) & "</td></tr>")
+            Sum = Sum + Val(rs("Price") & "") * Val(rs("Amount") & "")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<tr><th colspan=""3"">Total</th><td>" & FormatNumber(Sum, 2, , , TriState.False) & "</td></tr></table>")
+        Response.Write("<form method=""post"" action=""OrderUpdate.aspx?Action=State&amp;ID=" & ID & """><p>State: <select name=""State"">")
+        For i = 0 To UBound(States)
+            Response.Write("<option value=""" & i & """" & CheckSelect(i & "", State & "") & ">" & States(i) & "</option>")
+        Next
+        Response.Write("</select> <input type=""submit"" value=""Change"" /></p></form>")
+        Response.Write("<p><a href=""OrderUpdate.aspx?Action=Del&amp;ID=" & ID & """ onclick=""return confirm('Delete this order?');"">Delete order</a> | <a href=""OrderList.aspx"">Orders</a></p></body></html>")
     End Sub
 #End Region
 End Class

@@ -554,6 +554,13 @@ Partial Public Class _Admin_Top
         ' Articles, products, jobs
         ' Links, ads, polls, feedback, mailing list
         ' Members and orders
+        Response.Write("<a href=""/Admin/MemberList.aspx"" target=""main"">Members</a> | ")
+        Response.Write("<a href=""/Admin/MemberAdd.aspx"" target=""main"">Add member</a> | ")
+        Response.Write("<a href=""/Admin/MemberLevel.aspx"" target=""main"">Member levels</a> | ")
+        Response.Write("<a href=""/Admin/MemberConfig.aspx"" target=""main"">Member settings</a> | ")
+        Response.Write("<a href=""/Admin/MemberMail.aspx"" target=""main"">Mail to members</a> | ")
+        Response.Write("<a href=""/Admin/MemberMessageList.aspx"" target=""main"">Messages to members</a> | ")
+        Response.Write("<a href=""/Admin/OrderList.aspx"" target=""main"">Orders</a> | ")
         ' Skins, settings and database
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
         Response.Write("</body></html>")
