@@ -6,7 +6,7 @@ INSERT INTO Sytavex_Setting (SiteName, SiteIsClose, CloseIntro, CompanyName, Cre
 -- Skins (_Inc_ConfigSetting, _Inc_ConfigSkin): SysSkinID of the settings row picks one.
 CREATE TABLE Sytavex_Skin (ID INTEGER PRIMARY KEY AUTOINCREMENT, SkinName TEXT, cssjs TEXT, header TEXT, bottom TEXT, indextemplate TEXT, searchtemplate TEXT, sitemaptemplate TEXT);
 INSERT INTO Sytavex_Skin (SkinName, cssjs, header, bottom, indextemplate, searchtemplate, sitemaptemplate) VALUES ('Default', '<style type="text/css">body{font-family:Arial,sans-serif;margin:0 auto;width:960px}#nav a{margin-right:12px}.pages a{margin:0 4px}</style>', '<div id="header"><h1>Sytavex Web</h1><a href="/">Home</a> <a href="/html/search.html">Search</a> <a href="/html/sitemap.html">Site map</a> <a href="/Rss.aspx">RSS</a></div>', '<div id="bottom">Copyright Sytavex</div>', '<div id="nav">{$show_nav(0)}</div><div id="main"><h2>News</h2>{$show_topinfo(0,0,0,10,40,1,0,0)}<h2>Products</h2>{$show_toppro(0,0,0,8,0,0)}<h2>Search</h2>{$show_search(0,0)}</div>', '<div id="nav">{$show_nav(0)}</div><div id="search">{$show_search(1,0)}</div>', '<div id="nav">{$show_nav(0)}</div><div id="sitemap">{$show_sitemap}</div>');
--- Member settings (_Inc_ConfigMember).
+-- Member settings (_Inc_ConfigMember): IsReg 1 registration open; IsLogin 1 a new member may sign in at once, 0 it waits for the admin's approval (Sytavex_Member.IsCheck 0); RegMail 1 mails WelcomeInfo on registration; IsLock 1 locks member sign-in for everybody.
 CREATE TABLE Sytavex_MemberConfig (ID INTEGER PRIMARY KEY AUTOINCREMENT, TermTitle TEXT, WelcomeInfo TEXT, TermContent TEXT, IsReg INTEGER DEFAULT 1, RegMail INTEGER DEFAULT 0, IsLock INTEGER DEFAULT 0, IsLogin INTEGER DEFAULT 1);
 INSERT INTO Sytavex_MemberConfig (TermTitle, WelcomeInfo, TermContent, IsReg, RegMail, IsLock, IsLogin) VALUES ('Member terms', 'Welcome to our site.', 'Please respect the rules of this site.', 1, 0, 0, 1);
 -- Filter lists (_Inc_ConfigFilter), entries separated by "|".
@@ -184,6 +184,17 @@ CREATE TABLE Sytavex_JobApply (ID INTEGER PRIMARY KEY AUTOINCREMENT, JobID INTEG
 CREATE TABLE Sytavex_Down (ID INTEGER PRIMARY KEY AUTOINCREMENT, ParentID INTEGER DEFAULT 0, Title TEXT, TitStyle TEXT, FilePath TEXT, FileSize TEXT, LevelID INTEGER DEFAULT 0, Keywords TEXT, Description TEXT, Content TEXT, IsTop INTEGER DEFAULT 0, Clicks INTEGER DEFAULT 0, Hits INTEGER DEFAULT 0, AddTime DATETIME);
 -- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
 -- Members, member levels, messages to members and orders.
+-- Member levels: a member's LevelID names one; Orders sorts them.
+CREATE TABLE Sytavex_MemberLevel (ID INTEGER PRIMARY KEY AUTOINCREMENT, LevelName TEXT, Orders INTEGER DEFAULT 0);
+INSERT INTO Sytavex_MemberLevel (LevelName, Orders) VALUES ('Member', 1);
+-- Members: PassWord is the lower-case 32-hex MD5 of the password; Gender 1 male, 0 female; sign-in needs IsCheck 1 (approved) and IsLock 0 (not locked).
+CREATE TABLE Sytavex_Member (ID INTEGER PRIMARY KEY AUTOINCREMENT, UserName TEXT, PassWord TEXT, LevelID INTEGER DEFAULT 1, TrueName TEXT, Gender INTEGER DEFAULT 1, Email TEXT, Tel TEXT, Mobile TEXT, QQ TEXT, MSN TEXT, Company TEXT, Address TEXT, PostCode TEXT, Http TEXT, IsCheck INTEGER DEFAULT 1, IsLock INTEGER DEFAULT 0, LoginTimes INTEGER DEFAULT 0, LastLoginTime DATETIME, LastLoginIP TEXT, AddTime DATETIME);
+-- Messages from the admin to members: MemberID names the member; IsRead 1 once the member has opened it.
+CREATE TABLE Sytavex_Message (ID INTEGER PRIMARY KEY AUTOINCREMENT, MemberID INTEGER, Title TEXT, Content TEXT, IsRead INTEGER DEFAULT 0, AddTime DATETIME);
+-- Orders: MemberID names the member; State 0 new, 1 confirmed, 2 shipped, 3 finished, 4 cancelled; TotalPrice is the sum of the lines' Price * Amount.
+CREATE TABLE Sytavex_Order (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderNo TEXT, MemberID INTEGER, TrueName TEXT, Email TEXT, Tel TEXT, Address TEXT, PostCode TEXT, Remark TEXT, TotalPrice REAL DEFAULT 0, State INTEGER DEFAULT 0, AddTime DATETIME);
+-- Order lines: ProductID names a Sytavex_Product row; ProductName and Price are copied from it when the order is placed.
+CREATE TABLE Sytavex_OrderItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderID INTEGER, ProductID INTEGER, ProductName TEXT, Price REAL DEFAULT 0, Amount INTEGER DEFAULT 1);
 -- Member centre (shopping cart).
 -- Skin sets, display and extension classes, keywords, service numbers.
 -- Administrators: PassWord is the lower-case 32-hex MD5 of the password; /Install.aspx adds the first.
