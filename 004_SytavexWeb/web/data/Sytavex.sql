@@ -159,5 +159,14 @@ CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, 
 -- Members, member levels, messages to members and orders.
 -- Member centre (shopping cart).
 -- Skin sets, display and extension classes, keywords, service numbers.
+-- Display classes (Admin/ShowClass.aspx): the mark an article or product carries (showclass), by which the generator picks its top lists.
+CREATE TABLE Sytavex_ShowClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, Orders INTEGER DEFAULT 0);
+INSERT INTO Sytavex_ShowClass (ClassName, Orders) VALUES ('Recommended', 1), ('Headline', 2);
+-- Extension classes (Admin/ExtClass.aspx): extra classes under a parent (ParentID 0 is top level), shown by the generator's show_extclass.
+CREATE TABLE Sytavex_ExtClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, ParentID INTEGER DEFAULT 0, Orders INTEGER DEFAULT 0);
+-- Keyword links (Admin/keyword.aspx): the generator's Keyword turns each Keyword in content into a link to LinkUrl.
+CREATE TABLE Sytavex_Keyword (ID INTEGER PRIMARY KEY AUTOINCREMENT, Keyword TEXT, LinkUrl TEXT, Orders INTEGER DEFAULT 0);
+-- Service QQ numbers (Admin/ServiceQQ.aspx).
+CREATE TABLE Sytavex_ServiceQQ (ID INTEGER PRIMARY KEY AUTOINCREMENT, QQName TEXT, QQNum TEXT, Orders INTEGER DEFAULT 0);
 -- Administrators: PassWord is the lower-case 32-hex MD5 of the password; /Install.aspx adds the first.
 CREATE TABLE Sytavex_Admin (ID INTEGER PRIMARY KEY AUTOINCREMENT, AdminName TEXT, PassWord TEXT, LoginTimes INTEGER DEFAULT 0, LastLoginTime DATETIME, LastLoginIP TEXT, AddTime DATETIME);
