@@ -892,4 +892,42 @@ Public Partial Class _Admin_SysLanguage
     End Function
     '3、Function函数定义结束
 
+    '语言包: 列出 Sytavex_Language 的每个字符串供修改; Action=Save 保存全部(表单字段 L+ID), 下次生成页面时使用
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        sql = "select ID,LangName,LangValue from Sytavex_Language order by ID"
+        If Request.QueryString("Action") = "Save" Then
+            rs = Conn.Execute(sql)
+            Do While Not rs.EOF
+                i = rs("ID")
+                If Not Request.Form("L" & i) Is Nothing Then
+                    Dim cmd = CreateObject("ADODB.Command")
+                    cmd.ActiveConnection = Conn
+                    cmd.CommandText = "update Sytavex_Language set LangValue=? where ID=?"
+                    cmd.Parameters.Append(cmd.CreateParameter("value", 203, 1, 1000, Request.Form("L" & i)))
+                    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+                    cmd.Execute()
+                End If
+                rs.MoveNext()
+            Loop
+            rs.Close()
+            ReturnMsgBox("Saved.", "SysLanguage.aspx")
+        End If
+        rs = Conn.Execute("select LangValue from Sytavex_Language where LangName='SytavexLanguage'")
+        If Not rs.EOF Then SytavexLanguage = rs("LangValue")
+        rs.Close()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Language strings</title></head><body><h3>Language strings (" & Server.HtmlEncode(SytavexLanguage & "") & ")</h3>")
+        Response.Write("<form method=""post"" action=""SysLanguage.aspx?Action=Save""><table>")
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><td>" & Server.HtmlEncode(rs("LangName") & "") & "</td><td><input type=""text"" name=""L" & i & """ size=""60"" value=""" & Server.HtmlEncode(rs("LangValue") & "") & """ /></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+    End Sub
+
 End Class

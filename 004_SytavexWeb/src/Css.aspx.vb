@@ -7,7 +7,7 @@ Imports System.Web.UI.Page
 ''' Admin page that creates the shared helper modules for one request, hands them this page as their
 ''' host, and exposes their members under the same names.
 ''' </summary>
-Class _Admin_Css
+Public Class _Admin_Css
 	Inherits System.Web.UI.Page
 
 #Region "页面变量和对象"
@@ -1125,8 +1125,16 @@ End Sub
 		''' Closes the connection before unloading, since CloseConn forwards to the connection
 		''' module and would throw once that module is set to Nothing.
 		''' </summary>
+		'站点样式表: 显示当前皮肤(设置中的 SysSkinID)的 CSS/JS, 提交到 CssUpdate.aspx 保存
 		Private Sub Sytavex_Net_Page_Init()
       Dim HTTP_REFERER,Server_v3,Server_v4
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Site style sheet</title></head><body><h3>Style sheet of the active skin</h3>")
+		Response.Write("<form method=""post"" action=""CssUpdate.aspx""><p><textarea name=""cssjs"" rows=""25"" cols=""100"">" & Server.HtmlEncode(show_cssjs & "") & "</textarea></p>")
+		Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
 		' With On Error Resume Next any error raised by CloseConn or by an unload call is skipped
 		' and the next statement still runs, so the unload is attempted even when closing fails.
 		On Error Resume Next

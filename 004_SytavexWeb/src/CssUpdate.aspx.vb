@@ -1,4 +1,4 @@
-Partial Class _Admin_CssUpdate
+Partial Public Class _Admin_CssUpdate
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -707,4 +707,17 @@ Partial Class _Admin_CssUpdate
         ' this class.
         Sytavex_Net_Page_Init()
     End Sub
+    '保存站点样式表: 写入当前皮肤(设置中的 SysSkinID)的 cssjs
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update Sytavex_Skin set cssjs=? where ID in (select SysSkinID from Sytavex_Setting)"
+        cmd.Parameters.Append(cmd.CreateParameter("cssjs", 203, 1, 100000, Request.Form("cssjs") & ""))
+        cmd.Execute()
+        ReturnMsgBox("Saved.", "Css.aspx")
+    End Sub
+
 End Class

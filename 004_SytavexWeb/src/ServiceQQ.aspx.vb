@@ -631,4 +631,41 @@ Partial Public Class _Admin_ServiceQQ
     Function strAnsi2Unicode(ByRef asContents)
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
+    '客服QQ: 列表与添加表单; Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(号码不能为空), 之后回到列表
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Sytavex_Net_Action = Request.QueryString("Action")
+        If Sytavex_Net_Action = "Add" Or Sytavex_Net_Action = "Edit" Or Sytavex_Net_Action = "Del" Then
+            Dim QQNum = Trim(Request.Form("QQNum")), cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            If Sytavex_Net_Action = "Del" Then
+                cmd.CommandText = "delete from Sytavex_ServiceQQ where ID=?"
+            Else
+                If QQNum = "" Then ReturnMsgBox("The QQ number must not be empty.", "")
+                cmd.CommandText = IIf(Sytavex_Net_Action = "Add", "insert into Sytavex_ServiceQQ (QQName,QQNum,Orders) values (?,?,?)", "update Sytavex_ServiceQQ set QQName=?,QQNum=?,Orders=? where ID=?")
+                cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, Trim(Request.Form("QQName"))))
+                cmd.Parameters.Append(cmd.CreateParameter("num", 202, 1, 50, QQNum))
+                cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+            End If
+            If Sytavex_Net_Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CInt(Val(Request.QueryString("ID")))))
+            cmd.Execute()
+            ReturnMsgBox("Saved.", "ServiceQQ.aspx")
+        End If
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Service QQ numbers</title></head><body><h3>Service QQ numbers</h3>")
+        sql = "select ID,QQName,QQNum,Orders from Sytavex_ServiceQQ order by Orders,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            iii = rs("ID")
+            Response.Write("<form method=""post"" action=""ServiceQQ.aspx?Action=Edit&amp;ID=" & iii & """><p>" & iii & ": Name: <input type=""text"" name=""QQName"" value=""" & Server.HtmlEncode(rs("QQName") & "") & """ />")
+            Response.Write(" QQ: <input type=""text"" name=""QQNum"" value=""" & Server.HtmlEncode(rs("QQNum") & "") & """ />")
+            Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""" & rs("Orders") & """ /> <input type=""submit"" value=""Save"" /> <a href=""ServiceQQ.aspx?Action=Del&amp;ID=" & iii & """>Delete</a></p></form>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<form method=""post"" action=""ServiceQQ.aspx?Action=Add""><p>New number: Name: <input type=""text"" name=""QQName"" /> QQ: <input type=""text"" name=""QQNum"" />")
+        Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /> <input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
 End Class

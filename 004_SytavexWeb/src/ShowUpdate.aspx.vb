@@ -1,4 +1,4 @@
-Partial Class _Admin_ShowUpdate
+Partial Public Class _Admin_ShowUpdate
 Inherits System.Web.UI.Page
 
 
@@ -590,5 +590,27 @@ Public Function strAnsi2Unicode(ByRef asContents )
 strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 End Function
                  
+
+    '保存显示类别: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除; 名称不能为空
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action"), ClassName = Trim(Request.Form("ClassName"))
+        i = CInt(Val(Request.QueryString("ID")))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        If Action = "Del" Then
+            cmd.CommandText = "delete from Sytavex_ShowClass where ID=?"
+        Else
+            If ClassName = "" Then ReturnMsgBox("The name must not be empty.", "")
+            cmd.CommandText = IIf(Action = "Add", "insert into Sytavex_ShowClass (ClassName,Orders) values (?,?)", "update Sytavex_ShowClass set ClassName=?,Orders=? where ID=?")
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, ClassName))
+            cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+        End If
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        cmd.Execute()
+        ReturnMsgBox("Saved.", "ShowClass.aspx")
+    End Sub
 
 End Class

@@ -545,4 +545,30 @@ End Function
         Sytavex_Net_InitIncludeFiles()
         Call Sytavex_Net_Page_Init()
     End Sub
+    '过滤设置: 禁止注册的用户名、过滤的不良词语、禁止的用户与IP, 各以 | 分隔; Action=Save 保存
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        If Request.QueryString("Action") = "Save" Then
+            Dim cmd = Interaction.CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "update Sytavex_Filter set Nostr=?,Badstr=?,LimitUser=?,LimitIP=?"
+            For Each name In New String() {"Nostr", "Badstr", "LimitUser", "LimitIP"}
+                cmd.Parameters.Append(cmd.CreateParameter(name, 203, 1, 10000, Trim(Request.Form(name))))
+            Next
+            cmd.Execute()
+            ReturnMsgBox("Saved.", "SysBadStr.aspx")
+        End If
+        sql = "select Nostr,Badstr,LimitUser,LimitIP from Sytavex_Filter"
+        rs = Conn.Execute(sql)
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Filter lists</title></head><body><h3>Filter lists (entries separated by |)</h3><form method=""post"" action=""SysBadStr.aspx?Action=Save"">")
+        Response.Write("<p>Names that may not register:<br /><textarea name=""Nostr"" rows=""4"" cols=""80"">" & Server.HtmlEncode(rs("Nostr") & "") & "</textarea></p>")
+        Response.Write("<p>Bad words:<br /><textarea name=""Badstr"" rows=""4"" cols=""80"">" & Server.HtmlEncode(rs("Badstr") & "") & "</textarea></p>")
+        Response.Write("<p>Blocked user names:<br /><textarea name=""LimitUser"" rows=""4"" cols=""80"">" & Server.HtmlEncode(rs("LimitUser") & "") & "</textarea></p>")
+        Response.Write("<p>Blocked IP addresses:<br /><textarea name=""LimitIP"" rows=""4"" cols=""80"">" & Server.HtmlEncode(rs("LimitIP") & "") & "</textarea></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
 End Class

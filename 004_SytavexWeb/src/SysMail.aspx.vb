@@ -660,4 +660,38 @@ Public ASPX_Admin_Function As _Admin_Function
     Public Function strAnsi2Unicode(ByRef asContents As Object) As Object
         Return ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
-    End Class
+        '邮件设置: 邮件组件(1 JMail, 2 CDONTS, 3, 4 CDO)、服务器、帐号、密码与发信地址; Action=Save 保存
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        If Request.QueryString("Action") = "Save" Then
+            Dim cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "update Sytavex_MailConfig set MailObject=?,MailServer=?,MailName=?,MailPassword=?,MailAddress=?"
+            cmd.Parameters.Append(cmd.CreateParameter("object", 3, 1, 4, CInt(Val(Request.Form("MailObject")))))
+            cmd.Parameters.Append(cmd.CreateParameter("server", 202, 1, 100, Trim(Request.Form("MailServer"))))
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 100, Trim(Request.Form("MailName"))))
+            cmd.Parameters.Append(cmd.CreateParameter("password", 202, 1, 100, Trim(Request.Form("MailPassword"))))
+            cmd.Parameters.Append(cmd.CreateParameter("address", 202, 1, 100, Trim(Request.Form("MailAddress"))))
+            cmd.Execute()
+            ReturnMsgBox("Saved.", "SysMail.aspx")
+        End If
+        sql = "select MailObject,MailServer,MailName,MailPassword,MailAddress from Sytavex_MailConfig"
+        rs = Conn.Execute(sql)
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Mail settings</title></head><body><h3>Mail settings</h3><form method=""post"" action=""SysMail.aspx?Action=Save"">")
+        Response.Write("<p>Component: <select name=""MailObject"">")
+        Dim names = New String() {"JMail", "CDONTS", "Component 3", "CDO"}
+        For i As Integer = 1 To 4
+            Response.Write("<option value=""" & i & """" & IIf(CInt(rs("MailObject")) = i, " selected=""selected""", "") & ">" & names(i - 1) & "</option>")
+        Next
+        Response.Write("</select></p>")
+        Response.Write("<p>Server: <input type=""text"" name=""MailServer"" value=""" & Server.HtmlEncode(rs("MailServer") & "") & """ /></p>")
+        Response.Write("<p>User name: <input type=""text"" name=""MailName"" value=""" & Server.HtmlEncode(rs("MailName") & "") & """ /></p>")
+        Response.Write("<p>Password: <input type=""password"" name=""MailPassword"" value=""" & Server.HtmlEncode(rs("MailPassword") & "") & """ /></p>")
+        Response.Write("<p>Sender address: <input type=""text"" name=""MailAddress"" value=""" & Server.HtmlEncode(rs("MailAddress") & "") & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+    End Sub
+
+End Class

@@ -1,4 +1,4 @@
-Partial Class _Admin_DBConfig
+Partial Public Class _Admin_DBConfig
     Inherits System.Web.UI.Page
     '****************************************************
     '参数定义
@@ -539,4 +539,20 @@ Partial Class _Admin_DBConfig
     Public Function strAnsi2Unicode(ByRef asContents)
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
+    '数据库设置: 数据库类型、文件、大小与修改时间(只读)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        IsSqlDataBase = 0
+        DataBaseName = DB
+        Dim file = New System.IO.FileInfo(Server.MapPath("~/" & DataBaseName))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Database settings</title></head><body><h3>Database settings</h3><table border=""1"">")
+        Response.Write("<tr><td>Database type</td><td>" & IIf(IsSqlDataBase = 1, "SQL Server", "File database (Access SQL through ADODB, kept in SQLite)") & "</td></tr>")
+        Response.Write("<tr><td>Database file</td><td>" & Server.HtmlEncode(DataBaseName) & "</td></tr>")
+        Response.Write("<tr><td>Size</td><td>" & file.Length & " bytes</td></tr>")
+        Response.Write("<tr><td>Last changed</td><td>" & file.LastWriteTime.ToString("yyyy-MM-dd HH:mm:ss") & "</td></tr>")
+        Response.Write("</table><p><a href=""DBManage.aspx"">Back up, restore or compact the database</a></p></body></html>")
+    End Sub
+
 End Class

@@ -535,4 +535,36 @@ End Function
 Public Function strAnsi2Unicode(Byref asContents)
  Return ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 End Function
+'数据库维护: Action=BackUp 复制数据库文件到 data/backup/, Action=Restore&File= 把备份复制回来, Action=Compact 压缩(VACUUM); 页面列出备份文件
+Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+    ASPX_Admin_Function.Sytavex_Net_Page_Init()
+    AccessSource = Server.MapPath("~/" & DB)
+    BackUpFiles = Server.MapPath("~/data/backup")
+    System.IO.Directory.CreateDirectory(BackUpFiles)
+    Select Case Request.QueryString("Action")
+        Case "BackUp"
+            BackUpFile = "Sytavex_" & Now.ToString("yyyyMMddHHmmss") & ".db"
+            System.IO.File.Copy(AccessSource, System.IO.Path.Combine(BackUpFiles, BackUpFile), True)
+            ReturnMsgBox("Backed up as " & BackUpFile & ".", "DBManage.aspx")
+        Case "Restore"
+            BackUpFile = System.IO.Path.Combine(BackUpFiles, System.IO.Path.GetFileName(Request.QueryString("File") & ""))
+            If Not System.IO.File.Exists(BackUpFile) Then ReturnMsgBox("No such backup.", "DBManage.aspx")
+            CloseConn()
+            System.IO.File.Copy(BackUpFile, AccessSource, True)
+            ReturnMsgBox("Restored.", "DBManage.aspx")
+        Case "Compact"
+            Dim before = New System.IO.FileInfo(AccessSource).Length
+            Conn.Execute("VACUUM")
+            ReturnMsgBox("Compacted: " & before & " bytes before, " & New System.IO.FileInfo(AccessSource).Length & " bytes after.", "DBManage.aspx")
+    End Select
+    Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Database</title></head><body><h3>Database " & Server.HtmlEncode(DB) & " (" & New System.IO.FileInfo(AccessSource).Length & " bytes)</h3>")
+    Response.Write("<p><a href=""DBManage.aspx?Action=BackUp"">Back up</a> | <a href=""DBManage.aspx?Action=Compact"">Compact</a></p><table border=""1""><tr><th>Backup</th><th>Size</th><th></th></tr>")
+    For Each f In New System.IO.DirectoryInfo(BackUpFiles).GetFiles("*.db")
+        Response.Write("<tr><td>" & f.Name & "</td><td>" & f.Length & "</td><td><a href=""DBManage.aspx?Action=Restore&amp;File=" & f.Name & """ onclick=""return confirm('Restore this backup?')"">Restore</a></td></tr>")
+    Next
+    Response.Write("</table></body></html>")
+End Sub
+
 End Class

@@ -677,4 +677,31 @@ Partial Public Class _Admin_ExtClass
 #End Region
 #End Region
 
+    '扩展类别列表: 顶级类别下列出其子类, 每行可改名称、上级与排序或删除, 底部添加; 都提交到 ExtClassUpdate.aspx(保存后重新生成)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim tops = "<option value=""0"">(top level)</option>"
+        rs = Conn.Execute("select ID,ClassName from Sytavex_ExtClass where ParentID=0 order by Orders,ID")
+        Do While Not rs.EOF
+            tops = tops & "<option value=""" & rs("ID") & """>" & Server.HtmlEncode(rs("ClassName") & "") & "</option>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Extension classes</title></head><body><h3>Extension classes</h3>")
+        sql = "select ID,ClassName,ParentID,Orders from Sytavex_ExtClass order by iif(ParentID=0,ID,ParentID),ParentID,Orders,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<form method=""post"" action=""ExtClassUpdate.aspx?Action=Edit&amp;ID=" & i & """><p>" & IIf(rs("ParentID") = 0, "", "&nbsp;&nbsp;-- ") & i & ": <input type=""text"" name=""ClassName"" value=""" & Server.HtmlEncode(rs("ClassName") & "") & """ />")
+            Response.Write(" Parent: <select name=""ParentID"">" & Replace(tops, "value=""" & rs("ParentID") & """>", "value=""" & rs("ParentID") & """ selected=""selected"">") & "</select>")
+            Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""" & rs("Orders") & """ /> <input type=""submit"" value=""Save"" /> <a href=""ExtClassUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a></p></form>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<form method=""post"" action=""ExtClassUpdate.aspx?Action=Add""><p>New class: <input type=""text"" name=""ClassName"" /> Parent: <select name=""ParentID"">" & tops & "</select>")
+        Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /> <input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
 End Class

@@ -516,4 +516,22 @@ Partial Public Class _Admin_ShowClass
 	Public Function strAnsi2Unicode(ByRef asContents)
 		strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 	End Function
+    '显示类别列表: 每行可改名称与排序或删除, 底部添加; 都提交到 ShowUpdate.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Display classes</title></head><body><h3>Display classes</h3>")
+        sql = "select ID,ClassName,Orders from Sytavex_ShowClass order by Orders,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<form method=""post"" action=""ShowUpdate.aspx?Action=Edit&amp;ID=" & i & """><p>" & i & ": <input type=""text"" name=""ClassName"" value=""" & Server.HtmlEncode(rs("ClassName") & "") & """ />")
+            Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""" & rs("Orders") & """ /> <input type=""submit"" value=""Save"" /> <a href=""ShowUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a></p></form>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<form method=""post"" action=""ShowUpdate.aspx?Action=Add""><p>New class: <input type=""text"" name=""ClassName"" /> Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /> <input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
 End Class

@@ -555,6 +555,17 @@ Partial Public Class _Admin_Top
         ' Links, ads, polls, feedback, mailing list
         ' Members and orders
         ' Skins, settings and database
+        Response.Write("<a href=""/Admin/Css.aspx"" target=""main"">Style sheet</a> | ")
+        Response.Write("<a href=""/Admin/ShowClass.aspx"" target=""main"">Display classes</a> | ")
+        Response.Write("<a href=""/Admin/ExtClass.aspx"" target=""main"">Extension classes</a> | ")
+        Response.Write("<a href=""/Admin/Keyword.aspx"" target=""main"">Keyword links</a> | ")
+        Response.Write("<a href=""/Admin/SysLanguage.aspx"" target=""main"">Language</a> | ")
+        Response.Write("<a href=""/Admin/SysMail.aspx"" target=""main"">Mail settings</a> | ")
+        Response.Write("<a href=""/Admin/SysBadStr.aspx"" target=""main"">Filter lists</a> | ")
+        Response.Write("<a href=""/Admin/ServiceQQ.aspx"" target=""main"">Service QQ</a> | ")
+        Response.Write("<a href=""/Admin/DBConfig.aspx"" target=""main"">Database settings</a> | ")
+        Response.Write("<a href=""/Admin/DBManage.aspx"" target=""main"">Back up and compact</a> | ")
+        Response.Write("<a href=""/Admin/editor_smile.aspx"" target=""main"">Smileys</a> | ")
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
         Response.Write("</body></html>")
     End Sub

@@ -93,9 +93,8 @@ Partial Public Class _Admin_Keyword
     Public Shared ReadOnly Property Charsetutf8() As Object
         Get
             ' In VB, "\n" is a backslash followed by n, not a line break, and a doubled quote
-            ' yields one quote. With CharSet = "utf-8" the result is "\ntype="text/html"
-            ' charset="utf-8"\n. CharSet is read again on every access.
-            Return """\ntype=""text/html"" charset=""" & CharSet & """\n"
+            ' yields one quote. The result is "\ntype="text/html" charset="utf-8"\n.
+            Return """\ntype=""text/html"" charset=""" & "utf-8" & """\n"
         End Get
     End Property
 
@@ -605,4 +604,24 @@ Partial Public Class _Admin_Keyword
         ' previous line has run, those members throw NullReferenceException.
         Sytavex_Net_Page_Init()
     End Sub
+    '关键字链接列表: 每行可改关键字、链接与排序或删除, 底部添加; 都提交到 KeywordUpdate.aspx(保存后重新生成)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Keyword links</title></head><body><h3>Keyword links</h3>")
+        sql = "select ID,Keyword,LinkUrl,Orders from Sytavex_Keyword order by Orders,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<form method=""post"" action=""KeywordUpdate.aspx?Action=Edit&amp;ID=" & i & """><p>" & i & ": <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(rs("Keyword") & "") & """ />")
+            Response.Write(" Link: <input type=""text"" name=""LinkUrl"" size=""40"" value=""" & Server.HtmlEncode(rs("LinkUrl") & "") & """ />")
+            Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""" & rs("Orders") & """ /> <input type=""submit"" value=""Save"" /> <a href=""KeywordUpdate.aspx?Action=Del&amp;ID=" & i & """>Delete</a></p></form>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("<form method=""post"" action=""KeywordUpdate.aspx?Action=Add""><p>New keyword: <input type=""text"" name=""Keyword"" /> Link: <input type=""text"" name=""LinkUrl"" size=""40"" value=""http://"" />")
+        Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /> <input type=""submit"" value=""Add"" /></p></form></body></html>")
+    End Sub
+
 End Class
