@@ -1,4 +1,4 @@
-Partial Class _Admin_SkinAdd
+Partial Public Class _Admin_SkinAdd
     Inherits System.Web.UI.Page
     '公共变量
     Public Sytavex_Net_Host_Class_Object as Object
@@ -484,4 +484,43 @@ Public Const BITS_TO_A_WORD = 32
 		Function strAnsi2Unicode(byref asContents)
 				strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 		End Function
+    '添加模板: 表单选皮肤(SkinID)与页面类型(ParentID 1-12), 填名称、文件名、排序与模板内容; Action=Save 保存(名称与内容不能为空)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim kinds = New String() {"", "Article list", "Article page", "Single page", "Picture list", "Product list", "Product page", "Shop list", "Shop page", "Download list", "Download page", "Job list", "Job page"}
+        If Request.QueryString("Action") = "Save" Then
+            SkinName = Trim(Request.Form("SkinName")) : Skinstr = Request.Form("Skinstr") & "" : FName = Trim(Request.Form("FName"))
+            If SkinName = "" Or Skinstr = "" Then ReturnMsgBox("The name and the template must not be empty.", "")
+            Dim cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "insert into Sytavex_SkinClass (SkinID,ParentID,SkinName,Skinstr,FName,Orders) values (?,?,?,?,?,?)"
+            cmd.Parameters.Append(cmd.CreateParameter("skin", 3, 1, 4, CInt(Val(Request.Form("SkinID")))))
+            cmd.Parameters.Append(cmd.CreateParameter("kind", 3, 1, 4, CInt(Val(Request.Form("ParentID")))))
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, SkinName))
+            cmd.Parameters.Append(cmd.CreateParameter("str", 203, 1, 1000000, Skinstr))
+            cmd.Parameters.Append(cmd.CreateParameter("fname", 202, 1, 50, FName))
+            cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+            cmd.Execute()
+            ReturnMsgBox("Saved.", "SkinList.aspx?SkinID=" & CInt(Val(Request.Form("SkinID"))))
+        End If
+        i = CInt(Val(Request.QueryString("SkinID")))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add template</title></head><body><h3>Add template</h3><form method=""post"" action=""SkinAdd.aspx?Action=Save"">")
+        Response.Write("<p>Skin: <select name=""SkinID"">")
+        sql_c = "select ID,SkinName from Sytavex_Skin order by ID"
+        rs_c = Conn.Execute(sql_c)
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & IIf(rs_c("ID") = i, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("SkinName") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select> Kind: <select name=""ParentID"">")
+        For j = 1 To 12
+            Response.Write("<option value=""" & j & """>" & kinds(j) & "</option>")
+        Next
+        Response.Write("</select></p><p>Name: <input type=""text"" name=""SkinName"" /> File name: <input type=""text"" name=""FName"" /> Order: <input type=""text"" name=""Orders"" size=""4"" value=""0"" /></p>")
+        Response.Write("<p>Template:<br /><textarea name=""Skinstr"" rows=""20"" cols=""100""></textarea></p><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+    End Sub
+
 END Class

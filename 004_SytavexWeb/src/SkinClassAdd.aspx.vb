@@ -1,4 +1,4 @@
-Partial Class _Admin_SkinClassAdd
+Partial Public Class _Admin_SkinClassAdd
 Inherits System.Web.UI.Page
 
 '申明共用变量
@@ -540,4 +540,33 @@ End Function
 Public Overloads Function strAnsi2Unicode(ByRef asContents)
     Return Me.ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 End Function
+'添加皮肤: 名称、代码、作者、预览图、CSS/JS、页头、页脚、首页、搜索页与网站地图模板; Action=Save 保存(名称不能为空)
+Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+    ASPX_Admin_Function.Sytavex_Net_Page_Init()
+    If Request.QueryString("Action") = "Save" Then
+        SkinTitle = Trim(Request.Form("SkinTitle")) : SkinCode = Trim(Request.Form("SkinCode")) : SkinAuthor = Trim(Request.Form("SkinAuthor"))
+        FileUrl1 = Trim(Request.Form("FileUrl1")) : FileUrl2 = Trim(Request.Form("FileUrl2"))
+        CssJsStr = Request.Form("CssJsStr") & "" : HeaderStr = Request.Form("HeaderStr") & "" : BottomStr = Request.Form("BottomStr") & ""
+        IndexStr = Request.Form("IndexStr") & "" : SiteMapStr = Request.Form("SiteMapStr") & ""
+        If SkinTitle = "" Then ReturnMsgBox("The skin name must not be empty.", "")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into Sytavex_Skin (SkinName,SkinCode,SkinAuthor,FileUrl1,FileUrl2,cssjs,header,bottom,indextemplate,searchtemplate,sitemaptemplate) values (?,?,?,?,?,?,?,?,?,?,?)"
+        For Each v In New Object() {SkinTitle, SkinCode, SkinAuthor, FileUrl1, FileUrl2, CssJsStr, HeaderStr, BottomStr, IndexStr, Request.Form("SearchStr") & "", SiteMapStr}
+            cmd.Parameters.Append(cmd.CreateParameter("", 203, 1, 1000000, v))
+        Next
+        cmd.Execute()
+        ReturnMsgBox("Saved.", "SkinList.aspx")
+    End If
+    Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add skin</title></head><body><h3>Add skin</h3><form method=""post"" action=""SkinClassAdd.aspx?Action=Save"">")
+    Response.Write("<p>Name: <input type=""text"" name=""SkinTitle"" /> Code: <input type=""text"" name=""SkinCode"" /> Author: <input type=""text"" name=""SkinAuthor"" /></p>")
+    Response.Write("<p>Preview picture: <input type=""text"" name=""FileUrl1"" size=""40"" /> Large preview: <input type=""text"" name=""FileUrl2"" size=""40"" /></p>")
+    For Each f In New String() {"CssJsStr|CSS and script", "HeaderStr|Header", "BottomStr|Footer", "IndexStr|Home page template", "SearchStr|Search page template", "SiteMapStr|Site map template"}
+        Response.Write("<p>" & Split(f, "|")(1) & ":<br /><textarea name=""" & Split(f, "|")(0) & """ rows=""8"" cols=""100""></textarea></p>")
+    Next
+    Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+End Sub
+
 End Class

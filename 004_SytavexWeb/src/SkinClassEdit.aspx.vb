@@ -495,4 +495,41 @@ Partial Public Class _Admin_SkinClassEdit
 		return ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
 	End Function
 
+	'修改皮肤: ID= 的皮肤表单(名称、代码、作者、预览图、CSS/JS、页头、页脚、首页、搜索页与网站地图模板); Action=Save&ID= 保存(名称不能为空)
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		Dim fields = New String() {"SkinName|Name", "SkinCode|Code", "SkinAuthor|Author", "FileUrl1|Preview picture", "FileUrl2|Large preview", "cssjs|CSS and script", "header|Header", "bottom|Footer", "indextemplate|Home page template", "searchtemplate|Search page template", "sitemaptemplate|Site map template"}
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		ID = CInt(Val(Request.QueryString("ID")))
+		If Request.QueryString("Action") = "Save" Then
+			If Trim(Request.Form("SkinName")) = "" Then ReturnMsgBox("The skin name must not be empty.", "")
+			sql = "update Sytavex_Skin set "
+			For Each f In fields
+				sql = sql & Split(f, "|")(0) & "=?,"
+				cmd.Parameters.Append(cmd.CreateParameter("", 203, 1, 1000000, Request.Form(Split(f, "|")(0)) & ""))
+			Next
+			cmd.CommandText = Left(sql, Len(sql) - 1) & " where ID=?"
+			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+			cmd.Execute()
+			ReturnMsgBox("Saved.", "SkinList.aspx")
+		End If
+		cmd.CommandText = "select * from Sytavex_Skin where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+		rs = cmd.Execute()
+		If rs.EOF Then ReturnMsgBox("No such skin.", "SkinList.aspx")
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit skin</title></head><body><h3>Edit skin " & ID & "</h3><form method=""post"" action=""SkinClassEdit.aspx?Action=Save&amp;ID=" & ID & """>")
+		For Each f In fields
+			If Array.IndexOf(fields, f) < 5 Then
+				Response.Write("<p>" & Split(f, "|")(1) & ": <input type=""text"" name=""" & Split(f, "|")(0) & """ size=""40"" value=""" & Server.HtmlEncode(rs(Split(f, "|")(0)) & "") & """ /></p>")
+			Else
+				Response.Write("<p>" & Split(f, "|")(1) & ":<br /><textarea name=""" & Split(f, "|")(0) & """ rows=""8"" cols=""100"">" & Server.HtmlEncode(rs(Split(f, "|")(0)) & "") & "</textarea></p>")
+			End If
+		Next
+		Response.Write("<p><a href=""SkinList.aspx?SkinID=" & ID & """>Templates of this skin</a></p><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+		rs.Close()
+	End Sub
+
 End Class

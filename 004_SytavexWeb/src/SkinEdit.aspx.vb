@@ -539,4 +539,41 @@ Partial Public Class _Admin_SkinEdit
         Sytavex_Net_InitIncludeFiles()    '初始化所有类
         Sytavex_Net_Page_Init()
     End Sub
+    '修改模板: ID= 的模板表单(页面类型、名称、文件名、排序与模板内容); Action=Save&ID= 保存(名称与内容不能为空)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim kinds = New String() {"", "Article list", "Article page", "Single page", "Picture list", "Product list", "Product page", "Shop list", "Shop page", "Download list", "Download page", "Job list", "Job page"}
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        i = CInt(Val(Request.QueryString("ID")))
+        If Request.QueryString("Action") = "Save" Then
+            If Trim(Request.Form("SkinName")) = "" Or Request.Form("Skinstr") & "" = "" Then ReturnMsgBox("The name and the template must not be empty.", "")
+            cmd.CommandText = "update Sytavex_SkinClass set ParentID=?,SkinName=?,Skinstr=?,FName=?,Orders=? where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("kind", 3, 1, 4, CInt(Val(Request.Form("ParentID")))))
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, Trim(Request.Form("SkinName"))))
+            cmd.Parameters.Append(cmd.CreateParameter("str", 203, 1, 1000000, Request.Form("Skinstr") & ""))
+            cmd.Parameters.Append(cmd.CreateParameter("fname", 202, 1, 50, Trim(Request.Form("FName"))))
+            cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            cmd.Execute()
+            ReturnMsgBox("Saved.", "SkinList.aspx")
+        End If
+        sqle = "select ID,SkinID,ParentID,SkinName,Skinstr,FName,Orders from Sytavex_SkinClass where ID=?"
+        cmd.CommandText = sqle
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rse = cmd.Execute()
+        If rse.EOF Then ReturnMsgBox("No such template.", "SkinList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit template</title></head><body><h3>Edit template " & i & " of skin " & rse("SkinID") & "</h3><form method=""post"" action=""SkinEdit.aspx?Action=Save&amp;ID=" & i & """>")
+        Response.Write("<p>Kind: <select name=""ParentID"">")
+        For j = 1 To 12
+            Response.Write("<option value=""" & j & """" & IIf(CInt(rse("ParentID")) = j, " selected=""selected""", "") & ">" & kinds(j) & "</option>")
+        Next
+        Response.Write("</select></p><p>Name: <input type=""text"" name=""SkinName"" value=""" & Server.HtmlEncode(rse("SkinName") & "") & """ /> File name: <input type=""text"" name=""FName"" value=""" & Server.HtmlEncode(rse("FName") & "") & """ />")
+        Response.Write(" Order: <input type=""text"" name=""Orders"" size=""4"" value=""" & rse("Orders") & """ /></p>")
+        Response.Write("<p>Template:<br /><textarea name=""Skinstr"" rows=""20"" cols=""100"">" & Server.HtmlEncode(rse("Skinstr") & "") & "</textarea></p><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rse.Close()
+    End Sub
+
 End Class

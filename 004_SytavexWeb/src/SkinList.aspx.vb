@@ -531,4 +531,66 @@ Sytavex_Net_Host_Class_Object = Me
  ' By this point all three helpers exist, so any pass-through member on the page can be called.
  Sytavex_Net_Page_Init()
 End Sub
+'皮肤与模板: 列出每套皮肤(Sytavex_Skin)及其各类页面模板(Sytavex_SkinClass, ParentID 为页面类型); SkinID= 只列这套皮肤, ParentID= 只列这类模板
+'Action=Use&ID= 设为当前皮肤(下次生成时使用), Action=DelSkin&ID= 删除皮肤及其模板(当前皮肤不能删), Action=Del&ID= 删除模板
+Public Sub Sytavex_Net_Page_Init()
+ ASPX_Conn.Sytavex_Net_Page_Init()
+ ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+ ASPX_Admin_Function.Sytavex_Net_Page_Init()
+ Dim kinds = New String() {"", "Article list", "Article page", "Single page", "Picture list", "Product list", "Product page", "Shop list", "Shop page", "Download list", "Download page", "Job list", "Job page"}
+ Dim Action = Request.QueryString("Action"), cmd
+ i = CInt(Val(Request.QueryString("ID")))
+ Select Case Action
+  Case "Use" : sqlcon = "update Sytavex_Setting set SysSkinID=?"
+  Case "DelSkin" : sqlcon = "delete from Sytavex_SkinClass where SkinID=?;delete from Sytavex_Skin where ID=?"
+  Case "Del" : sqlcon = "delete from Sytavex_SkinClass where ID=?"
+ End Select
+ If sqlcon <> "" Then
+  rs = Conn.Execute("select SysSkinID from Sytavex_Setting")
+  If Action = "DelSkin" And CInt(rs("SysSkinID")) = i Then ReturnMsgBox("The active skin cannot be deleted.", "SkinList.aspx")
+  rs.Close()
+  For Each s In Split(sqlcon, ";")
+   cmd = CreateObject("ADODB.Command")
+   cmd.ActiveConnection = Conn
+   cmd.CommandText = s
+   cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+   cmd.Execute()
+  Next
+  ReturnMsgBox(IIf(Action = "Use", "The skin is now in use.", "Deleted."), "SkinList.aspx")
+ End If
+ SkinID = CInt(Val(Request.QueryString("SkinID")))
+ ParentID = CInt(Val(Request.QueryString("ParentID")))
+ Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Skins and templates</title></head><body><p><a href=""SkinClassAdd.aspx"">Add skin</a></p>")
+ cmd = CreateObject("ADODB.Command")
+ cmd.ActiveConnection = Conn
+ cmd.CommandText = "select s.ID,s.SkinName,iif(s.ID=t.SysSkinID,1,0) as Active from Sytavex_Skin s,Sytavex_Setting t where s.ID=? or ?=0 order by s.ID"
+ cmd.Parameters.Append(cmd.CreateParameter("skin", 3, 1, 4, SkinID))
+ cmd.Parameters.Append(cmd.CreateParameter("all", 3, 1, 4, SkinID))
+ rs = cmd.Execute()
+ Do While Not rs.EOF
+  iii = rs("ID")
+  Response.Write("<h3>" & iii & ": " & Server.HtmlEncode(rs("SkinName") & "") & IIf(rs("Active") = 1, " (in use)", "") & "</h3><p><a href=""SkinClassEdit.aspx?ID=" & iii & """>Edit skin</a>")
+  If rs("Active") = 0 Then Response.Write(" | <a href=""SkinList.aspx?Action=Use&amp;ID=" & iii & """>Use this skin</a> | <a href=""SkinList.aspx?Action=DelSkin&amp;ID=" & iii & """ onclick=""return confirm('Delete this skin?')"">Delete skin</a>")
+  Response.Write(" | <a href=""SkinAdd.aspx?SkinID=" & iii & """>Add template</a></p><table border=""1""><tr><th>ID</th><th>Kind</th><th>Name</th><th>File name</th><th>Order</th><th></th></tr>")
+  cmd = CreateObject("ADODB.Command")
+  cmd.ActiveConnection = Conn
+  cmd.CommandText = "select ID,ParentID,SkinName,FName,Orders from Sytavex_SkinClass where SkinID=? and (ParentID=? or ?=0) order by ParentID,Orders,ID"
+  cmd.Parameters.Append(cmd.CreateParameter("skin", 3, 1, 4, iii))
+  cmd.Parameters.Append(cmd.CreateParameter("kind", 3, 1, 4, ParentID))
+  cmd.Parameters.Append(cmd.CreateParameter("all", 3, 1, 4, ParentID))
+  rs_c = cmd.Execute()
+  Do While Not rs_c.EOF
+   j = CInt(rs_c("ParentID"))
+   Response.Write("<tr><td>" & rs_c("ID") & "</td><td>" & IIf(j >= 1 And j <= 12, kinds(j), j) & "</td><td>" & Server.HtmlEncode(rs_c("SkinName") & "") & "</td><td>" & Server.HtmlEncode(rs_c("FName") & "") & "</td><td>" & rs_c("Orders"))
+   Response.Write("</td><td><a href=""SkinEdit.aspx?ID=" & rs_c("ID") & """>Edit</a> <a href=""SkinList.aspx?Action=Del&amp;ID=" & rs_c("ID") & """ onclick=""return confirm('Delete this template?')"">Delete</a></td></tr>")
+   rs_c.MoveNext()
+  Loop
+  rs_c.Close()
+  Response.Write("</table>")
+  rs.MoveNext()
+ Loop
+ rs.Close()
+ Response.Write("</body></html>")
+End Sub
+
 End Class

@@ -4,7 +4,7 @@ Imports System.Web.UI
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.Web.mail
-Partial Class _Admin_SkinClassList
+Partial Public Class _Admin_SkinClassList
     Inherits System.Web.UI.Page
     Public ASPX_Conn As _Conn
     Public Sytavex_Net_Host_Class_Object
@@ -569,4 +569,32 @@ Partial Class _Admin_SkinClassList
     Public AdminCheckID, AdminCheckUserName, AdminCheckPassWord, AdminCheckIsAdmin, AdminCheckLoginState '验证是否登陆部分需要用到的变量'
 
 #End Region
+    '皮肤列表(分页, 每页 Max 个): 预览图、名称、作者, 链接到修改、模板与设为当前皮肤(SkinList.aspx?Action=Use)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        sql = "select ID,SkinName,SkinAuthor,FileUrl1 from Sytavex_Skin order by ID"
+        rs = CreateObject(_Inc_Const.CE_RS)
+        rs.Open(sql, Conn, 1, 1)
+        Total = rs.RecordCount
+        P = Request.QueryString("page")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Skins</title></head><body><p><a href=""SkinClassAdd.aspx"">Add skin</a></p><table border=""1"">")
+        Dim pager = ShowPage(Total, Max, P, Num)
+        If Total > 0 Then
+            rs.PageSize = Max
+            rs.AbsolutePage = Math.Min(Math.Max(1, CInt(Val(P & ""))), Num)
+        End If
+        iii = 0
+        Do While Not rs.EOF And iii < Max
+            SkinPreview = rs("FileUrl1") & ""
+            Response.Write("<tr><td>" & IIf(SkinPreview = "", "", "<img src=""" & Server.HtmlEncode(SkinPreview) & """ width=""120"" />") & "</td><td>" & rs("ID") & ": " & Server.HtmlEncode(rs("SkinName") & "") & "</td><td>" & Server.HtmlEncode(rs("SkinAuthor") & ""))
+            Response.Write("</td><td><a href=""SkinClassEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""SkinList.aspx?SkinID=" & rs("ID") & """>Templates</a> <a href=""SkinList.aspx?Action=Use&amp;ID=" & rs("ID") & """>Use</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><p>" & pager & "</p></body></html>")
+    End Sub
+
 End Class

@@ -557,6 +557,8 @@ Partial Public Class _Admin_Top
         ' Links, ads, polls, feedback, mailing list
         ' Members and orders
         ' Skins, settings and database
+        Response.Write("<a href=""/Admin/SkinList.aspx"" target=""main"">Skins and templates</a> | ")
+        Response.Write("<a href=""/Admin/SkinClassAdd.aspx"" target=""main"">Add skin</a> | ")
         Response.Write("<a href=""/Admin/Css.aspx"" target=""main"">Style sheet</a> | ")
         Response.Write("<a href=""/Admin/ShowClass.aspx"" target=""main"">Display classes</a> | ")
         Response.Write("<a href=""/Admin/ExtClass.aspx"" target=""main"">Extension classes</a> | ")

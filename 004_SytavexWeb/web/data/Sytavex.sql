@@ -166,6 +166,11 @@ INSERT INTO Sytavex_ShowClass (ClassName, Orders) VALUES ('Recommended', 1), ('H
 CREATE TABLE Sytavex_ExtClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, ParentID INTEGER DEFAULT 0, Orders INTEGER DEFAULT 0);
 -- Keyword links (Admin/keyword.aspx): the generator's Keyword turns each Keyword in content into a link to LinkUrl.
 CREATE TABLE Sytavex_Keyword (ID INTEGER PRIMARY KEY AUTOINCREMENT, Keyword TEXT, LinkUrl TEXT, Orders INTEGER DEFAULT 0);
+-- Skins (Admin/SkinClassAdd.aspx, SkinClassEdit.aspx): the skin's code, author and two preview pictures.
+ALTER TABLE Sytavex_Skin ADD COLUMN SkinCode TEXT;
+ALTER TABLE Sytavex_Skin ADD COLUMN SkinAuthor TEXT;
+ALTER TABLE Sytavex_Skin ADD COLUMN FileUrl1 TEXT;
+ALTER TABLE Sytavex_Skin ADD COLUMN FileUrl2 TEXT;
 -- Service QQ numbers (Admin/ServiceQQ.aspx).
 CREATE TABLE Sytavex_ServiceQQ (ID INTEGER PRIMARY KEY AUTOINCREMENT, QQName TEXT, QQNum TEXT, Orders INTEGER DEFAULT 0);
 -- Administrators: PassWord is the lower-case 32-hex MD5 of the password; /Install.aspx adds the first.

@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="false" ValidateRequest="false" Inherits="Sytavex.Web._Admin_SkinClassAdd" %>
