@@ -156,6 +156,32 @@ CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, 
 -- Generator and front pages.
 -- Articles, products and images, job openings and applications, downloads.
 -- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
+-- Link classes (Admin/LinkClass.aspx).
+CREATE TABLE Sytavex_LinkClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, OrderID INTEGER DEFAULT 0);
+-- Links (Admin/LinkList.aspx): ClassID is the link class; LinkType 0 text, 1 logo.
+CREATE TABLE Sytavex_Link (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassID INTEGER DEFAULT 0, Title TEXT, LinkUrl TEXT, LogoUrl TEXT, Intro TEXT, LinkType INTEGER DEFAULT 0, OrderID INTEGER DEFAULT 0, IsShow INTEGER DEFAULT 1, AddTime DATETIME);
+-- Ads (Admin/ADItem.aspx): ADType 0 image, 1 Flash, 2 text, 3 code.
+CREATE TABLE Sytavex_AD (ID INTEGER PRIMARY KEY AUTOINCREMENT, Title TEXT, ADType INTEGER DEFAULT 0, ADUrl TEXT, LinkUrl TEXT, ADText TEXT, Width INTEGER DEFAULT 0, Height INTEGER DEFAULT 0, IsShow INTEGER DEFAULT 1, AddTime DATETIME);
+-- Polls (Admin/Vote.aspx): VoteType 0 one choice, 1 several; a visitor votes again after TimeInterval units of IntervalType (h hours, d days).
+CREATE TABLE Sytavex_Vote (ID INTEGER PRIMARY KEY AUTOINCREMENT, Title TEXT, VoteType INTEGER DEFAULT 0, TimeInterval INTEGER DEFAULT 24, IntervalType TEXT DEFAULT 'h', IsShow INTEGER DEFAULT 1, AddTime DATETIME);
+-- Poll options: VoteNum counts the votes.
+CREATE TABLE Sytavex_VoteItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, VoteID INTEGER, ItemName TEXT, VoteNum INTEGER DEFAULT 0, OrderID INTEGER DEFAULT 0);
+-- Feedback forms (Admin/FeedClassList.aspx).
+CREATE TABLE Sytavex_FeedClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, Intro TEXT, OrderID INTEGER DEFAULT 0, AddTime DATETIME);
+-- Fields of a feedback form: ItemType 0 text, 1 text area, 2 list, 3 one choice, 4 several; ItemValue holds the choices separated by "|"; IsMust 1 = required.
+CREATE TABLE Sytavex_FeedItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassID INTEGER, ItemName TEXT, ItemType INTEGER DEFAULT 0, ItemValue TEXT, IsMust INTEGER DEFAULT 0, OrderID INTEGER DEFAULT 0);
+-- Received feedback: UserID/UserName the member who sent it (0 and empty for a guest); ReContent the answer.
+CREATE TABLE Sytavex_FeedBack (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassID INTEGER, Title TEXT, Content TEXT, ProName TEXT, ProNum INTEGER DEFAULT 0, UserID INTEGER DEFAULT 0, UserName TEXT, IP TEXT, AddTime DATETIME, IsRead INTEGER DEFAULT 0, ReContent TEXT, ReTime DATETIME);
+-- Comments on an item: SID 1 article (Sytavex_Info), 2 product (Sytavex_Product); PostID the item's ID.
+CREATE TABLE Sytavex_Comment (ID INTEGER PRIMARY KEY AUTOINCREMENT, SID INTEGER DEFAULT 1, PostID INTEGER, UserName TEXT, Content TEXT, IP TEXT, AddTime DATETIME, IsShow INTEGER DEFAULT 1);
+-- Mailing-list classes (Admin/MailListClass.aspx).
+CREATE TABLE Sytavex_MailListClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, OrderID INTEGER DEFAULT 0);
+-- Mailing-list addresses, one row per address and class.
+CREATE TABLE Sytavex_MailList (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassID INTEGER DEFAULT 0, Email TEXT, IP TEXT, AddTime DATETIME);
+-- Guestbook: IsShow 0 = only the administrator sees it; ReturnC the answer.
+CREATE TABLE Sytavex_GuestBook (ID INTEGER PRIMARY KEY AUTOINCREMENT, CID INTEGER DEFAULT 0, Title TEXT, Content TEXT, UserID INTEGER DEFAULT 0, UserName TEXT, IP TEXT, AddTime DATETIME, ReturnC TEXT, ReTime DATETIME, IsShow INTEGER DEFAULT 1);
+-- Hit counter (Counter.aspx): clicks of an item, SID as in Sytavex_Comment.
+CREATE TABLE Sytavex_Counter (ID INTEGER PRIMARY KEY AUTOINCREMENT, SID INTEGER DEFAULT 1, PostID INTEGER, Clicks INTEGER DEFAULT 0, LastTime DATETIME);
 -- Members, member levels, messages to members and orders.
 -- Member centre (shopping cart).
 -- Skin sets, display and extension classes, keywords, service numbers.
