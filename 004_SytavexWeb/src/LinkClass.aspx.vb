@@ -66,6 +66,26 @@ Partial Public Class _Admin_LinkClass
         ASPX_Admin_Function = Nothing
     End Sub
     
+    '友情链接类别: 每个类别一个修改表单, 末尾为添加表单; 提交到 LinkUpdate.aspx
+    Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Link classes</title></head><body>")
+        Response.Write("<p><a href=""LinkList.aspx"">Links</a></p><table border=""1""><tr><th>ID</th><th>Name</th><th>Order</th><th></th></tr>")
+        sql = "select ID,ClassName,OrderID from Sytavex_LinkClass order by OrderID,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><form method=""post"" action=""LinkUpdate.aspx?Action=EditClass&amp;ID=" & i & """><td>" & i & "</td>")
+            Response.Write("<td><input type=""text"" name=""ClassName"" value=""" & Server.HtmlEncode(rs("ClassName") & "") & """ /></td><td><input type=""text"" name=""OrderID"" value=""" & rs("OrderID") & """ size=""4"" /></td>")
+            Response.Write("<td><input type=""submit"" value=""Save"" /> <a href=""LinkList.aspx?CID=" & i & """>Links</a> <a href=""LinkUpdate.aspx?Action=DelClass&amp;ID=" & i & """>Delete</a></td></form></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><form method=""post"" action=""LinkUpdate.aspx?Action=AddClass""><p>New class: <input type=""text"" name=""ClassName"" /> Order: <input type=""text"" name=""OrderID"" value=""0"" size=""4"" />")
+        Response.Write(" <input type=""submit"" value=""Add class"" /></p></form></body></html>")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must be set before Sytavex_Net_InitIncludeFiles runs, because that routine copies
         ' this field into each module as it creates it. If it is moved after the call, every

@@ -1,4 +1,4 @@
-Partial Class _Admin_LinkList
+Partial Public Class _Admin_LinkList
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' Page_Load sets this to Me, and Sytavex_Net_InitIncludeFiles passes it on to each helper. It
@@ -545,6 +545,63 @@ Partial Class _Admin_LinkList
         ASPX_Admin_Page = Nothing
     End Sub
 
+    '友情链接列表(分页, CID 按类别筛选)和添加表单; 带 ID 时为该链接的修改表单; 提交到 LinkUpdate.aspx
+    Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        CID = Val(Request.QueryString("CID"))
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Link where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs = cmd.Execute()
+        Dim edit As Boolean = Not rs.EOF
+        Dim v = Function(name) If(edit, Server.HtmlEncode(rs(name) & ""), "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Links</title></head><body>")
+        Response.Write("<p><a href=""LinkClass.aspx"">Link classes</a> | <a href=""LinkList.aspx"">All links</a></p>")
+        Response.Write("<form method=""post"" action=""LinkUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
+        Response.Write("<tr><td>Class</td><td><select name=""ClassID"">")
+        sqlc = "select ID,ClassName from Sytavex_LinkClass order by OrderID,ID"
+        rsc = Conn.Execute(sqlc)
+        Do While Not rsc.EOF
+            Response.Write("<option value=""" & rsc("ID") & """" & If(rsc("ID") = If(edit, rs("ClassID"), CID), " selected=""selected""", "") & ">" & Server.HtmlEncode(rsc("ClassName") & "") & "</option>")
+            rsc.MoveNext()
+        Loop
+        rsc.Close()
+        Response.Write("</select></td></tr>")
+        Response.Write("<tr><td>Site name</td><td><input type=""text"" name=""Title"" value=""" & v("Title") & """ /></td></tr>")
+        Response.Write("<tr><td>Address</td><td><input type=""text"" name=""LinkUrl"" value=""" & v("LinkUrl") & """ /></td></tr>")
+        Response.Write("<tr><td>Logo</td><td><input type=""text"" name=""LogoUrl"" value=""" & v("LogoUrl") & """ /></td></tr>")
+        Response.Write("<tr><td>Introduction</td><td><input type=""text"" name=""Intro"" value=""" & v("Intro") & """ /></td></tr>")
+        Response.Write("<tr><td>Shown as</td><td><select name=""LinkType""><option value=""0"">Text</option><option value=""1""" & If(v("LinkType") = "1", " selected=""selected""", "") & ">Logo</option></select></td></tr>")
+        Response.Write("<tr><td>Order</td><td><input type=""text"" name=""OrderID"" value=""" & If(edit, v("OrderID"), "0") & """ /></td></tr>")
+        Response.Write("<tr><td>Shown</td><td><input type=""checkbox"" name=""IsShow"" value=""1""" & If(Not edit OrElse v("IsShow") <> "0", " checked=""checked""", "") & " /></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""" & If(edit, "Save link", "Add link") & """ /></p></form>")
+        rs.Close()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select L.ID,L.Title,L.LinkUrl,L.OrderID,L.IsShow,C.ClassName from Sytavex_Link L left join Sytavex_LinkClass C on L.ClassID=C.ID where ?=0 or L.ClassID=? order by L.OrderID,L.ID"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        rs = cmd.Execute()
+        rs.PageSize = 20
+        Dim P = Val(Request.QueryString("page")), Num = 0
+        Response.Write("<p>" & ShowPage(rs.RecordCount, rs.PageSize, P, Num) & "</p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Class</th><th>Site name</th><th>Address</th><th>Order</th><th>Shown</th><th></th></tr>")
+        If P > Num Then P = Num
+        If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+        iii = 0
+        Do While Not rs.EOF And iii < rs.PageSize
+            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("ClassName") & "") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & Server.HtmlEncode(rs("LinkUrl") & ""))
+            Response.Write("</td><td>" & rs("OrderID") & "</td><td>" & If(rs("IsShow") & "" = "0", "No", "Yes") & "</td><td><a href=""LinkList.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""LinkUpdate.aspx?Action=Del&amp;ID=" & rs("ID") & """>Delete</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
     ''' <summary>
     ''' Order matters here. The host must be set before the helpers are built, and the helpers must
     ''' exist before the page work runs. Otherwise that work hits members that still forward to

@@ -53,6 +53,58 @@ Partial Public Class _Admin_LinkUpdate
 	    End Sub
 	
 	
+	'保存友情链接与类别: Action=AddClass/EditClass/DelClass(类别下还有链接时不删), Add/Edit(名称与地址不能为空)/Del, ID 为记录号
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		Dim Action = Request.QueryString("Action") & "", cmd
+		i = Val(Request.QueryString("ID"))
+		Dim values As New List(Of Object), gourl = "LinkList.aspx"
+		Select Case Action
+			Case "AddClass", "EditClass"
+				If Trim(Request.Form("ClassName")) = "" Then ReturnMsgBox("The class name must not be empty.", "")
+				sql = IIf(Action = "AddClass", "insert into Sytavex_LinkClass (ClassName,OrderID) values (?,?)", "update Sytavex_LinkClass set ClassName=?,OrderID=? where ID=?")
+				values.Add(Trim(Request.Form("ClassName")))
+				values.Add(Val(Request.Form("OrderID")))
+				gourl = "LinkClass.aspx"
+			Case "DelClass"
+				cmd = CreateObject("ADODB.Command")
+				cmd.ActiveConnection = Conn
+				cmd.CommandText = "select count(*) from Sytavex_Link where ClassID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+				rs1 = cmd.Execute()
+				If rs1(0) > 0 Then ReturnMsgBox("This class still holds links; delete or move them first.", "LinkClass.aspx")
+				rs1.Close()
+				sql = "delete from Sytavex_LinkClass where ID=?"
+				gourl = "LinkClass.aspx"
+			Case "Add", "Edit"
+				If Trim(Request.Form("Title")) = "" Or Trim(Request.Form("LinkUrl")) = "" Then ReturnMsgBox("The site name and the address must not be empty.", "")
+				sql = IIf(Action = "Add", "insert into Sytavex_Link (ClassID,Title,LinkUrl,LogoUrl,Intro,LinkType,OrderID,IsShow,AddTime) values (?,?,?,?,?,?,?,?,Now())", "update Sytavex_Link set ClassID=?,Title=?,LinkUrl=?,LogoUrl=?,Intro=?,LinkType=?,OrderID=?,IsShow=? where ID=?")
+				values.Add(Val(Request.Form("ClassID")))
+				values.Add(Trim(Request.Form("Title")))
+				values.Add(Trim(Request.Form("LinkUrl")))
+				values.Add(Trim(Request.Form("LogoUrl") & ""))
+				values.Add(Trim(Request.Form("Intro") & ""))
+				values.Add(Val(Request.Form("LinkType")))
+				values.Add(Val(Request.Form("OrderID")))
+				values.Add(IIf(Request.Form("IsShow") = "1", 1, 0))
+				gourl = "LinkList.aspx?CID=" & Val(Request.Form("ClassID"))
+			Case "Del"
+				sql = "delete from Sytavex_Link where ID=?"
+			Case Else
+				ReturnMsgBox("Unknown action.", "LinkList.aspx")
+		End Select
+		If Action <> "Add" And Action <> "AddClass" Then values.Add(i)
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = sql
+		For Each value In values
+			cmd.Parameters.Append(cmd.CreateParameter("v", 200, 1, 255, value))
+		Next
+		cmd.Execute()
+		ReturnMsgBox("Saved.", gourl)
+	End Sub
 ''' <summary>
 ''' The order below matters. The host is assigned first, then the modules are built, then
 ''' Sytavex_Net_Page_Init runs, so page setup can use every forwarded member.

@@ -1,0 +1,42 @@
+' Part 4's links, ads, polls, feedback, comments, mailing list, guestbook and counter through HTTP.
+Public Class Part4InteractTests
+    Private Shared Function Admin() As Web
+        Part4Site.EnsureInstalled()
+        Dim web As New Web()
+        web.Post(Web.Part4 & "/Admin/LoginCheck.aspx", "UserName", Part4Site.AdminName, "PassWord", Part4Site.AdminPassword)
+        Return web
+    End Function
+
+    ' A fresh name, so that the tests find their own rows whatever else is in the database.
+    Private Shared Function Unique(prefix As String) As String
+        Return prefix & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+
+    ' Straight to the database: the ID of a row a test made through the pages, or test data that
+    ' no page of this issue makes.
+    Private Shared Function Sql(text As String) As Object
+        Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part4Site.DbPath)
+            conn.Open()
+            Return New Mono.Data.Sqlite.SqliteCommand(text, conn).ExecuteScalar()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub LinksAreAddedToAClassListedEditedAndTheClassIsKeptWhileItHoldsLinks()
+        Dim web = Admin(), name = Unique("c"), site = Unique("s"), url = Web.Part4 & "/Admin/LinkUpdate.aspx?Action="
+        Assert.Contains("href=""/Admin/LinkList.aspx""", web.Get(Web.Part4 & "/Admin/Top.aspx"))
+        web.Post(url & "AddClass", "ClassName", name, "OrderID", "1")
+        Dim cid = Sql("select ID from Sytavex_LinkClass where ClassName='" & name & "'")
+        Assert.Contains("value=""" & name & """", web.Get(Web.Part4 & "/Admin/LinkClass.aspx"))
+        Assert.Contains("must not be empty", web.Post(url & "Add", "ClassID", cid, "Title", "", "LinkUrl", ""))
+        web.Post(url & "Add", "ClassID", cid, "Title", site, "LinkUrl", "http://example.org/", "OrderID", "2", "IsShow", "1")
+        Dim id = Sql("select ID from Sytavex_Link where Title='" & site & "'")
+        Assert.Contains("<td>" & id & "</td><td>" & name & "</td><td>" & site & "</td><td>http://example.org/</td><td>2</td><td>Yes</td>", web.Get(Web.Part4 & "/Admin/LinkList.aspx?CID=" & cid))
+        web.Post(url & "Edit&ID=" & id, "ClassID", cid, "Title", site & "b", "LinkUrl", "http://example.org/b", "OrderID", "3")
+        Assert.Contains("value=""" & site & "b""", web.Get(Web.Part4 & "/Admin/LinkList.aspx?ID=" & id))
+        Assert.Contains("still holds links", web.Get(url & "DelClass&ID=" & cid))
+        web.Get(url & "Del&ID=" & id)
+        web.Get(url & "DelClass&ID=" & cid)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_LinkClass where ID=" & cid))
+    End Sub
+End Class
