@@ -39,4 +39,19 @@ Public Class Part4InteractTests
         web.Get(url & "DelClass&ID=" & cid)
         Assert.Equal(0L, Sql("select count(*) from Sytavex_LinkClass where ID=" & cid))
     End Sub
+
+    <Fact>
+    Public Sub AdsAreAddedListedEditedAndDeletedAndNeedTheirContent()
+        Dim web = Admin(), title = Unique("a"), url = Web.Part4 & "/Admin/ADUpdate.aspx?Action="
+        Assert.Contains("must not be empty", web.Post(url & "Add", "Title", "", "ADType", "2", "ADText", "x"))
+        Assert.Contains("needs its file address", web.Post(url & "Add", "Title", title, "ADType", "0", "ADUrl", ""))
+        Assert.Contains("needs its text", web.Post(url & "Add", "Title", title, "ADType", "3", "ADText", ""))
+        web.Post(url & "Add", "Title", title, "ADType", "0", "ADUrl", "/ad.gif", "LinkUrl", "http://example.org/", "IsShow", "1")
+        Dim id = Sql("select ID from Sytavex_AD where Title='" & title & "'")
+        Assert.Contains("<td>" & id & "</td><td>" & title & "</td><td>Image</td><td>http://example.org/</td><td>Yes</td>", web.Get(Web.Part4 & "/Admin/ADItem.aspx"))
+        web.Post(url & "Edit&ID=" & id, "Title", title & "b", "ADType", "2", "ADText", "Buy now")
+        Assert.Contains(">Buy now</textarea>", web.Get(Web.Part4 & "/Admin/ADItem.aspx?ID=" & id))
+        web.Get(url & "Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_AD where ID=" & id))
+    End Sub
 End Class

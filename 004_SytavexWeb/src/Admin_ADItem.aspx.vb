@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.IO.File
 
-Partial Class _Admin_ADItem
+Partial Public Class _Admin_ADItem
 Inherits System.Web.UI.Page
 ''' <summary>
 ''' This is declared without a type, so it is Object and every call through it is late bound.
@@ -38,6 +38,44 @@ ASPX_Admin_Admin.Sytavex_Net_UnloadIncludeFiles()
 ASPX_Admin_Admin = Nothing
 ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
 ASPX_Admin_Function = Nothing
+End Sub
+'广告列表和添加表单; 带 ID 时为该广告的修改表单; 提交到 ADUpdate.aspx
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+ASPX_Admin_Function.Sytavex_Net_Page_Init()
+i = Val(Request.QueryString("ID"))
+Dim cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select * from Sytavex_AD where ID=?"
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+rs = cmd.Execute()
+Dim edit As Boolean = Not rs.EOF
+Dim v = Function(name) If(edit, Server.HtmlEncode(rs(name) & ""), "")
+Dim types = New String() {"Image", "Flash", "Text", "Code"}
+Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Ads</title></head><body>")
+Response.Write("<form method=""post"" action=""ADUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
+Response.Write("<tr><td>Title</td><td><input type=""text"" name=""Title"" value=""" & v("Title") & """ /></td></tr><tr><td>Kind</td><td><select name=""ADType"">")
+For iii = 0 To 3
+Response.Write("<option value=""" & iii & """" & If(v("ADType") = iii & "", " selected=""selected""", "") & ">" & types(iii) & "</option>")
+Next
+Response.Write("</select></td></tr><tr><td>Image or Flash file</td><td><input type=""text"" name=""ADUrl"" value=""" & v("ADUrl") & """ /></td></tr>")
+Response.Write("<tr><td>Link</td><td><input type=""text"" name=""LinkUrl"" value=""" & v("LinkUrl") & """ /></td></tr>")
+Response.Write("<tr><td>Text or code</td><td><textarea name=""ADText"" rows=""4"" cols=""50"">" & v("ADText") & "</textarea></td></tr>")
+Response.Write("<tr><td>Width x height</td><td><input type=""text"" name=""Width"" value=""" & If(edit, v("Width"), "0") & """ size=""4"" /> x <input type=""text"" name=""Height"" value=""" & If(edit, v("Height"), "0") & """ size=""4"" /></td></tr>")
+Response.Write("<tr><td>Shown</td><td><input type=""checkbox"" name=""IsShow"" value=""1""" & If(Not edit OrElse v("IsShow") <> "0", " checked=""checked""", "") & " /></td></tr>")
+Response.Write("</table><p><input type=""submit"" value=""" & If(edit, "Save ad", "Add ad") & """ /></p></form>")
+rs.Close()
+Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Kind</th><th>Link</th><th>Shown</th><th></th></tr>")
+sql = "select ID,Title,ADType,LinkUrl,IsShow from Sytavex_AD order by ID desc"
+rs = Conn.Execute(sql)
+Do While Not rs.EOF
+Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & types(Math.Max(0, Math.Min(3, Val(rs("ADType") & "")))) & "</td><td>" & Server.HtmlEncode(rs("LinkUrl") & ""))
+Response.Write("</td><td>" & If(rs("IsShow") & "" = "0", "No", "Yes") & "</td><td><a href=""ADItem.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""ADUpdate.aspx?Action=Del&amp;ID=" & rs("ID") & """>Delete</a></td></tr>")
+rs.MoveNext()
+Loop
+rs.Close()
+Response.Write("</table></body></html>")
 End Sub
 Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 ' This must run before Sytavex_Net_InitIncludeFiles, which copies this field into each helper. If
@@ -104,27 +142,27 @@ End Function
 ''' </summary>
 Public Shared ReadOnly Property CE_Conn()
     Get
-	    CE_Conn = Ce.Conn
+	    CE_Conn = _Inc_Const.CE_Conn
 	End Get
 End Property
 Public Shared ReadOnly Property CE_RS()
     Get
-	    CE_RS = Ce.RS
+	    CE_RS = _Inc_Const.CE_RS
 	End Get
 End Property
 Public Shared ReadOnly Property CE_FSO()
     Get
-	    CE_FSO = Ce.FSO
+	    CE_FSO = _Inc_Const.CE_FSO
 	End Get
 End Property
 Public Shared ReadOnly Property CE_HTTP()
     Get
-	    CE_HTTP = Ce.HTTP
+	    CE_HTTP = _Inc_Const.CE_HTTP
 	End Get
 End Property
 Public Shared ReadOnly Property Charsetutf8()
     Get
-	    Charsetutf8 = Charset.utf8
+	    Charsetutf8 = _Inc_Const.Charsetutf8
 	End Get
 End Property
 ''' <summary>
@@ -147,12 +185,12 @@ Public Shared ReadOnly Property BITS_TO_A_WORD()
 	End Get
 End Property
 ''' <summary>
-''' This Shared value is read from Charsetbase64. It is a separate member from sBASE_64_CHARACTERS
+''' This Shared value is read from _Inc_Const. It is a separate member from sBASE_64_CHARACTERS
 ''' below, which reads the Base64 helper's instance value, so setting one does not change the other.
 ''' </summary>
 Public Shared ReadOnly Property BASE_64_CHARACTERS()
     Get
-		BASE_64_CHARACTERS = Charsetbase64
+		BASE_64_CHARACTERS = _Inc_Const.BASE_64_CHARACTERS
 	End Get
 End Property
 ''' <summary>

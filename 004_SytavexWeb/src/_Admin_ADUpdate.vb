@@ -626,6 +626,37 @@ Partial Public Class _Admin_ADUpdate
         strAnsi2Unicode = ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
     
+    '保存广告: Action=Add/Edit(标题不能为空; 图片与 Flash 要文件地址, 文字与代码要内容)/Del, ID 为广告号
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", ADType = Val(Request.Form("ADType"))
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        If Action = "Add" Or Action = "Edit" Then
+            If Trim(Request.Form("Title")) = "" Then ReturnMsgBox("The title must not be empty.", "")
+            If ADType < 2 And Trim(Request.Form("ADUrl")) = "" Then ReturnMsgBox("An image or Flash ad needs its file address.", "")
+            If ADType >= 2 And Trim(Request.Form("ADText")) = "" Then ReturnMsgBox("A text or code ad needs its text.", "")
+            cmd.CommandText = IIf(Action = "Add", "insert into Sytavex_AD (Title,ADType,ADUrl,LinkUrl,ADText,Width,Height,IsShow,AddTime) values (?,?,?,?,?,?,?,?,Now())", "update Sytavex_AD set Title=?,ADType=?,ADUrl=?,LinkUrl=?,ADText=?,Width=?,Height=?,IsShow=? where ID=?")
+            cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Trim(Request.Form("Title"))))
+            cmd.Parameters.Append(cmd.CreateParameter("type", 3, 1, 4, ADType))
+            cmd.Parameters.Append(cmd.CreateParameter("adurl", 202, 1, 255, Trim(Request.Form("ADUrl") & "")))
+            cmd.Parameters.Append(cmd.CreateParameter("linkurl", 202, 1, 255, Trim(Request.Form("LinkUrl") & "")))
+            cmd.Parameters.Append(cmd.CreateParameter("text", 203, 1, 0, Request.Form("ADText") & ""))
+            cmd.Parameters.Append(cmd.CreateParameter("width", 3, 1, 4, Val(Request.Form("Width"))))
+            cmd.Parameters.Append(cmd.CreateParameter("height", 3, 1, 4, Val(Request.Form("Height"))))
+            cmd.Parameters.Append(cmd.CreateParameter("show", 3, 1, 4, IIf(Request.Form("IsShow") = "1", 1, 0)))
+        ElseIf Action = "Del" Then
+            cmd.CommandText = "delete from Sytavex_AD where ID=?"
+        Else
+            ReturnMsgBox("Unknown action.", "ADItem.aspx")
+        End If
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        cmd.Execute()
+        ReturnMsgBox("Saved.", "ADItem.aspx")
+    End Sub
     ''' <summary>
     ''' Order matters here. The host field is set to this page first, because the init step hands it
     ''' to every helper. The helpers are built next, and the page's own handling runs last, so every

@@ -555,6 +555,7 @@ Partial Public Class _Admin_Top
         ' Links, ads, polls, feedback, mailing list
         Response.Write("<a href=""/Admin/LinkList.aspx"" target=""main"">Links</a> | ")
         Response.Write("<a href=""/Admin/LinkClass.aspx"" target=""main"">Link classes</a> | ")
+        Response.Write("<a href=""/Admin/ADItem.aspx"" target=""main"">Ads</a> | ")
         ' Members and orders
         ' Skins, settings and database
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
