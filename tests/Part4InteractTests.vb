@@ -54,4 +54,19 @@ Public Class Part4InteractTests
         web.Get(url & "Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from Sytavex_AD where ID=" & id))
     End Sub
+
+    <Fact>
+    Public Sub AVisitorVotesOnceAndSeesTheCountASecondVoteIsRefused()
+        Part4Site.EnsureInstalled()
+        Dim title = Unique("v")
+        Dim id = Sql("insert into Sytavex_Vote (Title,VoteType,TimeInterval,IntervalType,IsShow) values ('" & title & "',0,24,'h',1); select last_insert_rowid()")
+        Dim red = Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Red'); select last_insert_rowid()")
+        Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Blue')")
+        Dim web As New Web(), url = Web.Part4 & "/SubmitVote.aspx?id=" & id
+        Assert.Contains("alert(", web.Post(url, "v", ""))
+        Assert.Contains("<td>Red</td><td>1</td><td>100%</td></tr><tr><td>Blue</td><td>0</td>", web.Post(url, "v", red.ToString()))
+        Assert.Contains("already voted", web.Post(url, "v", red.ToString()))
+        Assert.Contains("<td>Red</td><td>1</td>", web.Get(url & "&Action=View"))
+        Assert.Contains("<td>Red</td><td>2</td>", New Web().Post(url, "v", red.ToString()))
+    End Sub
 End Class

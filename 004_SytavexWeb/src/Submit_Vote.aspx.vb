@@ -55,6 +55,65 @@ Partial Public Class _SubmitVote
     ''' </summary>
     Public ASPX_Conn As _Conn
     Public ASPX_Function As _Function
+    '投票: Action=View 只看结果; 否则把 v(选项号, 多选以逗号分隔)计入投票 id, 同一投票在 TimeInterval 内(Cookie 记时间)只能投一次; 之后显示结果
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        Sytavex_Net_Action = Request.QueryString("Action") & ""
+        id = Val(Request.QueryString("id"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Vote where ID=? and IsShow<>0"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, id))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox(LangNothing, "")
+        v_radio = rs("VoteType") & "" <> "1"
+        t_interval = Val(rs("TimeInterval") & "")
+        t_intervaltype = IIf(rs("IntervalType") & "" = "d", "d", "h")
+        If Sytavex_Net_Action <> "View" Then
+            v = Request.Form("v") & ""
+            If v = "" Then ReturnMsgBox(LangSelectDefault, "")
+            cookid = "SytavexVote" & id
+            ltime = ""
+            If Not Request.Cookies(cookid) Is Nothing Then ltime = Request.Cookies(cookid).Value
+            chk = Not IsDate(ltime)
+            If Not chk Then chk = DateDiff(t_intervaltype, CDate(ltime), Now()) >= t_interval
+            If Not chk Then ReturnMsgBox("You have already voted in this poll.", "")
+            vv = Split(v, ",")
+            For ii = 0 To UBound(vv)
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "update Sytavex_VoteItem set VoteNum=VoteNum+1 where ID=? and VoteID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("item", 3, 1, 4, Val(vv(ii))))
+                cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, id))
+                cmd.Execute()
+                If v_radio Then Exit For
+            Next
+            Response.Cookies(cookid).Value = Now().ToString("yyyy-MM-dd HH:mm:ss")
+            Response.Cookies(cookid).Expires = DateAdd(t_intervaltype, t_interval, Now())
+        End If
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & LangVoteView & "</title></head><body>")
+        Response.Write("<h3>" & Server.HtmlEncode(rs("Title") & "") & "</h3><table border=""1"">")
+        rs.Close()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ItemName,VoteNum from Sytavex_VoteItem where VoteID=? order by OrderID,ID"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, id))
+        rs = cmd.Execute()
+        vvv = 0
+        Do While Not rs.EOF
+            vvv = vvv + Val(rs("VoteNum") & "")
+            rs.MoveNext()
+        Loop
+        If Not rs.BOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            t_vv = Val(rs("VoteNum") & "")
+            Response.Write("<tr><td>" & Server.HtmlEncode(rs("ItemName") & "") & "</td><td>" & t_vv & "</td><td>" & IIf(vvv > 0, Math.Round(t_vv * 100 / IIf(vvv > 0, vvv, 1)), 0) & "%</td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table><p>" & LangPageTotal & ": " & vvv & "</p></body></html>")
+    End Sub
     '**************************************************
     '函数名：Page_Load
     '作  用：页面载入时事件过程

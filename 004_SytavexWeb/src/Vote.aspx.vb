@@ -55,6 +55,62 @@ Partial Public Class _Admin_Vote
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
     End Sub
+    '投票列表(各项及票数)和添加表单; 带 ID 时为该投票的修改表单(选项留空即删除); 提交到 VoteUpdate.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Vote where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs = cmd.Execute()
+        Dim edit As Boolean = Not rs.EOF
+        Dim v = Function(name) If(edit, Server.HtmlEncode(rs(name) & ""), "")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Polls</title></head><body>")
+        Response.Write("<form method=""post"" action=""VoteUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
+        Response.Write("<tr><td>Question</td><td><input type=""text"" name=""Title"" value=""" & v("Title") & """ /></td></tr>")
+        Response.Write("<tr><td>Choices</td><td><select name=""VoteType""><option value=""0"">One</option><option value=""1""" & If(v("VoteType") = "1", " selected=""selected""", "") & ">Several</option></select></td></tr>")
+        Response.Write("<tr><td>Vote again after</td><td><input type=""text"" name=""TimeInterval"" value=""" & If(edit, v("TimeInterval"), "24") & """ size=""4"" /> <select name=""IntervalType""><option value=""h"">hours</option><option value=""d""" & If(v("IntervalType") = "d", " selected=""selected""", "") & ">days</option></select></td></tr>")
+        Response.Write("<tr><td>Shown</td><td><input type=""checkbox"" name=""IsShow"" value=""1""" & If(Not edit OrElse v("IsShow") <> "0", " checked=""checked""", "") & " /></td></tr>")
+        If edit Then
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select ID,ItemName,VoteNum from Sytavex_VoteItem where VoteID=? order by OrderID,ID"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            rs2 = cmd.Execute()
+            Do While Not rs2.EOF
+                Response.Write("<tr><td>Option (" & rs2("VoteNum") & " votes)</td><td><input type=""text"" name=""ItemName" & rs2("ID") & """ value=""" & Server.HtmlEncode(rs2("ItemName") & "") & """ /></td></tr>")
+                rs2.MoveNext()
+            Loop
+            rs2.Close()
+        End If
+        For iii = 1 To 5
+            Response.Write("<tr><td>New option</td><td><input type=""text"" name=""NewItem" & iii & """ /></td></tr>")
+        Next
+        Response.Write("</table><p><input type=""submit"" value=""" & If(edit, "Save poll", "Add poll") & """ /></p></form>")
+        rs.Close()
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Question</th><th>Options</th><th>Shown</th><th></th></tr>")
+        sql = "select ID,Title,IsShow from Sytavex_Vote order by ID desc"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>")
+            sql2 = "select ItemName,VoteNum from Sytavex_VoteItem where VoteID=" & rs("ID") & " order by OrderID,ID"
+            rs2 = Conn.Execute(sql2)
+            iii2 = 0
+            Do While Not rs2.EOF
+                Response.Write(If(iii2 > 0, "; ", "") & Server.HtmlEncode(rs2("ItemName") & "") & ": " & rs2("VoteNum"))
+                iii2 = iii2 + 1
+                rs2.MoveNext()
+            Loop
+            rs2.Close()
+            Response.Write("</td><td>" & If(rs("IsShow") & "" = "0", "No", "Yes") & "</td><td><a href=""Vote.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""VoteUpdate.aspx?Action=Del&amp;ID=" & rs("ID") & """>Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
     ''' <summary>
     ''' The order of these three steps matters. The host must be set before the includes are built,
     ''' and the includes must exist before page init uses any forwarding member.
