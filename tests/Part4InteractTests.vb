@@ -69,4 +69,51 @@ Public Class Part4InteractTests
         Assert.Contains("<td>Red</td><td>1</td>", web.Get(url & "&Action=View"))
         Assert.Contains("<td>Red</td><td>2</td>", New Web().Post(url, "v", red.ToString()))
     End Sub
+
+    ' A feedback form made through the admin pages, with a required text field and a choice; gives
+    ' the form's ID and the two fields' IDs.
+    Private Shared Function AddFeedForm(web As Web, name As String, ByRef required As Object, ByRef choice As Object) As Object
+        Dim url = Web.Part4 & "/Admin/FeedUpdate.aspx?Action="
+        web.Post(url & "AddClass", "ClassName", name, "Intro", "Write to us")
+        Dim cid = Sql("select ID from Sytavex_FeedClass where ClassName='" & name & "'")
+        web.Post(url & "AddItem&CID=" & cid, "ItemName", "Your name", "ItemType", "0", "IsMust", "1")
+        web.Post(url & "AddItem&CID=" & cid, "ItemName", "Topic", "ItemType", "3", "ItemValue", "Sales|Support")
+        required = Sql("select min(ID) from Sytavex_FeedItem where ClassID=" & cid)
+        choice = Sql("select max(ID) from Sytavex_FeedItem where ClassID=" & cid)
+        Return cid
+    End Function
+
+    <Fact>
+    Public Sub FeedbackFormsAndTheirFieldsAreAddedEditedAndDeleted()
+        Dim web = Admin(), name = Unique("f"), required As Object = Nothing, choice As Object = Nothing, url = Web.Part4 & "/Admin/FeedUpdate.aspx?Action="
+        Assert.Contains("must not be empty", web.Post(url & "AddClass", "ClassName", ""))
+        Dim cid = AddFeedForm(web, name, required, choice)
+        Assert.Matches("<td>" & cid & "</td><td>" & name & "</td><td>0</td><td>2</td><td>0</td>", web.Get(Web.Part4 & "/Admin/FeedClassList.aspx"))
+        Assert.Contains("needs its choices", web.Post(url & "EditItem&ID=" & choice, "ItemName", "Topic", "ItemType", "2", "ItemValue", ""))
+        web.Post(url & "EditItem&ID=" & choice, "ItemName", "Subject", "ItemType", "2", "ItemValue", "A|B")
+        Assert.Contains("value=""Subject""", web.Get(Web.Part4 & "/Admin/FeedList.aspx?CID=" & cid))
+        web.Post(url & "EditClass&ID=" & cid, "ClassName", name & "b", "Intro", "Other")
+        Assert.Contains("value=""" & name & "b""", web.Get(Web.Part4 & "/Admin/FeedClassEdit.aspx?ID=" & cid))
+        web.Get(url & "DelClass&ID=" & cid)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_FeedItem where ClassID=" & cid))
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorSendsFeedbackThatIsCheckedFilteredThenReadAndAnswered()
+        Dim web = Admin(), required As Object = Nothing, choice As Object = Nothing
+        Dim cid = AddFeedForm(web, Unique("f"), required, choice), visitor As New Web(), url = Web.Part4 & "/SubmitFeedBack.aspx?CID=" & cid
+        Assert.Contains("name=""Item" & required & """", visitor.Get(url))
+        Assert.Contains("required fields", visitor.Post(url, "Item" & required, "", "Item" & choice, "Sales"))
+        Dim word = Unique("w")
+        Assert.Contains("feedback has been sent", visitor.Post(url, "Item" & required, word & " fuck", "Item" & choice, "Sales"))
+        Dim id = Sql("select ID from Sytavex_FeedBack where Content like '%" & word & "%'")
+        Assert.Contains(word & "&nbsp;****<br />Topic:&nbsp;Sales", web.Get(Web.Part4 & "/Admin/FeedInfoList.aspx?ID=" & id))
+        Assert.Contains("<td>" & id & "</td>", web.Get(Web.Part4 & "/Admin/FeedInfoList.aspx?KeyWord=" & word))
+        Dim reply = Web.Part4 & "/Admin/FeedUpdate.aspx?Action=Reply&ID=" & id
+        Assert.Contains("must not be empty", web.Post(reply, "ReContent", ""))
+        web.Post(reply, "ReContent", "Thank you")
+        Assert.Equal("Thank you", Sql("select ReContent from Sytavex_FeedBack where ID=" & id))
+        web.Get(Web.Part4 & "/Admin/FeedUpdate.aspx?Action=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_FeedBack where ID=" & id))
+    End Sub
 End Class

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.IO
-Partial Class _Admin_FeedClassEdit
+Partial Public Class _Admin_FeedClassEdit
     Inherits System.Web.UI.Page
 ''' <summary>
 ''' This is Object under Option Strict Off, so every call made through it is bound at run time.
@@ -17,6 +17,25 @@ Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventAr
 End Sub
 
 
+'修改反馈表单, 提交到 FeedUpdate.aspx?Action=EditClass&ID=
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+ASPX_Admin_Function.Sytavex_Net_Page_Init()
+Dim cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select * from Sytavex_FeedClass where ID=?"
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID"))))
+rs = cmd.Execute()
+If rs.EOF Then ReturnMsgBox("No such form.", "FeedClassList.aspx")
+Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Edit feedback form</title></head><body>")
+Response.Write("<form method=""post"" action=""FeedUpdate.aspx?Action=EditClass&amp;ID=" & rs("ID") & """><table>")
+Response.Write("<tr><td>Name</td><td><input type=""text"" name=""ClassName"" value=""" & Server.HtmlEncode(rs("ClassName") & "") & """ /></td></tr>")
+Response.Write("<tr><td>Introduction</td><td><textarea name=""Intro"" rows=""4"" cols=""50"">" & Server.HtmlEncode(rs("Intro") & "") & "</textarea></td></tr>")
+Response.Write("<tr><td>Order</td><td><input type=""text"" name=""OrderID"" value=""" & rs("OrderID") & """ size=""4"" /></td></tr>")
+Response.Write("</table><p><input type=""submit"" value=""Save form"" /> <a href=""FeedList.aspx?CID=" & rs("ID") & """>Fields</a></p></form></body></html>")
+rs.Close()
+End Sub
 '=================================================
 '子类需引用文件
 '=================================================

@@ -38,6 +38,25 @@ Partial Public Class _Admin_FeedClassList
         Sytavex_Net_InitIncludeFiles()
         Sytavex_Net_Page_Init()
     End Sub
+    '反馈表单(类别)列表: 各表单的字段数与已收反馈数, 链接到修改、字段、已收反馈与删除
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Feedback forms</title></head><body>")
+        Response.Write("<p><a href=""FeedClassAdd.aspx"">Add form</a> | <a href=""FeedInfoList.aspx"">Received feedback</a></p><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>Name</th><th>Order</th><th>Fields</th><th>Received</th><th></th></tr>")
+        sql = "select ID,ClassName,OrderID,(select count(*) from Sytavex_FeedItem where ClassID=C.ID) as Items,(select count(*) from Sytavex_FeedBack where ClassID=C.ID) as Received from Sytavex_FeedClass C order by OrderID,ID"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            i = rs("ID")
+            Response.Write("<tr><td>" & i & "</td><td>" & Server.HtmlEncode(rs("ClassName") & "") & "</td><td>" & rs("OrderID") & "</td><td>" & rs("Items") & "</td><td>" & rs("Received") & "</td>")
+            Response.Write("<td><a href=""FeedClassEdit.aspx?ID=" & i & """>Edit</a> <a href=""FeedList.aspx?CID=" & i & """>Fields</a> <a href=""FeedInfoList.aspx?CID=" & i & """>Received</a> <a href=""FeedUpdate.aspx?Action=DelClass&amp;ID=" & i & """>Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
     '定义子类变量
     Public ASPX_Conn                      As _Conn
     Public ASPX_Admin_Admin               As _Admin_Admin
@@ -91,29 +110,29 @@ Partial Public Class _Admin_FeedClassList
     ''' </summary>
     Public Shared ReadOnly Property CE_Conn() As Object
         Get
-            CE_Conn = Sytavex.Web.ASPX_Inc_Const_en.CE_Conn
+            CE_Conn = _Inc_Const.CE_Conn
         End Get
     End Property
     Public Shared ReadOnly Property CE_RS() As Object
         Get
-            CE_RS = Sytavex.Web.ASPX_Inc_Const_en.CE_RS
+            CE_RS = _Inc_Const.CE_RS
         End Get
     End Property
     Public Shared ReadOnly Property CE_FSO() As Object
         Get
-            CE_FSO = Sytavex.Web.ASPX_Inc_Const_en.CE_FSO
+            CE_FSO = _Inc_Const.CE_FSO
         End Get
     End Property
     Public Shared ReadOnly Property CE_HTTP() As Object
         Get
-            CE_HTTP = Sytavex.Web.ASPX_Inc_Const_en.CE_HTTP
+            CE_HTTP = _Inc_Const.CE_HTTP
         End Get
     End Property
 #End Region
 #Region "ASPX_Inc_Const"
     Public Shared ReadOnly Property Charsetutf8() As Object
         Get
-            Charsetutf8 = Sytavex.Web.ASPX_Inc_Const.Charsetutf8
+            Charsetutf8 = _Inc_Const.Charsetutf8
         End Get
     End Property
 #End Region
@@ -141,12 +160,12 @@ Partial Public Class _Admin_FeedClassList
         End Get
     End Property
     ''' <summary>
-    ''' This is a Shared read of the MD5 module. The settable sBASE_64_CHARACTERS further down comes
+    ''' This is a Shared read of _Inc_Const. The settable sBASE_64_CHARACTERS further down comes
     ''' from the Base64 module instance, so the two are separate values.
     ''' </summary>
     Public Shared ReadOnly Property BASE_64_CHARACTERS() As Object
         Get
-            BASE_64_CHARACTERS = Sytavex.Web.ASPX_Inc_MD5.BASE_64_CHARACTERS
+            BASE_64_CHARACTERS = _Inc_Const.BASE_64_CHARACTERS
         End Get
     End Property
 #End Region

@@ -61,6 +61,63 @@ Partial Public Class _Admin_FeedInfoList
     End Sub
 
 
+    '已收反馈: 分页列表(CID 按表单, KeyWord 按标题与内容筛选); 带 ID 时先显示该反馈(标为已读)和回复表单, 提交到 FeedUpdate.aspx?Action=Reply&ID=
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        CID = Val(Request.QueryString("CID"))
+        KeyWord = Trim(Request.QueryString("KeyWord") & "")
+        i = Val(Request.QueryString("ID"))
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Received feedback</title></head><body>")
+        Response.Write("<p><a href=""FeedClassList.aspx"">Feedback forms</a></p>")
+        Dim cmd = CreateObject("ADODB.Command")
+        If i > 0 Then
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select * from Sytavex_FeedBack where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            rs = cmd.Execute()
+            If rs.EOF Then ReturnMsgBox("No such feedback.", "FeedInfoList.aspx")
+            Response.Write("<table border=""1""><tr><td>Title</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td></tr><tr><td>From</td><td>" & Server.HtmlEncode(rs("UserName") & "") & " " & rs("IP") & " " & rs("AddTime") & "</td></tr>")
+            If rs("ProName") & "" <> "" Then Response.Write("<tr><td>Product</td><td>" & Server.HtmlEncode(rs("ProName") & "") & " x " & rs("ProNum") & "</td></tr>")
+            Response.Write("<tr><td>Content</td><td>" & htmlencode2(rs("Content") & "") & "</td></tr></table>")
+            Response.Write("<form method=""post"" action=""FeedUpdate.aspx?Action=Reply&amp;ID=" & i & """><p>Answer" & If(rs("ReTime") & "" = "", "", " (" & rs("ReTime") & ")") & ":<br /><textarea name=""ReContent"" rows=""5"" cols=""60"">" & Server.HtmlEncode(rs("ReContent") & "") & "</textarea><br /><input type=""submit"" value=""Answer"" /></p></form>")
+            rs.Close()
+            Conn.Execute("update Sytavex_FeedBack set IsRead=1 where ID=" & i)
+        End If
+        Response.Write("<form method=""get"" action=""FeedInfoList.aspx""><p><select name=""CID""><option value=""0"">All forms</option>")
+        rs_c = Conn.Execute("select ID,ClassName from Sytavex_FeedClass order by OrderID,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = CID, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("ClassName") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select> <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></p></form>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,Title,UserName,AddTime,IsRead,ReTime from Sytavex_FeedBack where (?=0 or ClassID=?) and (Title like ? or Content like ?) order by ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        cmd.Parameters.Append(cmd.CreateParameter("key", 202, 1, 255, "%" & KeyWord & "%"))
+        cmd.Parameters.Append(cmd.CreateParameter("key", 202, 1, 255, "%" & KeyWord & "%"))
+        rs = cmd.Execute()
+        rs.PageSize = Max
+        Total = rs.RecordCount
+        P = Val(Request.QueryString("page"))
+        Response.Write("<p>" & ShowPage(Total, Max, P, Num) & "</p><table border=""1""><tr><th>ID</th><th>Title</th><th>From</th><th>Sent</th><th>Read</th><th>Answered</th><th></th></tr>")
+        If P > Num Then P = Num
+        If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+        iii = 0
+        Do While Not rs.EOF And iii < rs.PageSize
+            j = rs("ID")
+            Response.Write("<tr><td>" & j & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & rs("AddTime") & "</td><td>" & If(rs("IsRead") & "" = "1", "Yes", "No") & "</td><td>" & If(rs("ReTime") & "" = "", "No", "Yes"))
+            Response.Write("</td><td><a href=""FeedInfoList.aspx?ID=" & j & """>Read</a> <a href=""FeedUpdate.aspx?Action=Del&amp;ID=" & j & """>Delete</a></td></tr>")
+            iii = iii + 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Sytavex_Net_InitIncludeFiles copies this field into every include, so it must hold Me
         ' before that call. Otherwise each include is handed Nothing as its host.

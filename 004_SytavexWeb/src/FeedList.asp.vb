@@ -62,6 +62,43 @@ Public Partial Class _Admin_FeedList
         
                 End If
     End Sub
+    '反馈表单 CID 的字段: 每个字段一个修改表单, 末尾为添加表单; 提交到 FeedUpdate.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim CID = Val(Request.QueryString("CID")), types = New String() {"Text", "Text area", "List", "One choice", "Several choices"}
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ClassName from Sytavex_FeedClass where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such form.", "FeedClassList.aspx")
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Form fields</title></head><body>")
+        Response.Write("<h3>" & Server.HtmlEncode(rs("ClassName") & "") & "</h3><p><a href=""FeedClassList.aspx"">Feedback forms</a></p>")
+        rs.Close()
+        Dim row = Sub(action, id, name, type, value, must, order)
+                      Response.Write("<tr><form method=""post"" action=""FeedUpdate.aspx?Action=" & action & """><td>" & id & "</td><td><input type=""text"" name=""ItemName"" value=""" & Server.HtmlEncode(name & "") & """ /></td><td><select name=""ItemType"">")
+                      For iii = 0 To 4
+                          Response.Write("<option value=""" & iii & """" & If(Val(type & "") = iii, " selected=""selected""", "") & ">" & types(iii) & "</option>")
+                      Next
+                      Response.Write("</select></td><td><input type=""text"" name=""ItemValue"" value=""" & Server.HtmlEncode(value & "") & """ /></td><td><input type=""checkbox"" name=""IsMust"" value=""1""" & If(must & "" = "1", " checked=""checked""", "") & " /></td>")
+                      Response.Write("<td><input type=""text"" name=""OrderID"" value=""" & Val(order & "") & """ size=""4"" /></td><td><input type=""submit"" value=""Save"" />" & If(id & "" = "", "", " <a href=""FeedUpdate.aspx?Action=DelItem&amp;ID=" & id & """>Delete</a>") & "</td></form></tr>")
+                  End Sub
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Name</th><th>Kind</th><th>Choices (separated by |)</th><th>Required</th><th>Order</th><th></th></tr>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_FeedItem where ClassID=? order by OrderID,ID"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CID))
+        rs = cmd.Execute()
+        Do While Not rs.EOF
+            row("EditItem&amp;ID=" & rs("ID"), rs("ID"), rs("ItemName"), rs("ItemType"), rs("ItemValue"), rs("IsMust"), rs("OrderID"))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        row("AddItem&amp;CID=" & CID, "", "", 0, "", 0, 0)
+        Response.Write("</table></body></html>")
+    End Sub
     ''' <summary>
     ''' This runs on every request, postbacks included. There is no IsPostBack check, so the helpers
     ''' are rebuilt and the page is built again each time.

@@ -1,4 +1,4 @@
-Partial Class _Admin_FeedUpdate
+Partial Public Class _Admin_FeedUpdate
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' A single As clause covers every name in the list, so all of these are typed Object and
@@ -45,6 +45,67 @@ Partial Class _Admin_FeedUpdate
         ASPX_Admin_Function = Nothing
     End Sub
 
+    '保存反馈: Action=AddClass/EditClass(名称不能为空)/DelClass(连同字段), AddItem&CID=/EditItem(名称不能为空, 列表与选择须有选项)/DelItem, Reply(回复不能为空)/Del; ID 为记录号
+    Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", values As New List(Of Object), gourl = "FeedClassList.aspx"
+        i = Val(Request.QueryString("ID"))
+        Select Case Action
+            Case "AddClass", "EditClass"
+                If Trim(Request.Form("ClassName")) = "" Then ReturnMsgBox("The form name must not be empty.", "")
+                sql = IIf(Action = "AddClass", "insert into Sytavex_FeedClass (ClassName,Intro,OrderID,AddTime) values (?,?,?,Now())", "update Sytavex_FeedClass set ClassName=?,Intro=?,OrderID=? where ID=?")
+                values.Add(Trim(Request.Form("ClassName")))
+                values.Add(Request.Form("Intro") & "")
+                values.Add(Val(Request.Form("OrderID")))
+            Case "DelClass"
+                sql1 = "delete from Sytavex_FeedItem where ClassID=" & i
+                Conn.Execute(sql1)
+                sql = "delete from Sytavex_FeedClass where ID=?"
+            Case "AddItem", "EditItem"
+                If Trim(Request.Form("ItemName")) = "" Then ReturnMsgBox("The field name must not be empty.", "")
+                If Val(Request.Form("ItemType")) >= 2 And Trim(Request.Form("ItemValue")) = "" Then ReturnMsgBox("A list or choice field needs its choices.", "")
+                If Action = "AddItem" Then
+                    sql = "insert into Sytavex_FeedItem (ItemName,ItemType,ItemValue,IsMust,OrderID,ClassID) values (?,?,?,?,?,?)"
+                    gourl = "FeedList.aspx?CID=" & Val(Request.QueryString("CID"))
+                Else
+                    sql = "update Sytavex_FeedItem set ItemName=?,ItemType=?,ItemValue=?,IsMust=?,OrderID=? where ID=?"
+                    rs1 = Conn.Execute("select ClassID from Sytavex_FeedItem where ID=" & i)
+                    If Not rs1.EOF Then gourl = "FeedList.aspx?CID=" & rs1("ClassID")
+                    rs1.Close()
+                End If
+                values.Add(Trim(Request.Form("ItemName")))
+                values.Add(Val(Request.Form("ItemType")))
+                values.Add(Trim(Request.Form("ItemValue") & ""))
+                values.Add(IIf(Request.Form("IsMust") = "1", 1, 0))
+                values.Add(Val(Request.Form("OrderID")))
+                If Action = "AddItem" Then values.Add(Val(Request.QueryString("CID")))
+            Case "DelItem"
+                rs1 = Conn.Execute("select ClassID from Sytavex_FeedItem where ID=" & i)
+                If Not rs1.EOF Then gourl = "FeedList.aspx?CID=" & rs1("ClassID")
+                rs1.Close()
+                sql = "delete from Sytavex_FeedItem where ID=?"
+            Case "Reply"
+                If Trim(Request.Form("ReContent")) = "" Then ReturnMsgBox("The answer must not be empty.", "")
+                sql = "update Sytavex_FeedBack set ReContent=?,ReTime=Now(),IsRead=1 where ID=?"
+                values.Add(Request.Form("ReContent") & "")
+                gourl = "FeedInfoList.aspx?ID=" & i
+            Case "Del"
+                sql = "delete from Sytavex_FeedBack where ID=?"
+                gourl = "FeedInfoList.aspx"
+            Case Else
+                ReturnMsgBox("Unknown action.", gourl)
+        End Select
+        If Action <> "AddClass" And Action <> "AddItem" Then values.Add(i)
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sql
+        For Each value In values
+            cmd.Parameters.Append(cmd.CreateParameter("v", 200, 1, 255, value))
+        Next
+        cmd.Execute()
+        ReturnMsgBox("Saved.", gourl)
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The order matters. The host must be set before the helpers are built, because each
         ' helper copies it when it is created. The helpers must exist before Sytavex_Net_Page_Init

@@ -43,6 +43,73 @@ Partial Public Class _SubmitFeedBack
         Sytavex_Net_Page_Init()
     End Sub
 #End Region
+#Region "过程 Sytavex_Net_Page_Init 页面处理..........................."
+    '访客反馈: GET 显示表单 CID 的字段(名为 Item+字段号); POST 检查必填字段, 按坏词表过滤后存入 Sytavex_FeedBack, 再回到来源页
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
+        CID = Val(Request("CID"))
+        preurl = Request.ServerVariables("HTTP_REFERER") & ""
+        Dim cmd = CreateObject("ADODB.Command"), items = CreateObject(_Inc_Const.CE_RS), Content = "", Title As Object, value As Object
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ClassName,Intro from Sytavex_FeedClass where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox(LangNothing, "")
+        Title = rs("ClassName") & ""
+        sql = "select ID,ItemName,ItemType,ItemValue,IsMust from Sytavex_FeedItem where ClassID=" & CID & " order by OrderID,ID"
+        items.Open(sql, Conn, 1, 1)
+        If Request.HttpMethod <> "POST" Then
+            Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(Title) & "</title></head><body><h3>" & Server.HtmlEncode(Title) & "</h3><p>" & htmlencode2(rs("Intro") & "") & "</p>")
+            Response.Write("<form method=""post"" action=""SubmitFeedBack.aspx?CID=" & CID & """><table>")
+            If Request.QueryString("ProName") & "" <> "" Then Response.Write("<tr><td>" & LangFeedProName & "</td><td><input type=""text"" name=""ProName"" value=""" & Server.HtmlEncode(Request.QueryString("ProName")) & """ /></td></tr><tr><td>" & LangFeedProNum & "</td><td><input type=""text"" name=""ProNum"" value=""1"" /></td></tr>")
+            Do While Not items.EOF
+                Dim name = "Item" & items("ID"), choices = Split(items("ItemValue") & "", "|"), k
+                Response.Write("<tr><td>" & Server.HtmlEncode(items("ItemName") & "") & If(items("IsMust") & "" = "1", " *", "") & "</td><td>")
+                Select Case Val(items("ItemType") & "")
+                    Case 0 : Response.Write("<input type=""text"" name=""" & name & """ />")
+                    Case 1 : Response.Write("<textarea name=""" & name & """ rows=""5"" cols=""50""></textarea>")
+                    Case 2
+                        Response.Write("<select name=""" & name & """>")
+                        For k = 0 To UBound(choices)
+                            Response.Write("<option>" & Server.HtmlEncode(choices(k)) & "</option>")
+                        Next
+                        Response.Write("</select>")
+                    Case Else
+                        For k = 0 To UBound(choices)
+                            Response.Write("<label><input type=""" & If(Val(items("ItemType") & "") = 3, "radio", "checkbox") & """ name=""" & name & """ value=""" & Server.HtmlEncode(choices(k)) & """ />" & Server.HtmlEncode(choices(k)) & "</label> ")
+                        Next
+                End Select
+                Response.Write("</td></tr>")
+                items.MoveNext()
+            Loop
+            Response.Write("</table><p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form></body></html>")
+            Exit Sub
+        End If
+        Do While Not items.EOF
+            value = Trim(Request.Form("Item" & items("ID")) & "")
+            If value = "" And items("IsMust") & "" = "1" Then ReturnMsgBox(LangFeedBoxMsg, "")
+            Content = Content & items("ItemName") & ": " & value & vbCrLf
+            items.MoveNext()
+        Loop
+        items.Close()
+        rs.Close()
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into Sytavex_FeedBack (ClassID,Title,Content,ProName,ProNum,UserID,UserName,IP,AddTime) values (?,?,?,?,?,?,?,?,Now())"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Title))
+        cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, FilterBadWord(Content, Badstr)))
+        cmd.Parameters.Append(cmd.CreateParameter("proname", 202, 1, 255, FilterBadWord(Trim(Request.Form("ProName") & ""), Badstr)))
+        cmd.Parameters.Append(cmd.CreateParameter("pronum", 3, 1, 4, Val(Request.Form("ProNum"))))
+        cmd.Parameters.Append(cmd.CreateParameter("userid", 3, 1, 4, 0))
+        cmd.Parameters.Append(cmd.CreateParameter("username", 202, 1, 50, ""))
+        cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR") & ""))
+        cmd.Execute()
+        ReturnMsgBox("Thank you, your feedback has been sent.", preurl)
+    End Sub
+#End Region
 #Region "文件交互接口"
     ''======================主机类设置 开始============================
     Public Sytavex_Net_Host_Class_Object As Object

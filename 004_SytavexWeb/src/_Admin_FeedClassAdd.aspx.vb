@@ -1,4 +1,4 @@
-Partial Class _Admin_FeedClassAdd
+Partial Public Class _Admin_FeedClassAdd
 	Inherits System.Web.UI.Page
 
   '-------------------------------
@@ -77,6 +77,18 @@ Partial Class _Admin_FeedClassAdd
     ASPX_Admin_Function = Nothing
   End Sub
 
+  '添加反馈表单, 提交到 FeedUpdate.aspx?Action=AddClass
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+    ASPX_Admin_Function.Sytavex_Net_Page_Init()
+    Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add feedback form</title></head><body>")
+    Response.Write("<form method=""post"" action=""FeedUpdate.aspx?Action=AddClass""><table>")
+    Response.Write("<tr><td>Name</td><td><input type=""text"" name=""ClassName"" /></td></tr>")
+    Response.Write("<tr><td>Introduction</td><td><textarea name=""Intro"" rows=""4"" cols=""50""></textarea></td></tr>")
+    Response.Write("<tr><td>Order</td><td><input type=""text"" name=""OrderID"" value=""0"" size=""4"" /></td></tr>")
+    Response.Write("</table><p><input type=""submit"" value=""Add form"" /></p></form></body></html>")
+  End Sub
   ''' <summary>
   ''' Runs on every request, postbacks included, since nothing here checks IsPostBack. Each request
   ''' gets a new page instance, so a new set of modules is built each time.

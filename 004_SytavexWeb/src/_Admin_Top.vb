@@ -556,6 +556,8 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/LinkList.aspx"" target=""main"">Links</a> | ")
         Response.Write("<a href=""/Admin/LinkClass.aspx"" target=""main"">Link classes</a> | ")
         Response.Write("<a href=""/Admin/ADItem.aspx"" target=""main"">Ads</a> | ")
+        Response.Write("<a href=""/Admin/FeedClassList.aspx"" target=""main"">Feedback forms</a> | ")
+        Response.Write("<a href=""/Admin/FeedInfoList.aspx"" target=""main"">Received feedback</a> | ")
         ' Members and orders
         ' Skins, settings and database
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
