@@ -116,4 +116,33 @@ Public Class Part4InteractTests
         web.Get(Web.Part4 & "/Admin/FeedUpdate.aspx?Action=Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from Sytavex_FeedBack where ID=" & id))
     End Sub
+
+    <Fact>
+    Public Sub TheAdminKeepsMailingListClassesAndAddresses()
+        Dim web = Admin(), name = Unique("m"), email = Unique("a") & "@example.org", url = Web.Part4 & "/Admin/MailListUpdate.aspx?Action="
+        web.Post(url & "AddClass", "ClassName", name)
+        Dim cid = Sql("select ID from Sytavex_MailListClass where ClassName='" & name & "'")
+        Assert.Contains("value=""" & name & """", web.Get(Web.Part4 & "/Admin/MailListClass.aspx"))
+        Assert.Contains("valid e-mail", web.Post(url & "Add", "Email", "nobody", "ClassID", cid))
+        web.Post(url & "Add", "Email", email, "ClassID", cid)
+        Assert.Contains("already on the list", web.Post(url & "Add", "Email", email, "ClassID", cid))
+        Dim id = Sql("select ID from Sytavex_MailList where Email='" & email & "'")
+        Assert.Contains("<td>" & id & "</td><td>" & email & "</td><td>" & name & "</td>", web.Get(Web.Part4 & "/Admin/MailList.aspx?CID=" & cid))
+        Assert.Contains("still holds addresses", web.Get(url & "DelClass&ID=" & cid))
+        web.Get(url & "Del&ID=" & id)
+        web.Get(url & "DelClass&ID=" & cid)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_MailListClass where ID=" & cid))
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorSubscribesOnceAndLeavesTheMailingList()
+        Part4Site.EnsureInstalled()
+        Dim web As New Web(), email = Unique("v") & "@example.org", url = Web.Part4 & "/SubmitMailList.aspx"
+        Assert.Contains("valid e-mail", web.Post(url, "Email", "nobody@"))
+        Assert.Contains("now on the mailing list", web.Post(url, "Email", email))
+        Assert.Contains("already on the mailing list", web.Post(url, "Email", email))
+        Assert.Equal(1L, Sql("select count(*) from Sytavex_MailList where Email='" & email & "'"))
+        Assert.Contains("left the mailing list", web.Post(url & "?Action=Del", "Email", email))
+        Assert.Contains("not on the mailing list", web.Post(url & "?Action=Del", "Email", email))
+    End Sub
 End Class

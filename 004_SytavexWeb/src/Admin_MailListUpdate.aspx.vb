@@ -502,6 +502,60 @@ Partial Public Class _Admin_MailListUpdate
             Return ""
         End Get
     End Property
+    '保存邮件列表: Action=AddClass/EditClass(名称不能为空)/DelClass(类别下还有地址时不删), Add(地址须像 E-mail, 同类别不重复)/Del; ID 为记录号
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", Email = Trim(Request.Form("Email") & ""), cmd
+        Dim values As New List(Of Object), gourl = "MailListClass.aspx"
+        i = Val(Request.QueryString("ID"))
+        Select Case Action
+            Case "AddClass", "EditClass"
+                If Trim(Request.Form("ClassName")) = "" Then ReturnMsgBox("The class name must not be empty.", "")
+                sql = IIf(Action = "AddClass", "insert into Sytavex_MailListClass (ClassName,OrderID) values (?,?)", "update Sytavex_MailListClass set ClassName=?,OrderID=? where ID=?")
+                values.Add(Trim(Request.Form("ClassName")))
+                values.Add(Val(Request.Form("OrderID")))
+            Case "DelClass"
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "select count(*) from Sytavex_MailList where ClassID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+                rs1 = cmd.Execute()
+                If rs1(0) > 0 Then ReturnMsgBox("This class still holds addresses; delete them first.", "MailListClass.aspx")
+                rs1.Close()
+                sql = "delete from Sytavex_MailListClass where ID=?"
+            Case "Add"
+                If Not Email Like "*?@?*.?*" Then ReturnMsgBox("Please enter a valid e-mail address.", "")
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "select ID from Sytavex_MailList where Email=? and ClassID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("email", 202, 1, 255, Email))
+                cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, Val(Request.Form("ClassID"))))
+                rs1 = cmd.Execute()
+                If Not rs1.EOF Then ReturnMsgBox("This address is already on the list.", "")
+                rs1.Close()
+                sql = "insert into Sytavex_MailList (Email,ClassID,IP,AddTime) values (?,?,?,Now())"
+                values.Add(Email)
+                values.Add(Val(Request.Form("ClassID")))
+                values.Add(Request.ServerVariables("REMOTE_ADDR") & "")
+                gourl = "MailList.aspx?CID=" & Val(Request.Form("ClassID"))
+            Case "Del"
+                sql = "delete from Sytavex_MailList where ID=?"
+                gourl = "MailList.aspx"
+            Case Else
+                ReturnMsgBox("Unknown action.", "MailList.aspx")
+        End Select
+        If Action <> "Add" And Action <> "AddClass" Then values.Add(i)
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sql
+        For Each value In values
+            cmd.Parameters.Append(cmd.CreateParameter("v", 200, 1, 255, value))
+        Next
+        cmd.Execute()
+        ReturnMsgBox("Saved.", gourl)
+    End Sub
     ''' <summary>
     ''' Load fires on every request, postbacks included, so the helper objects are built fresh each
     ''' time and nothing carries over between requests.

@@ -1,4 +1,4 @@
-Partial Class _Admin_MailList
+Partial Public Class _Admin_MailList
     Inherits System.Web.UI.Page
 #Region "声明变量"
     ''' <summary>
@@ -65,6 +65,45 @@ ASPX_Admin_Function = Nothing
 ASPX_Admin_Page.Sytavex_Net_UnloadIncludeFiles()
 ASPX_Admin_Page = Nothing
 
+End Sub
+'邮件列表地址: 分页列表(CID 按类别筛选), 添加表单与删除; 提交到 MailListUpdate.aspx
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+ASPX_Admin_Function.Sytavex_Net_Page_Init()
+CID = Val(Request.QueryString("CID"))
+Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Mailing list</title></head><body><p><a href=""MailListClass.aspx"">Mailing-list classes</a></p>")
+sqlc = "select ID,ClassName from Sytavex_MailListClass order by OrderID,ID"
+rsc = Conn.Execute(sqlc)
+sql_c = ""
+Do While Not rsc.EOF
+sql_c = sql_c & "<option value=""" & rsc("ID") & """" & If(rsc("ID") = CID, " selected=""selected""", "") & ">" & Server.HtmlEncode(rsc("ClassName") & "") & "</option>"
+rsc.MoveNext()
+Loop
+rsc.Close()
+Response.Write("<form method=""get"" action=""MailList.aspx""><p><select name=""CID""><option value=""0"">All classes</option>" & sql_c & "</select> <input type=""submit"" value=""Show"" /></p></form>")
+Response.Write("<form method=""post"" action=""MailListUpdate.aspx?Action=Add""><p>E-mail: <input type=""text"" name=""Email"" /> <select name=""ClassID""><option value=""0"">No class</option>" & sql_c & "</select> <input type=""submit"" value=""Add address"" /></p></form>")
+Dim cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select M.ID,M.Email,M.IP,M.AddTime,C.ClassName from Sytavex_MailList M left join Sytavex_MailListClass C on M.ClassID=C.ID where ?=0 or M.ClassID=? order by M.ID desc"
+cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+rs = cmd.Execute()
+rs.PageSize = Max
+Total = rs.RecordCount
+P = Val(Request.QueryString("page"))
+Response.Write("<p>" & ShowPage(Total, Max, P, Num) & "</p><table border=""1""><tr><th>ID</th><th>E-mail</th><th>Class</th><th>Added</th><th>IP</th><th></th></tr>")
+If P > Num Then P = Num
+If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+iii = 0
+Do While Not rs.EOF And iii < Max
+Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("Email") & "") & "</td><td>" & Server.HtmlEncode(rs("ClassName") & "") & "</td><td>" & rs("AddTime") & "</td><td>" & Server.HtmlEncode(rs("IP") & ""))
+Response.Write("</td><td><a href=""MailListUpdate.aspx?Action=Del&amp;ID=" & rs("ID") & """>Delete</a></td></tr>")
+iii = iii + 1
+rs.MoveNext()
+Loop
+rs.Close()
+Response.Write("</table></body></html>")
 End Sub
 Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     ' Set the host before creating the helpers. Sytavex_Net_InitIncludeFiles copies this field into

@@ -544,6 +544,26 @@ Public ASPX_Admin_Admin As [Sytavex].[Web].[_Admin_Admin]
 Public ASPX_Admin_Function As [Sytavex].[Web].[_Admin_Function]
 
 
+'邮件列表类别: 每个类别一个修改表单, 末尾为添加表单; 提交到 MailListUpdate.aspx
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+ASPX_Admin_Function.Sytavex_Net_Page_Init()
+Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Mailing-list classes</title></head><body>")
+Response.Write("<p><a href=""MailList.aspx"">Mailing list</a></p><table border=""1""><tr><th>ID</th><th>Name</th><th>Order</th><th></th></tr>")
+sql = "select ID,ClassName,OrderID from Sytavex_MailListClass order by OrderID,ID"
+rs = Conn.Execute(sql)
+Do While Not rs.EOF
+i = rs("ID")
+Response.Write("<tr><form method=""post"" action=""MailListUpdate.aspx?Action=EditClass&amp;ID=" & i & """><td>" & i & "</td>")
+Response.Write("<td><input type=""text"" name=""ClassName"" value=""" & Server.HtmlEncode(rs("ClassName") & "") & """ /></td><td><input type=""text"" name=""OrderID"" value=""" & rs("OrderID") & """ size=""4"" /></td>")
+Response.Write("<td><input type=""submit"" value=""Save"" /> <a href=""MailList.aspx?CID=" & i & """>Addresses</a> <a href=""MailListUpdate.aspx?Action=DelClass&amp;ID=" & i & """>Delete</a></td></form></tr>")
+rs.MoveNext()
+Loop
+rs.Close()
+Response.Write("</table><form method=""post"" action=""MailListUpdate.aspx?Action=AddClass""><p>New class: <input type=""text"" name=""ClassName"" /> Order: <input type=""text"" name=""OrderID"" value=""0"" size=""4"" />")
+Response.Write(" <input type=""submit"" value=""Add class"" /></p></form></body></html>")
+End Sub
 Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 ' The host must be set to this page before InitIncludeFiles runs, because that method copies the
 ' host reference into each module. With these lines swapped, every module would receive Nothing.

@@ -2,7 +2,7 @@ Imports System.Web.UI
 Imports System.Web
 Imports Microsoft.VisualBasic
 Imports System
-Partial Class _SubmitMailList
+Partial Public Class _SubmitMailList
     Inherits System.Web.UI.Page
     Public Sytavex_Net_Host_Class_Object As Object '对宿主页面的引用
     Public Sytavex_Net_Action As Object
@@ -51,6 +51,47 @@ Partial Class _SubmitMailList
         ASPX_Conn = Nothing
         ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Function = Nothing
+    End Sub
+    '访客订阅邮件列表: Email 为地址, CID 为所选类别(逗号分隔, 不选为 0); Action=Del 退订该地址
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        Sytavex_Net_Action = Request("Action") & ""
+        CIDStr = Replace(Request("CID") & "", " ", "")
+        Dim Email = Trim(Request("Email") & ""), added = 0
+        Dim cmd, c
+        If Not Email Like "*?@?*.?*" Then ReturnMsgBox("Please enter a valid e-mail address.", "")
+        If Sytavex_Net_Action = "Del" Then
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "delete from Sytavex_MailList where Email=?"
+            cmd.Parameters.Append(cmd.CreateParameter("email", 202, 1, 255, Email))
+            cmd.Execute(added)
+            If added = 0 Then ReturnMsgBox("This address is not on the mailing list.", "")
+            ReturnMsgBox("You have left the mailing list.", "")
+        End If
+        If CIDStr = "" Then CIDStr = "0"
+        For Each c In Split(CIDStr, ",")
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select ID from Sytavex_MailList where Email=? and ClassID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("email", 202, 1, 255, Email))
+            cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, Val(c)))
+            rs = cmd.Execute()
+            If rs.EOF Then
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "insert into Sytavex_MailList (Email,ClassID,IP,AddTime) values (?,?,?,Now())"
+                cmd.Parameters.Append(cmd.CreateParameter("email", 202, 1, 255, Email))
+                cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, Val(c)))
+                cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR") & ""))
+                cmd.Execute()
+                added = added + 1
+            End If
+            rs.Close()
+        Next
+        If added = 0 Then ReturnMsgBox("This address is already on the mailing list.", "")
+        ReturnMsgBox("Thank you, you are now on the mailing list.", "")
     End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Must be set before Sytavex_Net_InitIncludeFiles, which copies this reference into both
