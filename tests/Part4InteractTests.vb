@@ -145,4 +145,35 @@ Public Class Part4InteractTests
         Assert.Contains("left the mailing list", web.Post(url & "?Action=Del", "Email", email))
         Assert.Contains("not on the mailing list", web.Post(url & "?Action=Del", "Email", email))
     End Sub
+
+    <Fact>
+    Public Sub AVisitorWritesInTheGuestbookAndAPrivateMessageStaysHidden()
+        Part4Site.EnsureInstalled()
+        Dim web As New Web(), cid = New Random().Next(100000, 999999), url = Web.Part4 & "/GuestBook.aspx?CID=" & cid
+        Dim title = Unique("g"), hidden = Unique("h")
+        Assert.Contains("required fields", web.Post(url & "&Action=Save", "Title", "", "Content", "x"))
+        Assert.Contains("has been saved", web.Post(url & "&Action=Save", "UserName", "Ann", "Title", title, "Content", "Nice site"))
+        web.Post(url & "&Action=Save", "UserName", "Bo", "Title", "Secret", "Content", hidden, "IsMasterShow", "1")
+        Dim page = web.Get(url)
+        Assert.Contains("<h4>" & title & "</h4><p>Ann ", page)
+        Assert.Contains("Nice&nbsp;site", page)
+        Assert.DoesNotContain(hidden, page)
+        Assert.Contains("name=""Content""", page)
+    End Sub
+
+    <Fact>
+    Public Sub TheCounterCountsEachHitOfAnItem()
+        Part4Site.EnsureInstalled()
+        Dim web As New Web(), url = Web.Part4 & "/Counter.aspx?SID=2&ID=" & New Random().Next(100000, 999999)
+        Assert.Equal("document.write('1');", web.Get(url))
+        Assert.Equal("document.write('2');", web.Get(url))
+    End Sub
+
+    <Fact>
+    Public Sub LogOutExpiresTheCookiesSoTheBackOfficeRefuses()
+        Dim web = Admin()
+        Assert.DoesNotContain("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/LinkList.aspx"))
+        web.Get(Web.Part4 & "/LogOut.aspx")
+        Assert.Contains("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/LinkList.aspx"))
+    End Sub
 End Class

@@ -344,6 +344,37 @@ Partial Public Class _Counter
 
 
 
+  '点击计数: ID 为文章或产品号, SID 为种类(1 文章, 2 产品); 计入 Sytavex_Counter 后以 document.write 输出点击数
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Function.Sytavex_Net_Page_Init()
+    ID = Val(Request.QueryString("ID"))
+    SID = Val(Request.QueryString("SID"))
+    If SID < 1 Then SID = 1
+    Dim cmd = CreateObject("ADODB.Command")
+    cmd.ActiveConnection = Conn
+    cmd.CommandText = "select Clicks from Sytavex_Counter where SID=? and PostID=?"
+    cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
+    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+    rs = cmd.Execute()
+    If rs.EOF Then
+      clicks = 1
+      sqlStr = "insert into Sytavex_Counter (Clicks,LastTime,SID,PostID) values (?,Now(),?,?)"
+    Else
+      clicks = Val(rs("Clicks") & "") + 1
+      sqlStr = "update Sytavex_Counter set Clicks=?,LastTime=Now() where SID=? and PostID=?"
+    End If
+    rs.Close()
+    cmd = CreateObject("ADODB.Command")
+    cmd.ActiveConnection = Conn
+    cmd.CommandText = sqlStr
+    cmd.Parameters.Append(cmd.CreateParameter("clicks", 3, 1, 4, clicks))
+    cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
+    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+    cmd.Execute()
+    Response.ContentType = "application/x-javascript"
+    Response.Write("document.write('" & clicks & "');")
+  End Sub
   Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     ' This must be set before Sytavex_Net_InitIncludeFiles, which copies it into each helper.
     ' Moving it later would hand the helpers an unset value.

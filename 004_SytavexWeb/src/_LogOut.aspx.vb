@@ -8,6 +8,13 @@ Partial Public Class _LogOut
     Public Sub Sytavex_Net_UnloadIncludeFiles()
       
     End Sub
+    '退出: 让浏览器带来的本站 Cookies 全部过期, 再回到首页
+    Public Sub Sytavex_Net_Page_Init()
+        For Each name As String In Request.Cookies.AllKeys
+            Response.Cookies(name).Expires = DateAdd("d", -1, Now())
+        Next
+        Response.Redirect("/")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 ' Assigned first so the host object refers to this page before the init calls run.
 Sytavex_Net_Host_Class_Object = Me

@@ -38,6 +38,70 @@ Partial Public Class _GuestBook
 		ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Inc_ConfigSetting = Nothing
 	End Sub
+	'留言本: Action=Save 保存留言(标题与内容不能为空; 勾选 IsMasterShow 时只给管理员看); 否则按 PerPageInfo 分页列出留言(有回复时一并显示)和留言表单
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		CID = Val(Request("CID"))
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		If Request.QueryString("Action") = "Save" Then
+			Title = Trim(Request.Form("Title") & "")
+			Content = Trim(Request.Form("Content") & "")
+			UserName = Trim(Request.Form("UserName") & "")
+			IsShow = IIf(Request.Form("IsMasterShow") = "1", 0, 1)
+			If Title = "" Or Content = "" Then ReturnMsgBox(LangTitle & ", " & LangContent & ": " & LangFeedBoxMsg, "")
+			cmd.CommandText = "insert into Sytavex_GuestBook (CID,Title,Content,UserID,UserName,IP,AddTime,IsShow) values (?,?,?,?,?,?,Now(),?)"
+			cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+			cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Title))
+			cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, Content))
+			cmd.Parameters.Append(cmd.CreateParameter("userid", 3, 1, 4, Val(UserID & "")))
+			cmd.Parameters.Append(cmd.CreateParameter("username", 202, 1, 50, UserName))
+			cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR") & ""))
+			cmd.Parameters.Append(cmd.CreateParameter("show", 3, 1, 4, IsShow))
+			cmd.Execute()
+			ReturnMsgBox("Thank you, your message has been saved.", "GuestBook.aspx?CID=" & CID)
+		End If
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Guestbook</title></head><body>")
+		cmd.CommandText = "select * from Sytavex_GuestBook where CID=? order by ID desc"
+		cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+		rs = cmd.Execute()
+		Num = Val(PerPageInfo & "")
+		If Num < 1 Then Num = 20
+		rs.PageSize = Num
+		Total = rs.RecordCount
+		P = Val(Request.QueryString("page"))
+		If P < 1 Then P = 1
+		If P > rs.PageCount And rs.PageCount > 0 Then P = rs.PageCount
+		If Not rs.EOF And P > 1 Then rs.AbsolutePage = P
+		Recorderi = 0
+		Do While Not rs.EOF And Recorderi < Num
+			Sytavex_Net_DateAndTime = rs("AddTime")
+			Response.Write("<div class=""guestbook""><h4>" & htmlencode2(rs("Title") & "") & "</h4><p>" & htmlencode2(rs("UserName") & "") & " " & Sytavex_Net_DateAndTime & "</p>")
+			If rs("IsShow") & "" = "0" Then
+				Response.Write("<p>" & LangIsMasterShow & "</p>")
+			Else
+				Response.Write("<p>" & htmlencode2(rs("Content") & "") & "</p>")
+				ReturnC = rs("ReturnC") & ""
+				ReDateandTime = rs("ReTime") & ""
+				If ReturnC <> "" Then Response.Write("<blockquote>" & htmlencode2(ReturnC) & " " & ReDateandTime & "</blockquote>")
+			End If
+			Response.Write("</div>")
+			Recorderi = Recorderi + 1
+			rs.MoveNext()
+		Loop
+		rs.Close()
+		Response.Write("<p>" & LangPageTotal & " " & Total & " " & LangPageUnit & " &nbsp;")
+		If P > 1 Then Response.Write(" <a href=""GuestBook.aspx?CID=" & CID & "&amp;page=" & (P - 1) & """>" & LangPagePrev & "</a>")
+		If P * Num < Total Then Response.Write(" <a href=""GuestBook.aspx?CID=" & CID & "&amp;page=" & (P + 1) & """>" & LangPageNext & "</a>")
+		Response.Write("</p><form method=""post"" action=""GuestBook.aspx?Action=Save&amp;CID=" & CID & """><table>")
+		Response.Write("<tr><td>" & LangUserName & "</td><td><input type=""text"" name=""UserName"" /></td></tr>")
+		Response.Write("<tr><td>" & LangTitle & "</td><td><input type=""text"" name=""Title"" /></td></tr>")
+		Response.Write("<tr><td>" & LangContent & "</td><td><textarea name=""Content"" rows=""6"" cols=""50""></textarea></td></tr>")
+		Response.Write("<tr><td></td><td><label><input type=""checkbox"" name=""IsMasterShow"" value=""1"" />" & LangIsMasterShow & "</label></td></tr>")
+		Response.Write("</table><p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form></body></html>")
+	End Sub
 	Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' The page must be its own host before the include files load, because each include copies
 		' this field during its set-up. Swapping this line with the next would hand every include
