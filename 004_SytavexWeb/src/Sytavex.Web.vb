@@ -186,6 +186,56 @@ Partial Public Class _SubmitApplyJob
         ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Function = Nothing
     End Sub
+    '应聘: GET 显示职位 JobID 的应聘表单(字段名同 Sytavex_JobApply 的列, 性别 1 男 0 女, 婚否 0 未婚 1 已婚); POST 检查职位(存在且未过截止日期)与必填的姓名和 E-mail, 存入 Sytavex_JobApply
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        Dim JobID = Val(Request("JobID")), k, c
+        Dim names = New String() {"TrueName", "Gender", "Birthday", "IDNum", "Marry", "Height", "Location", "WorkYear", "EnLevel", "EnClass", "Language", "PCLevel", "EduLevel", "EduIntro", "WorkIntro", "Special", "JobFunction", "Salary", "AvaliDay", "SelfIntro", "Mobile", "Tel", "Email", "QQ", "MSN", "Address", "PostCode"}
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select Title,JobEnd from Sytavex_Job where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, JobID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox(LangNothing, "")
+        If IsDate(rs("JobEnd")) AndAlso CDate(rs("JobEnd")) < Now() Then ReturnMsgBox(LangJobEnd & ": " & rs("JobEnd") & ". This opening is closed.", "")
+        If Request.HttpMethod <> "POST" Then
+            Dim labels = New Object() {LangTrueName, LangGender, LangBirthday, LangIDNum, LangMarry, LangHeight & " (" & LangHeightUnit & ")", LangLocation, LangWorkYear, LangEnLevel, LangEnClass & " (" & LangEnClassRem & ")", LangLanguage, LangPCLevel, LangEduLevel, LangEduIntro, LangWorkIntro, LangSpecial, LangJobFunction, LangSalary & " (" & LangSalaryRem & ")", LangAvaliDay, LangSelfIntro, LangMobile, LangTel, LangEmail & " *", LangQQ, LangMSN, LangAddress, LangPostCode}
+            Dim choices = New Dictionary(Of String, Object()) From {{"Gender", {LangMale, LangFemale}}, {"Marry", {LangMarryNo, LangMarryYes}}, {"EnLevel", {LangNormal, LangGood, LangVeryGood}}, {"EduLevel", {LangEdu1, LangEdu2, LangEdu3, LangEdu4, LangEdu5, LangEdu6}}, {"AvaliDay", {LangAvaliDay1, LangAvaliDay2, LangAvaliDay3, LangAvaliDay4, LangAvaliDay5, LangAvaliDay6}}}
+            Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & LangApply & "</title></head><body><h3>" & LangApply & ": " & Server.HtmlEncode(rs("Title") & "") & "</h3>")
+            Response.Write("<form method=""post"" action=""SubmitApplyJob.aspx?JobID=" & JobID & """><table><tr><td>" & LangApplyName & " *</td><td><input type=""text"" name=""TrueName"" /></td></tr>")
+            For k = 1 To UBound(names)
+                Response.Write("<tr><td>" & labels(k) & "</td><td>")
+                If choices.ContainsKey(names(k)) Then
+                    Response.Write("<select name=""" & names(k) & """>")
+                    For c = 0 To UBound(choices(names(k)))
+                        Response.Write("<option" & If(names(k) = "Gender", " value=""" & (1 - c) & """", If(names(k) = "Marry", " value=""" & c & """", "")) & ">" & choices(names(k))(c) & "</option>")
+                    Next
+                    Response.Write("</select>")
+                ElseIf names(k) Like "*Intro" Or names(k) = "Special" Then
+                    Response.Write("<textarea name=""" & names(k) & """ rows=""4"" cols=""50""></textarea>")
+                Else
+                    Response.Write("<input type=""text"" name=""" & names(k) & """ />")
+                End If
+                Response.Write("</td></tr>")
+            Next
+            Response.Write("</table><p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form></body></html>")
+            Exit Sub
+        End If
+        If Trim(Request.Form("TrueName")) = "" Or Trim(Request.Form("Email")) = "" Then ReturnMsgBox(LangFeedBoxMsg, "")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into Sytavex_JobApply (JobID,JobName," & Join(names, ",") & ",StateID,AddTime,AddIP) values (?,?" & Replace(Space(UBound(names) + 1), " ", ",?") & ",0,Now(),?)"
+        cmd.Parameters.Append(cmd.CreateParameter("jobid", 3, 1, 4, JobID))
+        cmd.Parameters.Append(cmd.CreateParameter("jobname", 202, 1, 255, rs("Title") & ""))
+        For k = 0 To UBound(names)
+            cmd.Parameters.Append(cmd.CreateParameter(names(k), 203, 1, 0, Trim(Request.Form(names(k)) & "")))
+        Next
+        cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR") & ""))
+        rs.Close()
+        cmd.Execute()
+        ReturnMsgBox("Thank you, your application has been sent.", "")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Must be set before the helpers are built, because each helper copies this field when it
         ' is created. Setting it later would leave the helpers holding Nothing.
@@ -200,7 +250,7 @@ Partial Public Class _SubmitApplyJob
     ''' </summary>
     Public Property Conn()
         Get
-            Conn = ASPX_Conn.Conn()
+            Conn = ASPX_Conn.Conn
         End Get
         Set(ByVal value)
             ASPX_Conn.Conn = value
@@ -216,7 +266,7 @@ Partial Public Class _SubmitApplyJob
     End Property
     Public Property DB()
         Get
-            DB = ASPX_Conn.DB()
+            DB = ASPX_Conn.DB
         End Get
         Set(ByVal value)
             ASPX_Conn.DB = value
