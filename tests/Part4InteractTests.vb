@@ -162,11 +162,12 @@ Public Class Part4InteractTests
     End Sub
 
     <Fact>
-    Public Sub TheCounterCountsEachHitOfAnItem()
+    Public Sub TheCounterCountsEachVisitOfTheSite()
         Part4Site.EnsureInstalled()
-        Dim web As New Web(), url = Web.Part4 & "/Counter.aspx?SID=2&ID=" & New Random().Next(100000, 999999)
-        Assert.Equal("document.write('1');", web.Get(url))
-        Assert.Equal("document.write('2');", web.Get(url))
+        Dim web As New Web(), url = Web.Part4 & "/Counter.aspx"
+        Dim first = Val(Text.RegularExpressions.Regex.Match(web.Get(url), "document.write\('(\d+)'\);").Groups(1).Value)
+        Assert.True(first > 0)
+        Assert.Equal("document.write('" & (first + 1) & "');", web.Get(url))
     End Sub
 
     <Fact>

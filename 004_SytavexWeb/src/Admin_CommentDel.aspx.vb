@@ -628,6 +628,32 @@ Public ASPX_Admin_Function as _Admin_Function
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function=Nothing
     End Sub
+    '评论管理: 带 ID 时删除该评论; 列出最近的评论(种类、条目号、名称、内容), 每条一个删除链接
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        i = Val(Request.QueryString("ID"))
+        If i > 0 Then
+            Dim cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "delete from Sytavex_Comment where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            cmd.Execute()
+            ReturnMsgBox("Deleted.", "CommentDel.aspx")
+        End If
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Comments</title></head><body><table border=""1"">")
+        Response.Write("<tr><th>ID</th><th>On</th><th>Name</th><th>Comment</th><th>Sent</th><th>IP</th><th></th></tr>")
+        sql = "select top 200 ID,SID,PostID,UserName,Content,AddTime,IP from Sytavex_Comment order by ID desc"
+        rs = Conn.Execute(sql)
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & IIf(rs("SID") & "" = "2", "Product ", "Article ") & rs("PostID") & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td><td>" & Server.HtmlEncode(rs("Content") & ""))
+            Response.Write("</td><td>" & rs("AddTime") & "</td><td>" & Server.HtmlEncode(rs("IP") & "") & "</td><td><a href=""CommentDel.aspx?ID=" & rs("ID") & """>Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Response.Write("</table></body></html>")
+    End Sub
     ''' <summary>
     ''' Order matters here. The host reference must be set before the modules are created, because
     ''' Sytavex_Net_InitIncludeFiles hands it to each of them. The page's own startup runs last so it

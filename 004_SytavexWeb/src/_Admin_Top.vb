@@ -560,6 +560,7 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/ADItem.aspx"" target=""main"">Ads</a> | ")
         Response.Write("<a href=""/Admin/FeedClassList.aspx"" target=""main"">Feedback forms</a> | ")
         Response.Write("<a href=""/Admin/FeedInfoList.aspx"" target=""main"">Received feedback</a> | ")
+        Response.Write("<a href=""/Admin/CommentDel.aspx"" target=""main"">Comments</a> | ")
         Response.Write("<a href=""/Admin/MailList.aspx"" target=""main"">Mailing list</a> | ")
         Response.Write("<a href=""/Admin/MailListClass.aspx"" target=""main"">Mailing-list classes</a> | ")
         ' Members and orders

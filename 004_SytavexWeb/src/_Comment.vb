@@ -62,6 +62,43 @@ Partial Public Class _Comment
 
         
 
+    '评论: SID 为种类(1 文章 Sytavex_Info, 2 产品 Sytavex_Product), PostID 为条目号; 显示条目标题(链到生成的页面)、已显示的评论和评论表单(提交到 CommentSave.aspx)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        SID = IIf(Val(Request.QueryString("SID")) = 2, 2, 1)
+        PostID = Val(Request.QueryString("PostID"))
+        tablename = IIf(SID = 2, "Sytavex_Product", "Sytavex_Info")
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select I.Title,C.filename from " & tablename & " I left join sytavex_catalog C on I.ParentID=C.ID where I.ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, PostID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox(LangNothing, "")
+        Title = rs("Title") & ""
+        FNPath = "/" & HtmlPath & rs("filename") & "/" & PostID & "." & FNExtName
+        rs.Close()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(Title) & "</title></head><body><h3><a href=""" & Server.HtmlEncode(FNPath) & """>" & Server.HtmlEncode(Title) & "</a></h3>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select UserName,Content,AddTime from Sytavex_Comment where SID=? and PostID=? and IsShow<>0 order by ID"
+        cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, PostID))
+        rs = cmd.Execute()
+        Recorderi = 0
+        Do While Not rs.EOF
+            Recorderi = Recorderi + 1
+            Response.Write("<div class=""comment""><p>" & Recorderi & ". " & htmlencode2(rs("UserName") & "") & " " & rs("AddTime") & "</p><p>" & htmlencode2(rs("Content") & "") & "</p></div>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        If Recorderi = 0 Then Response.Write("<p>" & LangNothing & "</p>")
+        Response.Write("<form method=""post"" action=""CommentSave.aspx?SID=" & SID & "&amp;PostID=" & PostID & """><table>")
+        Response.Write("<tr><td>" & LangUserName & "</td><td><input type=""text"" name=""UserName"" /></td></tr>")
+        Response.Write("<tr><td>" & LangContent & "</td><td><textarea name=""Content"" rows=""5"" cols=""50""></textarea></td></tr>")
+        Response.Write("</table><p><input type=""submit"" value=""" & LangSubmit & """ /></p></form></body></html>")
+    End Sub
     ''' <summary>
     ''' The order is fixed. The host must be Me before the modules are created, and the modules must
     ''' exist before Sytavex_Net_Page_Init, whose work goes through the forwarding members below.

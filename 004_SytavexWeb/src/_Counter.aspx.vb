@@ -344,34 +344,33 @@ Partial Public Class _Counter
 
 
 
-  '点击计数: ID 为文章或产品号, SID 为种类(1 文章, 2 产品); 计入 Sytavex_Counter 后以 document.write 输出点击数
+  '点击计数: ID 为条目号, SID 为种类(1 文章, 2 产品, 3 下载, 4 职位), 条目的 Hits 加一; 不带 ID 时计入本站访问数(Sytavex_Counter); 以 document.write 输出点击数
   Public Sub Sytavex_Net_Page_Init()
     ASPX_Conn.Sytavex_Net_Page_Init()
     ASPX_Function.Sytavex_Net_Page_Init()
     ID = Val(Request.QueryString("ID"))
     SID = Val(Request.QueryString("SID"))
-    If SID < 1 Then SID = 1
+    tablename = Choose(Math.Max(1, Math.Min(4, SID)), "Sytavex_Info", "Sytavex_Product", "Sytavex_Down", "Sytavex_Job")
     Dim cmd = CreateObject("ADODB.Command")
     cmd.ActiveConnection = Conn
-    cmd.CommandText = "select Clicks from Sytavex_Counter where SID=? and PostID=?"
-    cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
-    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
-    rs = cmd.Execute()
-    If rs.EOF Then
-      clicks = 1
-      sqlStr = "insert into Sytavex_Counter (Clicks,LastTime,SID,PostID) values (?,Now(),?,?)"
+    If ID > 0 Then
+      sqlStr = "update " & tablename & " set Hits=Hits+1 where ID=?"
+      sql = "select Hits from " & tablename & " where ID=?"
     Else
-      clicks = Val(rs("Clicks") & "") + 1
-      sqlStr = "update Sytavex_Counter set Clicks=?,LastTime=Now() where SID=? and PostID=?"
+      rs = Conn.Execute("select ID from Sytavex_Counter where SID=0 and PostID=0")
+      If rs.EOF Then Conn.Execute("insert into Sytavex_Counter (SID,PostID,Clicks) values (0,0,0)")
+      rs.Close()
+      sqlStr = "update Sytavex_Counter set Clicks=Clicks+1,LastTime=Now() where SID=0 and PostID=?"
+      sql = "select Clicks from Sytavex_Counter where SID=0 and PostID=?"
     End If
-    rs.Close()
-    cmd = CreateObject("ADODB.Command")
-    cmd.ActiveConnection = Conn
     cmd.CommandText = sqlStr
-    cmd.Parameters.Append(cmd.CreateParameter("clicks", 3, 1, 4, clicks))
-    cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
     cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
     cmd.Execute()
+    cmd.CommandText = sql
+    rs = cmd.Execute()
+    clicks = 0
+    If Not rs.EOF Then clicks = Val(rs(0) & "")
+    rs.Close()
     Response.ContentType = "application/x-javascript"
     Response.Write("document.write('" & clicks & "');")
   End Sub

@@ -1,5 +1,5 @@
 Imports Microsoft.VisualBasic
-Partial Class _CommentSave
+Partial Public Class _CommentSave
  inherits System.Web.UI.Page
 ''' <summary>
 ''' Host page for the comment-save request. Its members hold no logic of their own. Each one
@@ -680,6 +680,37 @@ End Property
     Public ASPX_Function As _Function
     Public ASPX_Inc_ConfigSetting As _Inc_ConfigSetting
     Public ASPX_Inc_ConfigFilter As _Inc_ConfigFilter
+'保存评论: SID 与 PostID 同 Comment.aspx; 内容不能为空, 条目须存在, 受限的 IP 与名称不能评论, 内容按坏词表过滤; 存后回到评论页
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Function.Sytavex_Net_Page_Init()
+ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
+SID = IIf(Val(Request.QueryString("SID")) = 2, 2, 1)
+PostID = Val(Request.QueryString("PostID"))
+UserName = Trim(Request.Form("UserName") & "")
+Content = Trim(Request.Form("Content") & "")
+Dim IP = Request.ServerVariables("REMOTE_ADDR") & ""
+If Content = "" Then ReturnMsgBox(LangContent & ": " & LangFeedBoxMsg, "")
+If StopReg(IP, LimitIP) Or StopReg(UserName, LimitUser) Then ReturnMsgBox("You may not post comments.", "")
+Dim cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select ID from " & IIf(SID = 2, "Sytavex_Product", "Sytavex_Info") & " where ID=?"
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, PostID))
+rs = cmd.Execute()
+If rs.EOF Then ReturnMsgBox(LangNothing, "")
+rs.Close()
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "insert into Sytavex_Comment (SID,PostID,UserName,Content,IP,AddTime,IsShow) values (?,?,?,?,?,Now(),1)"
+cmd.Parameters.Append(cmd.CreateParameter("sid", 3, 1, 4, SID))
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, PostID))
+cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, FilterBadWord(UserName, Badstr)))
+cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, FilterBadWord(Content, Badstr)))
+cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, IP))
+cmd.Execute()
+ReturnMsgBox("Thank you, your comment has been saved.", "Comment.aspx?SID=" & SID & "&PostID=" & PostID)
+End Sub
 #Region "Init Include Files Object"
 ''' <summary>
 ''' Each module receives the host object before its own Sytavex_Net_InitIncludeFiles runs, so that

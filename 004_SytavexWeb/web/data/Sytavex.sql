@@ -180,7 +180,7 @@ CREATE TABLE Sytavex_MailListClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassN
 CREATE TABLE Sytavex_MailList (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassID INTEGER DEFAULT 0, Email TEXT, IP TEXT, AddTime DATETIME);
 -- Guestbook: IsShow 0 = only the administrator sees it; ReturnC the answer.
 CREATE TABLE Sytavex_GuestBook (ID INTEGER PRIMARY KEY AUTOINCREMENT, CID INTEGER DEFAULT 0, Title TEXT, Content TEXT, UserID INTEGER DEFAULT 0, UserName TEXT, IP TEXT, AddTime DATETIME, ReturnC TEXT, ReTime DATETIME, IsShow INTEGER DEFAULT 1);
--- Hit counter (Counter.aspx): clicks of an item, SID as in Sytavex_Comment.
+-- Hit counter (Counter.aspx): the site's visits in the row with SID 0 and PostID 0 (an item's hits are its table's Hits).
 CREATE TABLE Sytavex_Counter (ID INTEGER PRIMARY KEY AUTOINCREMENT, SID INTEGER DEFAULT 1, PostID INTEGER, Clicks INTEGER DEFAULT 0, LastTime DATETIME);
 -- Members, member levels, messages to members and orders.
 -- Member centre (shopping cart).
