@@ -83,7 +83,8 @@ Partial Public Class _Admin_FeedInfoList
             Response.Write("<tr><td>Content</td><td>" & htmlencode2(rs("Content") & "") & "</td></tr></table>")
             Response.Write("<form method=""post"" action=""FeedUpdate.aspx?Action=Reply&amp;ID=" & i & """><p>Answer" & If(rs("ReTime") & "" = "", "", " (" & rs("ReTime") & ")") & ":<br /><textarea name=""ReContent"" rows=""5"" cols=""60"">" & Server.HtmlEncode(rs("ReContent") & "") & "</textarea><br /><input type=""submit"" value=""Answer"" /></p></form>")
             rs.Close()
-            Conn.Execute("update Sytavex_FeedBack set IsRead=1 where ID=" & i)
+            cmd.CommandText = "update Sytavex_FeedBack set IsRead=1 where ID=?"
+            cmd.Execute()
         End If
         Response.Write("<form method=""get"" action=""FeedInfoList.aspx""><p><select name=""CID""><option value=""0"">All forms</option>")
         rs_c = Conn.Execute("select ID,ClassName from Sytavex_FeedClass order by OrderID,ID")

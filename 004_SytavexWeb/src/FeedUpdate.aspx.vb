@@ -50,6 +50,13 @@ Partial Public Class _Admin_FeedUpdate
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Admin_Function.Sytavex_Net_Page_Init()
         Dim Action = Request.QueryString("Action") & "", values As New List(Of Object), gourl = "FeedClassList.aspx"
+        Dim run = Function(text As String, v As Object)
+                      Dim c = CreateObject("ADODB.Command")
+                      c.ActiveConnection = Conn
+                      c.CommandText = text
+                      c.Parameters.Append(c.CreateParameter("id", 3, 1, 4, v))
+                      Return c.Execute()
+                  End Function
         i = Val(Request.QueryString("ID"))
         Select Case Action
             Case "AddClass", "EditClass"
@@ -59,8 +66,8 @@ Partial Public Class _Admin_FeedUpdate
                 values.Add(Request.Form("Intro") & "")
                 values.Add(Val(Request.Form("OrderID")))
             Case "DelClass"
-                sql1 = "delete from Sytavex_FeedItem where ClassID=" & i
-                Conn.Execute(sql1)
+                sql1 = "delete from Sytavex_FeedItem where ClassID=?"
+                run(sql1, i)
                 sql = "delete from Sytavex_FeedClass where ID=?"
             Case "AddItem", "EditItem"
                 If Trim(Request.Form("ItemName")) = "" Then ReturnMsgBox("The field name must not be empty.", "")
@@ -70,7 +77,7 @@ Partial Public Class _Admin_FeedUpdate
                     gourl = "FeedList.aspx?CID=" & Val(Request.QueryString("CID"))
                 Else
                     sql = "update Sytavex_FeedItem set ItemName=?,ItemType=?,ItemValue=?,IsMust=?,OrderID=? where ID=?"
-                    rs1 = Conn.Execute("select ClassID from Sytavex_FeedItem where ID=" & i)
+                    rs1 = run("select ClassID from Sytavex_FeedItem where ID=?", i)
                     If Not rs1.EOF Then gourl = "FeedList.aspx?CID=" & rs1("ClassID")
                     rs1.Close()
                 End If
@@ -81,7 +88,7 @@ Partial Public Class _Admin_FeedUpdate
                 values.Add(Val(Request.Form("OrderID")))
                 If Action = "AddItem" Then values.Add(Val(Request.QueryString("CID")))
             Case "DelItem"
-                rs1 = Conn.Execute("select ClassID from Sytavex_FeedItem where ID=" & i)
+                rs1 = run("select ClassID from Sytavex_FeedItem where ID=?", i)
                 If Not rs1.EOF Then gourl = "FeedList.aspx?CID=" & rs1("ClassID")
                 rs1.Close()
                 sql = "delete from Sytavex_FeedItem where ID=?"

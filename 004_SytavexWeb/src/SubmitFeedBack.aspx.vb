@@ -51,15 +51,18 @@ Partial Public Class _SubmitFeedBack
         ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
         CID = Val(Request("CID"))
         preurl = Request.ServerVariables("HTTP_REFERER") & ""
-        Dim cmd = CreateObject("ADODB.Command"), items = CreateObject(_Inc_Const.CE_RS), Content = "", Title As Object, value As Object
+        Dim cmd = CreateObject("ADODB.Command"), Content = "", items As Object, Title As Object, value As Object
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select ClassName,Intro from Sytavex_FeedClass where ID=?"
         cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CID))
         rs = cmd.Execute()
         If rs.EOF Then ReturnMsgBox(LangNothing, "")
         Title = rs("ClassName") & ""
-        sql = "select ID,ItemName,ItemType,ItemValue,IsMust from Sytavex_FeedItem where ClassID=" & CID & " order by OrderID,ID"
-        items.Open(sql, Conn, 1, 1)
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,ItemName,ItemType,ItemValue,IsMust from Sytavex_FeedItem where ClassID=? order by OrderID,ID"
+        cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
+        items = cmd.Execute()
         If Request.HttpMethod <> "POST" Then
             Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(Title) & "</title></head><body><h3>" & Server.HtmlEncode(Title) & "</h3><p>" & htmlencode2(rs("Intro") & "") & "</p>")
             Response.Write("<form method=""post"" action=""SubmitFeedBack.aspx?CID=" & CID & """><table>")

@@ -96,8 +96,12 @@ Partial Public Class _Admin_Vote
         rs = Conn.Execute(sql)
         Do While Not rs.EOF
             Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td>")
-            sql2 = "select ItemName,VoteNum from Sytavex_VoteItem where VoteID=" & rs("ID") & " order by OrderID,ID"
-            rs2 = Conn.Execute(sql2)
+            sql2 = "select ItemName,VoteNum from Sytavex_VoteItem where VoteID=? order by OrderID,ID"
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = sql2
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, rs("ID")))
+            rs2 = cmd.Execute()
             iii2 = 0
             Do While Not rs2.EOF
                 Response.Write(If(iii2 > 0, "; ", "") & Server.HtmlEncode(rs2("ItemName") & "") & ": " & rs2("VoteNum"))
