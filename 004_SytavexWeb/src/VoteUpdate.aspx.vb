@@ -1,4 +1,4 @@
-Partial Class _Admin_VoteUpdate
+Partial Public Class _Admin_VoteUpdate
     Inherits System.Web.UI.Page
 #Region "общад╪ямм"
     ''' <summary>
@@ -985,6 +985,67 @@ End Function
 
 #End Region
 
+    '保存投票: Action=Add/Edit(问题不能为空, 至少两个选项; 修改时选项留空即删除, NewItem1..5 为新选项)/Del(连同选项与脚本); 保存后经生成器的 show_vote 把投票表单写成 /vote/ID.js, 页面以 <script src> 引用
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", names As New List(Of String), drop As New List(Of Object)
+        Dim k
+        Dim run = Function(text As String, values As Object())
+                      Dim cmd = CreateObject("ADODB.Command")
+                      cmd.ActiveConnection = Conn
+                      cmd.CommandText = text
+                      For Each value In values
+                          cmd.Parameters.Append(cmd.CreateParameter("v", 200, 1, 255, value))
+                      Next
+                      Return cmd.Execute()
+                  End Function
+        i = Val(Request.QueryString("ID"))
+        If Action = "Add" Or Action = "Edit" Then
+            If Trim(Request.Form("Title")) = "" Then ReturnMsgBox("The question must not be empty.", "")
+            rs1 = run("select ID from Sytavex_VoteItem where VoteID=? order by OrderID,ID", {i})
+            Do While Not rs1.EOF
+                If Trim(Request.Form("ItemName" & rs1("ID"))) <> "" Then names.Add("ItemName" & rs1("ID")) Else drop.Add(rs1("ID"))
+                rs1.MoveNext()
+            Loop
+            rs1.Close()
+            For k = 1 To 5
+                If Trim(Request.Form("NewItem" & k)) <> "" Then names.Add("NewItem" & k)
+            Next
+            If names.Count < 2 Then ReturnMsgBox("A poll needs at least two options.", "")
+            sql = IIf(Action = "Add", "insert into Sytavex_Vote (Title,VoteType,TimeInterval,IntervalType,IsShow,AddTime) values (?,?,?,?,?,Now())", "update Sytavex_Vote set Title=?,VoteType=?,TimeInterval=?,IntervalType=?,IsShow=? where ID=?")
+            Dim values As New List(Of Object) From {Trim(Request.Form("Title")), IIf(Request.Form("VoteType") = "1", 1, 0), Val(Request.Form("TimeInterval")), IIf(Request.Form("IntervalType") = "d", "d", "h"), IIf(Request.Form("IsShow") = "1", 1, 0)}
+            If Action = "Edit" Then values.Add(i)
+            run(sql, values.ToArray())
+            If Action = "Add" Then
+                rs1 = Conn.Execute("select max(ID) from Sytavex_Vote")
+                i = rs1(0)
+                rs1.Close()
+            End If
+            For Each k In drop
+                run("delete from Sytavex_VoteItem where ID=?", {k})
+            Next
+            For k = 0 To names.Count - 1
+                If names(k).StartsWith("ItemName") Then
+                    run("update Sytavex_VoteItem set ItemName=?,OrderID=? where ID=?", {Trim(Request.Form(names(k))), k, Mid(names(k), 9)})
+                Else
+                    run("insert into Sytavex_VoteItem (ItemName,OrderID,VoteID,VoteNum) values (?,?,?,0)", {Trim(Request.Form(names(k))), k, i})
+                End If
+            Next
+        ElseIf Action = "Del" Then
+            run("delete from Sytavex_VoteItem where VoteID=?", {i})
+            run("delete from Sytavex_Vote where ID=?", {i})
+            DelFile("/vote/" & i & ".js")
+        Else
+            ReturnMsgBox("Unknown action.", "Vote.aspx")
+        End If
+        If Action <> "Del" Then
+            ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+            w("/vote/" & i & ".js", "document.write(""" & HttpUtility.JavaScriptStringEncode(show_vote(i, 0)) & """);")
+        End If
+        ReturnMsgBox("Saved.", "Vote.aspx")
+    End Sub
     ''' <summary>
     ''' This handler runs on every request, postbacks included. ASP.NET builds a new page object for
     ''' each request, so the four modules are created again each time and nothing in them carries
