@@ -119,6 +119,15 @@ Public Class Part4InteractTests
     End Sub
 
     <Fact>
+    Public Sub ASignedInMembersFeedbackKeepsTheMember()
+        Dim required As Object = Nothing, choice As Object = Nothing, cid = AddFeedForm(Admin(), Unique("f"), required, choice)
+        Dim member As New Web(), word = Unique("w")
+        member.Cookies.Add(New Net.Cookie("SytavexNetPublic_Member", "UserID=987654&UserName=" & word, "/", "127.0.0.1"))
+        member.Post(Web.Part4 & "/SubmitFeedBack.aspx", "ClassID", cid.ToString(), "Title", "Hello", "Item" & required, "Bob")
+        Assert.Equal(word, Sql("select UserName from Sytavex_FeedBack where UserID=987654 and ClassID=" & cid))
+    End Sub
+
+    <Fact>
     Public Sub TheAdminKeepsMailingListClassesAndAddresses()
         Dim web = Admin(), name = Unique("m"), email = Unique("a") & "@example.org", url = Web.Part4 & "/Admin/MailListUpdate.aspx?Action="
         web.Post(url & "AddClass", "ClassName", name)

@@ -44,7 +44,7 @@ Partial Public Class _SubmitFeedBack
     End Sub
 #End Region
 #Region "过程 Sytavex_Net_Page_Init 页面处理..........................."
-    '访客反馈: GET 显示表单 ClassID 的标题、字段(名为 Item+字段号)与内容; POST 检查标题与必填字段, 按坏词表过滤后存入 Sytavex_FeedBack, 再回到 linkurl 或来源页
+    '访客反馈: GET 显示表单 ClassID 的标题、字段(名为 Item+字段号)与内容; POST 检查标题与必填字段, 按坏词表过滤后存入 Sytavex_FeedBack, 再回到 linkurl 或来源页; 已登录会员的 UserID 与 UserName 取自会员 Cookie
     Public Sub Sytavex_Net_Page_Init()
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Function.Sytavex_Net_Page_Init()
@@ -110,8 +110,8 @@ Partial Public Class _SubmitFeedBack
         cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, FilterBadWord(Content, Badstr)))
         cmd.Parameters.Append(cmd.CreateParameter("proname", 202, 1, 255, FilterBadWord(Trim(Request.Form("ProName") & ""), Badstr)))
         cmd.Parameters.Append(cmd.CreateParameter("pronum", 3, 1, 4, Val(Request.Form("ProNum"))))
-        cmd.Parameters.Append(cmd.CreateParameter("userid", 3, 1, 4, 0))
-        cmd.Parameters.Append(cmd.CreateParameter("username", 202, 1, 50, ""))
+        cmd.Parameters.Append(cmd.CreateParameter("userid", 3, 1, 4, Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserID"))))
+        cmd.Parameters.Append(cmd.CreateParameter("username", 202, 1, 50, Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserName")))
         cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, Request.ServerVariables("REMOTE_ADDR") & ""))
         cmd.Execute()
         ReturnMsgBox("Thank you, your feedback has been sent.", preurl)

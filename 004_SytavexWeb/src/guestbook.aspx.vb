@@ -38,7 +38,7 @@ Partial Public Class _GuestBook
 		ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Inc_ConfigSetting = Nothing
 	End Sub
-	'留言本: Action=Save 保存留言(标题与内容不能为空; 勾选 IsMasterShow 时只给管理员看); 否则按 PerPageInfo 分页列出留言(有回复时一并显示)和留言表单
+	'留言本: Action=Save 保存留言(标题与内容不能为空; 勾选 IsMasterShow 时只给管理员看; 已登录会员记下其 UserID, 未填名称时用会员名); 否则按 PerPageInfo 分页列出留言(有回复时一并显示)和留言表单
 	Public Sub Sytavex_Net_Page_Init()
 		ASPX_Conn.Sytavex_Net_Page_Init()
 		ASPX_Function.Sytavex_Net_Page_Init()
@@ -49,7 +49,9 @@ Partial Public Class _GuestBook
 		If Request.QueryString("Action") = "Save" Then
 			Title = Trim(Request.Form("Title") & "")
 			Content = Trim(Request.Form("Content") & "")
+			UserID = Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserID"))
 			UserName = Trim(Request.Form("UserName") & "")
+			If UserName = "" Then UserName = Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserName")
 			IsShow = IIf(Request.Form("IsMasterShow") = "1", 0, 1)
 			If Title = "" Or Content = "" Then ReturnMsgBox(LangTitle & ", " & LangContent & ": " & LangFeedBoxMsg, "")
 			cmd.CommandText = "insert into Sytavex_GuestBook (CID,Title,Content,UserID,UserName,IP,AddTime,IsShow) values (?,?,?,?,?,?,Now(),?)"
