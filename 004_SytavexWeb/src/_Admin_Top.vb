@@ -562,6 +562,14 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/JobAdd.aspx"" target=""main"">Add job opening</a> | ")
         Response.Write("<a href=""/Admin/JobApplyList.aspx"" target=""main"">Job applications</a> | ")
         ' Links, ads, polls, feedback, mailing list
+        Response.Write("<a href=""/Admin/LinkList.aspx"" target=""main"">Links</a> | ")
+        Response.Write("<a href=""/Admin/LinkClass.aspx"" target=""main"">Link classes</a> | ")
+        Response.Write("<a href=""/Admin/ADItem.aspx"" target=""main"">Ads</a> | ")
+        Response.Write("<a href=""/Admin/FeedClassList.aspx"" target=""main"">Feedback forms</a> | ")
+        Response.Write("<a href=""/Admin/FeedInfoList.aspx"" target=""main"">Received feedback</a> | ")
+        Response.Write("<a href=""/Admin/CommentDel.aspx"" target=""main"">Comments</a> | ")
+        Response.Write("<a href=""/Admin/MailList.aspx"" target=""main"">Mailing list</a> | ")
+        Response.Write("<a href=""/Admin/MailListClass.aspx"" target=""main"">Mailing-list classes</a> | ")
         ' Members and orders
         Response.Write("<a href=""/Admin/MemberList.aspx"" target=""main"">Members</a> | ")
         Response.Write("<a href=""/Admin/MemberAdd.aspx"" target=""main"">Add member</a> | ")
