@@ -16,6 +16,10 @@ Public Sub Sytavex_Net_InitIncludeFiles()
 End Sub
 Public Sub Sytavex_Net_UnloadIncludeFiles()
 End Sub
+'会员中心底部: 网站设置须已读取(主页面的 show_bottom)
+Public Sub Sytavex_Net_Page_Init()
+Response.Write("</div></div>" & Sytavex_Net_Host_Class_Object.show_bottom & "</body></html>")
+End Sub
 ''' <summary>
 ''' Must be built during a request: HttpContext.Current is Nothing otherwise and this throws.
 ''' Session stays Nothing when the page has no session state.

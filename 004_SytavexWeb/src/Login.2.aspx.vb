@@ -83,6 +83,19 @@ Partial Public Class _MemberCENTER_Login
             ASPX_MemberCENTER_Footer = Nothing
     End Sub
 #End Region
+    '会员登录表单, 提交到 LoginCheck.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>Member sign-in</h2><form method=""post"" action=""LoginCheck.aspx"">")
+        Response.Write("<p>" & LangUserName & ": <input type=""text"" name=""UserID"" maxlength=""50"" /></p>")
+        Response.Write("<p>" & LangPassword & ": <input type=""password"" name=""UserPW"" maxlength=""50"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""" & LangSubmit & """ /> <a href=""Reg.aspx"">" & LangMemberReg & "</a></p></form>")
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
 #Region "页面加载[初始化]"
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '定义并初始化数据库中常用的写入类

@@ -32,6 +32,28 @@ Partial Public Class _MemberCENTER_CheckUser
         ASPX_Inc_ConfigFilter.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Inc_ConfigFilter = Nothing
     End Sub
+    '注册名称检查: 空, 保留名称(过滤设置 Nostr)或已注册时不可用
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
+        Dim UserName = Trim(Request.QueryString("UserName") & ""), cmd = CreateObject("ADODB.Command"), msg
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID from Sytavex_Member where UserName=?"
+        cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+        rs = cmd.Execute()
+        If UserName = "" Then
+            msg = "Please enter a user name."
+        ElseIf StopReg(UserName, Nostr) Then
+            msg = "The name " & UserName & " may not be used."
+        ElseIf Not rs.EOF Then
+            msg = "The name " & UserName & " is already taken."
+        Else
+            msg = "The name " & UserName & " is free."
+        End If
+        rs.Close()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & LangUserName & "</title></head><body><p>" & Server.HtmlEncode(msg) & "</p></body></html>")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The host must be set before the modules are created, because Sytavex_Net_InitIncludeFiles
         ' copies this field into every module.

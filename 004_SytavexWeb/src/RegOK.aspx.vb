@@ -1,4 +1,4 @@
-Partial Class _MemberCENTER_RegOK
+Partial Public Class _MemberCENTER_RegOK
 Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -977,6 +977,22 @@ Inherits System.Web.UI.Page
     '**  Page Load Bein
     '*-----------------------------------------------
 
+    '注册完成: 会员设置 IsLogin 为 0 时帐号待审核, 否则可以登录
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>" & LangMemberReg & "</h2><p>Thank you, your registration is saved.</p>")
+        If Val(IsLogin & "") = 0 Then
+            Response.Write("<p>Your account waits for the administrator's approval.</p>")
+        Else
+            Response.Write("<p>You can <a href=""Login.aspx"">sign in</a> now.</p>")
+        End If
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' This must come first. Sytavex_Net_InitIncludeFiles copies this field into each helper,

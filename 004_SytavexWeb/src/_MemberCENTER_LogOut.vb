@@ -170,6 +170,13 @@ Partial Public Class _MemberCENTER_LogOut
     ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
     ASPX_Function = Nothing
   End Sub
+  '会员退出: 清除会员 Cookie 后回到登录页
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Function.Sytavex_Net_Page_Init()
+    Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member").Expires = DateAdd("d", -1, Now())
+    Response.Redirect("Login.aspx")
+  End Sub
   ''' <summary>
   ''' Order matters: the host object is set before the helpers are created, because the init
   ''' routine copies it into each helper, and the page's own init runs only after both helpers

@@ -1,4 +1,4 @@
-Partial Class _MemberCENTER_LoginCheck
+Partial Public Class _MemberCENTER_LoginCheck
 	Inherits System.Web.UI.Page
 	''' <summary>
 	''' Fields declared without As are Object and late-bound. This one is set to the page itself on
@@ -178,6 +178,37 @@ Partial Class _MemberCENTER_LoginCheck
 		ASPX_Conn = Nothing
 		ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Function = Nothing
+	End Sub
+	'会员登录: 名称与密码相符, 已审核且未锁定时写入会员 Cookie(编号, 名称, 密码的 MD5), 记下登录次数, 时间与 IP 后进入会员中心
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		UserID = Trim(Request.Form("UserID") & "")
+		UserPW = CStr(Request.Form("UserPW") & "")
+		LoginIP = Request.ServerVariables("REMOTE_ADDR")
+		LoginT = Now()
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID,UserName,PassWord,IsCheck,IsLock from Sytavex_Member where UserName=? and PassWord=?"
+		cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserID))
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(UserPW, 32)))
+		Rs = cmd.Execute()
+		If UserID = "" Or UserPW = "" Or Rs.EOF Then ReturnMsgBox("Wrong user name or password.", "Login.aspx")
+		If Val(Rs("IsCheck") & "") = 0 Then ReturnMsgBox("Your account waits for the administrator's approval.", "Login.aspx")
+		If Val(Rs("IsLock") & "") <> 0 Then ReturnMsgBox("Your account is locked.", "Login.aspx")
+		Dim ID = Rs("ID")
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("UserID") = ID
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("UserName") = Rs("UserName")
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("PassWord") = Rs("PassWord")
+		Rs.Close()
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "update Sytavex_Member set LoginTimes=LoginTimes+1,LastLoginTime=?,LastLoginIP=? where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("time", 7, 1, 8, LoginT))
+		cmd.Parameters.Append(cmd.CreateParameter("ip", 202, 1, 50, LoginIP))
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+		cmd.Execute()
+		Response.Redirect("Index.aspx")
 	End Sub
 	''' <summary>
 	''' Order matters here. The host reference must be set before the helpers are created, because

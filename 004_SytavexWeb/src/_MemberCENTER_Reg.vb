@@ -55,6 +55,19 @@ Partial Public Class _MemberCENTER_Reg
         ASPX_MemberCENTER_Footer.Sytavex_Net_UnloadIncludeFiles() : ASPX_MemberCENTER_Footer = Nothing
     End Sub
 #End Region
+    '注册条款: 注册关闭时提示; 同意后转到注册表单 Register.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+        If Val(IsReg & "") = 0 Then ReturnMsgBox("Registration is closed.", "Index.aspx")
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>" & Server.HtmlEncode(TermTitle & "") & "</h2><div id=""terms"">" & TermContent & "</div>")
+        Response.Write("<form method=""get"" action=""Register.aspx""><p><input type=""submit"" value=""I agree"" /></p></form>")
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' The host must be set before InitIncludeFiles, because that call hands this field to
         ' every helper. If the two lines were swapped, each helper would get Nothing as its host.

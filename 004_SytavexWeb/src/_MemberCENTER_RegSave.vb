@@ -79,6 +79,41 @@ Partial Public Class _MemberCENTER_RegSave : Inherits System.Web.UI.Page
 
 	End Sub
 
+	'注册保存: 检查注册是否开放, 名称(非空, 非保留名称, 未被注册), 两次密码一致及 E-mail; 会员设置 IsLogin 为 0 时帐号待审核, RegMail 为 1 时发送欢迎邮件
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigMail.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
+		Dim UserName = Trim(Request.Form("UserName") & ""), PassWord = CStr(Request.Form("PassWord") & ""), Email = Trim(Request.Form("Email") & ""), cmd, f
+		If Val(IsReg & "") = 0 Then ReturnMsgBox("Registration is closed.", "Index.aspx")
+		If UserName = "" Or PassWord = "" Then ReturnMsgBox("Please enter a user name and a password.", "")
+		If PassWord <> Request.Form("PassWord2") & "" Then ReturnMsgBox("The two passwords differ.", "")
+		If Email = "" Then ReturnMsgBox("Please enter your e-mail address.", "")
+		If StopReg(UserName, Nostr) Then ReturnMsgBox("The name " & UserName & " may not be used.", "")
+		cmd = Interaction.CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID from Sytavex_Member where UserName=?"
+		cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+		rs = cmd.Execute()
+		If Not rs.EOF Then ReturnMsgBox("The name " & UserName & " is already taken.", "")
+		rs.Close()
+		cmd = Interaction.CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "insert into Sytavex_Member (UserName,PassWord,Gender,IsCheck,TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,Now())"
+		cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
+		cmd.Parameters.Append(cmd.CreateParameter("gender", 3, 1, 4, Val(Request.Form("Gender") & "")))
+		cmd.Parameters.Append(cmd.CreateParameter("check", 3, 1, 4, IIf(Val(IsLogin & "") = 0, 0, 1)))
+		For Each f In Split("TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http", ",")
+			cmd.Parameters.Append(cmd.CreateParameter(f, 202, 1, 255, Trim(Request.Form(f) & "")))
+		Next
+		cmd.Execute()
+		If Val(RegMail & "") <> 0 Then SendMyMail(SiteName, Email, "Welcome to " & SiteName, WelcomeInfo)
+		Response.Redirect("RegOK.aspx")
+	End Sub
 	Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 		' The condition is always true, so the modules are rebuilt on every request, postbacks
 		' included.

@@ -270,6 +270,27 @@ Partial Public Class _MemberCENTER_Register
 
     
     
+    '注册表单, 提交到 RegSave.aspx; 名称可先经 CheckUser.aspx 检查
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+        If Val(IsReg & "") = 0 Then ReturnMsgBox("Registration is closed.", "Index.aspx")
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>" & LangMemberReg & "</h2><form method=""post"" action=""RegSave.aspx"" name=""regform"">")
+        Response.Write("<p>" & LangUserName & ": <input type=""text"" name=""UserName"" maxlength=""50"" /> <a href=""CheckUser.aspx"" target=""_blank"" onclick=""this.href='CheckUser.aspx?UserName='+encodeURIComponent(document.regform.UserName.value);"">Is the name free?</a></p>")
+        Response.Write("<p>" & LangPassword & ": <input type=""password"" name=""PassWord"" maxlength=""50"" /></p>")
+        Response.Write("<p>" & LangPassword & " (again): <input type=""password"" name=""PassWord2"" maxlength=""50"" /></p>")
+        Response.Write("<p>" & LangGender & ": <input type=""radio"" name=""Gender"" value=""1"" checked />" & LangMale & " <input type=""radio"" name=""Gender"" value=""0"" />" & LangFemale & "</p>")
+        Dim names = Split("TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http", ","), labels = New Object() {LangTrueName, LangEmail, LangTel, LangMobile, LangQQ, LangMSN, LangCompany, LangAddress, LangPostCode, LangHttp}, i
+        For i = 0 To UBound(names)
+            Response.Write("<p>" & labels(i) & ": <input type=""text"" name=""" & names(i) & """ maxlength=""100"" /></p>")
+        Next
+        Response.Write("<p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form>")
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         
     ' This must come first: the helpers created in the next call each receive a copy of this
