@@ -247,6 +247,31 @@ Partial Public Class _MemberCENTER_Edit
         ASPX_MemberCENTER_Footer = Nothing
     End Sub
 
+    '修改资料表单: 登录会员的资料, 提交到 EditSave.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command"), names, labels, i
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Member where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+        rs = cmd.Execute()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>Edit profile</h2><form method=""post"" action=""EditSave.aspx"">")
+        Response.Write("<p>" & LangUserName & ": " & Server.HtmlEncode(rs("UserName") & "") & "</p>")
+        Response.Write("<p>" & LangGender & ": <input type=""radio"" name=""Gender"" value=""1""" & CheckRadio(rs("Gender"), 1) & " />" & LangMale & " <input type=""radio"" name=""Gender"" value=""0""" & CheckRadio(rs("Gender"), 0) & " />" & LangFemale & "</p>")
+        names = Split("TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http", ",")
+        labels = New Object() {LangTrueName, LangEmail, LangTel, LangMobile, LangQQ, LangMSN, LangCompany, LangAddress, LangPostCode, LangHttp}
+        For i = 0 To UBound(names)
+            Response.Write("<p>" & labels(i) & ": <input type=""text"" name=""" & names(i) & """ maxlength=""100"" value=""" & Server.HtmlEncode(rs(names(i)) & "") & """ /></p>")
+        Next
+        Response.Write("<p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form>")
+        rs.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' Runs on every request. The page must be stored as the host object before the modules are
     ''' created, because the init step copies that field into each one; in the other order every

@@ -1,6 +1,21 @@
 Partial Public Class _MemberCENTER_EditPW
     Inherits System.Web.UI.Page
 
+    '修改密码表单: 登录会员的名称, 原密码与新密码, 提交到 EditPWSave.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>Change password</h2><form method=""post"" action=""EditPWSave.aspx"">")
+        Response.Write("<p>" & LangUserName & ": " & Server.HtmlEncode(ASPX_MemberCENTER_Admin.UserName & "") & "<input type=""hidden"" name=""UserID"" value=""" & Server.HtmlEncode(ASPX_MemberCENTER_Admin.UserName & "") & """ /></p>")
+        Response.Write("<p>Old password: <input type=""password"" name=""OldUserPW"" maxlength=""50"" /></p>")
+        Response.Write("<p>New password: <input type=""password"" name=""UserPW"" maxlength=""50"" /></p>")
+        Response.Write("<p><input type=""submit"" value=""" & LangSubmit & """ /></p></form>")
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' Page where signed-in members change their password. It owns one instance of each include and
     ''' forwards most of its members to them, so behaviour sits in the includes rather than here.

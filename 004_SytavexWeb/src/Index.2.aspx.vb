@@ -814,6 +814,20 @@ Partial Public Class _MemberCENTER_Index
     Public ASPX_MemberCENTER_Footer As _MemberCENTER_Footer
 #End Region
 
+    '会员中心首页: 会员设置的欢迎信息; 已登录时问候会员
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Dim name = Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserName")
+        Response.Write("<h2>Member centre</h2>")
+        If name <> "" Then Response.Write("<p>Welcome, " & Server.HtmlEncode(name) & ".</p>")
+        Response.Write("<div id=""welcome"">" & WelcomeInfo & "</div>")
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' Order matters here. The host reference first, so the modules can be given it; then the
     ''' modules, so everything forwarded is non-Nothing; and only then the page's own rendering.

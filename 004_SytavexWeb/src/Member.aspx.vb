@@ -207,6 +207,34 @@ Partial Public Class _MemberCENTER_Member
         ASPX_MemberCENTER_Footer.Sytavex_Net_UnloadIncludeFiles()
         ASPX_MemberCENTER_Footer = Nothing
     End Sub
+    '会员资料: 登录会员的资料及等级
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command"), names, labels, i
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select m.*,l.LevelName from Sytavex_Member m left join Sytavex_MemberLevel l on m.LevelID=l.ID where m.ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+        rs = cmd.Execute()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>My profile</h2><table id=""profile"">")
+        Response.Write("<tr><td>" & LangUserName & "</td><td>" & Server.HtmlEncode(rs("UserName") & "") & "</td></tr>")
+        Response.Write("<tr><td>Level</td><td>" & Server.HtmlEncode(rs("LevelName") & "") & "</td></tr>")
+        Response.Write("<tr><td>" & LangGender & "</td><td>" & CheckIsNo(rs("Gender"), LangMale, LangFemale) & "</td></tr>")
+        names = Split("TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http", ",")
+        labels = New Object() {LangTrueName, LangEmail, LangTel, LangMobile, LangQQ, LangMSN, LangCompany, LangAddress, LangPostCode, LangHttp}
+        For i = 0 To UBound(names)
+            Response.Write("<tr><td>" & labels(i) & "</td><td>" & Server.HtmlEncode(rs(names(i)) & "") & "</td></tr>")
+        Next
+        Response.Write("<tr><td>Sign-ins</td><td>" & rs("LoginTimes") & "</td></tr><tr><td>Last sign-in</td><td>" & FormatDate((rs("LastLoginTime")), 1) & "</td></tr>")
+        Response.Write("<tr><td>Registered</td><td>" & FormatDate((rs("AddTime")), 1) & "</td></tr></table>")
+        Response.Write("<p><a href=""Edit.aspx"">Edit profile</a> <a href=""EditPW.aspx"">Change password</a></p>")
+        rs.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The page must become its own host before the modules are created, because
         ' Sytavex_Net_InitIncludeFiles copies this field into every module. If it ran first, each

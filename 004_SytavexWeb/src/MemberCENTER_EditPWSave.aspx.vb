@@ -187,6 +187,34 @@ Public LangFeedBoxMsg
 		ASPX_Function = Nothing
 	End Sub
 
+	'修改密码保存: 名称与原密码相符时换为新密码, 会员 Cookie 中的密码随之更新
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		UserID = Trim(Request.Form("UserID") & "")
+		OldUserPW = CStr(Request.Form("OldUserPW") & "")
+		UserPW = CStr(Request.Form("UserPW") & "")
+		If UserPW = "" Then ReturnMsgBox("Please enter the new password.", "")
+		Dim cmd = CreateObject("ADODB.Command"), ID
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID from Sytavex_Member where UserName=? and PassWord=?"
+		cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserID))
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(OldUserPW, 32)))
+		rs = cmd.Execute()
+		If rs.EOF Then ReturnMsgBox("The old password is wrong.", "")
+		ID = rs("ID")
+		rs.Close()
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "update Sytavex_Member set PassWord=? where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(UserPW, 32)))
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+		cmd.Execute()
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("UserID") = ID
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("UserName") = UserID
+		Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Member")("PassWord") = MD5(UserPW, 32)
+		ReturnMsgBox("Your password is changed.", "Member.aspx")
+	End Sub
 	''' <summary>
 	''' Runs the page in three steps: point the host at this page, build the helpers, then start the
 	''' page's own routine.

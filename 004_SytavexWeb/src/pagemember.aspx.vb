@@ -60,6 +60,23 @@ Partial Public Class _MemberCENTER_EditSave
         ASPX_Function = Nothing
     End Sub
 
+    '修改资料保存: 登录会员的资料(E-mail 不能为空)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        If Trim(Request.Form("Email") & "") = "" Then ReturnMsgBox("Please enter your e-mail address.", "")
+        Dim cmd = CreateObject("ADODB.Command"), f
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update Sytavex_Member set Gender=?,TrueName=?,Email=?,Tel=?,Mobile=?,QQ=?,MSN=?,Company=?,Address=?,PostCode=?,Http=? where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("gender", 3, 1, 4, Val(Request.Form("Gender") & "")))
+        For Each f In Split("TrueName,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http", ",")
+            cmd.Parameters.Append(cmd.CreateParameter(f, 202, 1, 255, Trim(Request.Form(f) & "")))
+        Next
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+        cmd.Execute()
+        ReturnMsgBox("Your profile is saved.", "Member.aspx")
+    End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must run before Sytavex_Net_InitIncludeFiles, which copies this field into each
         ' helper. In the other order every helper would receive Nothing as its host.
