@@ -79,6 +79,31 @@ Public Sub Sytavex_Net_UnloadIncludeFiles()
   ASPX_MemberCENTER_Footer.Sytavex_Net_UnloadIncludeFiles()
   ASPX_MemberCENTER_Footer = Nothing
 End Sub
+'查看短消息: 只限发给登录会员的消息, 查看后记为已读
+Public Sub Sytavex_Net_Page_Init()
+  ASPX_Conn.Sytavex_Net_Page_Init()
+  ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+  ASPX_Function.Sytavex_Net_Page_Init()
+  ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+  Dim cmd = CreateObject("ADODB.Command")
+  cmd.ActiveConnection = Conn
+  cmd.CommandText = "select * from Sytavex_Message where ID=? and MemberID=?"
+  cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+  cmd.Parameters.Append(cmd.CreateParameter("member", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+  rs = cmd.Execute()
+  If rs.EOF Then ReturnMsgBox("No such message.", "Message.aspx")
+  ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+  ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+  Response.Write("<h2>" & Server.HtmlEncode(rs("Title") & "") & "</h2><p>Sent: " & FormatDate((rs("AddTime")), 1) & "</p><div id=""message"">" & rs("Content") & "</div>")
+  Response.Write("<p><a href=""Message.aspx"">Back to the messages</a></p>")
+  cmd = CreateObject("ADODB.Command")
+  cmd.ActiveConnection = Conn
+  cmd.CommandText = "update Sytavex_Message set IsRead=1 where ID=?"
+  cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, rs("ID")))
+  rs.Close()
+  cmd.Execute()
+  ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+End Sub
 ''' <summary>
 ''' Order matters: the host field is set before init, so each include is handed this page rather
 ''' than Nothing. Sytavex_Net_Page_Init runs last, once every forwarding member below has a live

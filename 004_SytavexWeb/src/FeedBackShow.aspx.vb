@@ -1,4 +1,4 @@
-Partial Class _MemberCENTER_FeedBackShow
+Partial Public Class _MemberCENTER_FeedBackShow
     Inherits System.Web.UI.Page
 
     ''' <summary>
@@ -733,6 +733,33 @@ Partial Class _MemberCENTER_FeedBackShow
     End Sub
 #End Region
 
+    '我的反馈: 登录会员提交的反馈及管理员的回复
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_FeedBack where UserID=? order by ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+        rs = cmd.Execute()
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>My feedback</h2>")
+        If rs.EOF Then Response.Write("<p>" & LangNothing & "</p>")
+        Do While Not rs.EOF
+            Response.Write("<div class=""feedback""><h3>" & Server.HtmlEncode(rs("Title") & "") & "</h3><p>Sent: " & FormatDate((rs("AddTime")), 1) & "</p><p>" & htmlencode2((rs("Content"))) & "</p>")
+            If rs("ReContent") & "" = "" Then
+                Response.Write("<p>Not answered yet.</p></div>")
+            Else
+                Response.Write("<p>Answer (" & FormatDate((rs("ReTime")), 1) & "):</p><div class=""answer"">" & rs("ReContent") & "</div></div>")
+            End If
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' The three steps must run in this order: host, pieces, then page init.
     ''' </summary>

@@ -99,6 +99,38 @@ Public Sub Sytavex_Net_UnloadIncludeFiles()
 	ASPX_MemberCENTER_Footer.Sytavex_Net_UnloadIncludeFiles()
 	ASPX_MemberCENTER_Footer = Nothing
 End Sub
+'会员短消息: 管理员发给登录会员的消息, 分页列出, 标题链接到 MessageShow.aspx
+Public Sub Sytavex_Net_Page_Init()
+	ASPX_Conn.Sytavex_Net_Page_Init()
+	ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+	ASPX_Function.Sytavex_Net_Page_Init()
+	ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+	UserID = ASPX_MemberCENTER_Admin.UserID
+	Dim cmd = CreateObject("ADODB.Command"), bar
+	cmd.ActiveConnection = Conn
+	cmd.CommandText = "select ID,Title,IsRead,AddTime from Sytavex_Message where MemberID=? order by ID desc"
+	cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, UserID))
+	rs = cmd.Execute()
+	rs.PageSize = Max
+	Total = rs.RecordCount
+	P = Val(Request.QueryString("page") & "")
+	bar = ShowPage(Total, Max, P, Num)
+	If P < 1 Then P = 1
+	If P > Num Then P = Num
+	ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+	ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+	Response.Write("<h2>Messages</h2><table id=""messages""><tr><th>" & LangTitle & "</th><th>Sent</th><th>Read</th></tr>")
+	If rs.EOF Then Response.Write("<tr><td colspan=""3"">" & LangNothing & "</td></tr>") Else rs.AbsolutePage = P
+	i = 0
+	Do While Not rs.EOF And i < Max
+		Response.Write("<tr><td><a href=""MessageShow.aspx?ID=" & rs("ID") & """>" & Server.HtmlEncode(rs("Title") & "") & "</a></td><td>" & FormatDate((rs("AddTime")), 1) & "</td><td>" & CheckIsNo(rs("IsRead"), LangYes, LangNo) & "</td></tr>")
+		i = i + 1
+		rs.MoveNext()
+	Loop
+	Response.Write("</table><p>" & bar & "</p>")
+	rs.Close()
+	ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+End Sub
 '/*---------------------------------------------------------*/
 Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 	' The host must be set before the includes are built, because each helper copies the field's
