@@ -60,6 +60,41 @@ Partial Public Class _MemberCENTER_ShoppingSave
 		ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Inc_ConfigSetting = Nothing
 	End Sub
+	'购物车保存(Cookie, 商品编号=数量): Action=Add 加入一件商品(须存在), Edit 按表单 Num_编号 改数量(小于 1 则删除), Del 删除一件, Clear 清空; 然后回到购物车
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		Dim name = Sytavex_Net_SysPara.cookiepublicname & "_Cart", cart = New HttpCookie(name), old = Request.Cookies(name), ID = CStr(Val(Request.QueryString("ID") & "")), k, cmd
+		If Not old Is Nothing Then
+			For Each k In old.Values.AllKeys
+				If Val(k & "") > 0 Then cart.Values(k) = old.Values(k)
+			Next
+		End If
+		Select Case Request.QueryString("Action") & ""
+			Case "Add"
+				cmd = CreateObject("ADODB.Command")
+				cmd.ActiveConnection = Conn
+				cmd.CommandText = "select ID from Sytavex_Product where ID=?"
+				cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(ID)))
+				rs = cmd.Execute()
+				If rs.EOF Then ReturnMsgBox("No such product.", "Shopping.aspx")
+				rs.Close()
+				cart.Values(ID) = Val(cart.Values(ID) & "") + 1
+			Case "Edit"
+				For Each k In cart.Values.AllKeys
+					If Val(Request.Form("Num_" & k) & "") < 1 Then cart.Values.Remove(k) Else cart.Values(k) = Int(Val(Request.Form("Num_" & k) & ""))
+				Next
+			Case "Del"
+				cart.Values.Remove(ID)
+			Case "Clear"
+				cart.Values.Clear()
+		End Select
+		If cart.Values.Count = 0 Then cart.Expires = DateAdd("d", -1, Now())
+		Response.Cookies.Add(cart)
+		Response.Redirect("Shopping.aspx")
+	End Sub
 	Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' This must come before Sytavex_Net_InitIncludeFiles, which copies this field into each
 		' helper. Swapping the two lines would give every helper a Nothing host.

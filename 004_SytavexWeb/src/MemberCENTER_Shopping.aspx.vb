@@ -122,6 +122,63 @@ Partial Public Class _MemberCENTER_Shopping
                 ASPX_MemberCENTER_Footer = Nothing
              End  IF
     End  Sub
+    '购物车: Cookie 中的商品(编号=数量)及小计(有会员价按会员价), 可改数量, 删除或清空(ShoppingSave.aspx); 登录会员可下订单(OrderSave.aspx), 表单预先填入其资料
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMember.Sytavex_Net_Page_Init()
+        Dim cart = Request.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Cart"), total = 0, cmd, k, num, price, names, labels, values, i
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>Shopping cart</h2>")
+        If cart Is Nothing OrElse cart.Values.Count = 0 Then
+            Response.Write("<p>Your cart is empty.</p>")
+            ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+            Exit Sub
+        End If
+        Response.Write("<form method=""post"" action=""ShoppingSave.aspx?Action=Edit""><table id=""cart""><tr><th>" & LangProCode & "</th><th>" & LangFeedProName & "</th><th>" & LangPrice & "</th><th>" & LangMPrice & "</th><th>" & LangFeedProNum & "</th><th>Subtotal</th><th></th></tr>")
+        For Each k In cart.Values.AllKeys
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select ID,Title,CodeID,Price,MPrice from Sytavex_Product where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(k & "")))
+            rs = cmd.Execute()
+            If Not rs.EOF Then
+                PID = rs("ID") : CodeID = rs("CodeID") : ProName = rs("Title")
+                num = Val(cart.Values(k) & "")
+                price = IIf(Val(rs("MPrice") & "") > 0, Val(rs("MPrice") & ""), Val(rs("Price") & ""))
+                total = total + price * num
+                Response.Write("<tr><td>" & Server.HtmlEncode(CodeID & "") & "</td><td>" & Server.HtmlEncode(ProName & "") & "</td><td>" & Format(Val(rs("Price") & ""), "0.00") & "</td><td>" & Format(Val(rs("MPrice") & ""), "0.00") & "</td>")
+                Response.Write("<td><input type=""text"" name=""Num_" & PID & """ value=""" & num & """ size=""4"" /></td><td>" & Format(price * num, "0.00") & "</td><td><a href=""ShoppingSave.aspx?Action=Del&amp;ID=" & PID & """>Remove</a></td></tr>")
+            End If
+            rs.Close()
+        Next
+        Response.Write("<tr><td colspan=""5"">Total</td><td>" & Format(total, "0.00") & "</td><td></td></tr></table>")
+        Response.Write("<p><input type=""submit"" value=""Update quantities"" /> <a href=""ShoppingSave.aspx?Action=Clear"">Empty the cart</a></p></form>")
+        sqlm = "select * from Sytavex_Member where ID=? and PassWord=? and IsCheck=1 and IsLock=0"
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sqlm
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserID"))))
+        cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "PassWord")))
+        rsm = cmd.Execute()
+        If rsm.EOF Then
+            Response.Write("<p>Please <a href=""Login.aspx"">sign in</a> to place the order.</p>")
+        Else
+            TrueName = rsm("TrueName") : Tel = rsm("Tel") : Mobile = rsm("Mobile") : Address = rsm("Address") : PostCode = rsm("PostCode") : Email = rsm("Email")
+            Response.Write("<h3>Place the order</h3><form method=""post"" action=""OrderSave.aspx"">")
+            names = Split("TrueName,Tel,Mobile,Fax,Address,PostCode,Email", ",")
+            labels = New Object() {LangTrueName, LangTel, LangMobile, "Fax", LangAddress, LangPostCode, LangEmail}
+            values = New Object() {TrueName, Tel, Mobile, Fax, Address, PostCode, Email}
+            For i = 0 To UBound(names)
+                Response.Write("<p>" & labels(i) & ": <input type=""text"" name=""" & names(i) & """ maxlength=""100"" value=""" & Server.HtmlEncode(values(i) & "") & """ /></p>")
+            Next
+            Response.Write("<p>Remark: <textarea name=""Remark"" rows=""3"" cols=""40""></textarea></p><p><input type=""submit"" value=""" & LangOrder & """ /></p></form>")
+        End If
+        rsm.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' This handles the page's Load event, so the parts are linked again on every request,
     ''' postbacks included.

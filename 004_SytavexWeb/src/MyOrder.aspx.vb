@@ -239,6 +239,38 @@ ASPX_MemberCENTER_Left = Nothing
 ASPX_MemberCENTER_Footer.Sytavex_Net_UnloadIncludeFiles()
 ASPX_MemberCENTER_Footer = Nothing
 End Sub
+    '我的订单: 登录会员的订单, 分页列出, 订单号链接到 OrderShow.aspx
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        UserID = ASPX_MemberCENTER_Admin.UserID
+        Dim cmd = CreateObject("ADODB.Command"), bar
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,OrderNo,TotalPrice,State,AddTime from Sytavex_Order where MemberID=? order by ID desc"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, UserID))
+        rs = cmd.Execute()
+        rs.PageSize = Max
+        Total = rs.RecordCount
+        P = Val(Request.QueryString("page") & "")
+        bar = ShowPage(Total, Max, P, Num)
+        If P < 1 Then P = 1
+        If P > Num Then P = Num
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>My orders</h2><table id=""orders""><tr><th>Order No.</th><th>Placed</th><th>Total</th><th>State</th></tr>")
+        If rs.EOF Then Response.Write("<tr><td colspan=""4"">" & LangNothing & "</td></tr>") Else rs.AbsolutePage = P
+        i = 0
+        Do While Not rs.EOF And i < Max
+            Response.Write("<tr><td><a href=""OrderShow.aspx?ID=" & rs("ID") & """>" & Server.HtmlEncode(rs("OrderNo") & "") & "</a></td><td>" & FormatDate((rs("AddTime")), 1) & "</td><td>" & Format(Val(rs("TotalPrice") & ""), "0.00") & "</td><td>" & Choose(Val(rs("State") & "") + 1, "New", "Confirmed", "Shipped", "Finished", "Cancelled") & "</td></tr>")
+            i = i + 1
+            rs.MoveNext()
+        Loop
+        Response.Write("</table><p>" & bar & "</p>")
+        rs.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must come before Sytavex_Net_InitIncludeFiles, because each module receives a copy
         ' of whatever this field holds at that moment. If the order were reversed, every module

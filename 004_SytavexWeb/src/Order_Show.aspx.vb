@@ -1,4 +1,4 @@
-Partial Class _MemberCENTER_OrderShow
+Partial Public Class _MemberCENTER_OrderShow
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' These helpers stay Nothing until Sytavex_Net_InitIncludeFiles runs. Every forwarding member
@@ -68,6 +68,43 @@ Partial Class _MemberCENTER_OrderShow
         ASPX_MemberCENTER_Footer = nothing
         
     End Sub
+    '查看订单: 只限登录会员的订单, 列出收货资料, 订单明细及总价
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Admin.Sytavex_Net_Page_Init()
+        ASPX_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim cmd = CreateObject("ADODB.Command"), names, labels, i
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from Sytavex_Order where ID=? and MemberID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Request.QueryString("ID") & "")))
+        cmd.Parameters.Append(cmd.CreateParameter("member", 3, 1, 4, ASPX_MemberCENTER_Admin.UserID))
+        rs = cmd.Execute()
+        If rs.EOF Then ReturnMsgBox("No such order.", "MyOrder.aspx")
+        ASPX_MemberCENTER_Header.Sytavex_Net_Page_Init()
+        ASPX_MemberCENTER_Left.Sytavex_Net_Page_Init()
+        Response.Write("<h2>Order " & Server.HtmlEncode(rs("OrderNo") & "") & "</h2><table id=""order""><tr><td>Placed</td><td>" & FormatDate((rs("AddTime")), 1) & "</td></tr>")
+        Response.Write("<tr><td>State</td><td>" & Choose(Val(rs("State") & "") + 1, "New", "Confirmed", "Shipped", "Finished", "Cancelled") & "</td></tr>")
+        names = Split("TrueName,Tel,Mobile,Fax,Address,PostCode,Email,Remark", ",")
+        labels = New Object() {LangTrueName, LangTel, LangMobile, "Fax", LangAddress, LangPostCode, LangEmail, "Remark"}
+        For i = 0 To UBound(names)
+            Response.Write("<tr><td>" & labels(i) & "</td><td>" & Server.HtmlEncode(rs(names(i)) & "") & "</td></tr>")
+        Next
+        Response.Write("</table><table id=""lines""><tr><th>" & LangFeedProName & "</th><th>" & LangPrice & "</th><th>" & LangFeedProNum & "</th><th>Subtotal</th></tr>")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ProductName,Price,Amount from Sytavex_OrderItem where OrderID=? order by ID"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, rs("ID")))
+        Dim lines = cmd.Execute()
+        Do While Not lines.EOF
+            Response.Write("<tr><td>" & Server.HtmlEncode(lines("ProductName") & "") & "</td><td>" & Format(Val(lines("Price") & ""), "0.00") & "</td><td>" & lines("Amount") & "</td><td>" & Format(Val(lines("Price") & "") * Val(lines("Amount") & ""), "0.00") & "</td></tr>")
+            lines.MoveNext()
+        Loop
+        lines.Close()
+        Response.Write("<tr><td colspan=""3"">Total</td><td>" & Format(Val(rs("TotalPrice") & ""), "0.00") & "</td></tr></table><p><a href=""MyOrder.aspx"">Back to my orders</a></p>")
+        rs.Close()
+        ASPX_MemberCENTER_Footer.Sytavex_Net_Page_Init()
+    End Sub
     ''' <summary>
     ''' The order of these steps matters. The host must be set before init, because init copies it
     ''' into every helper. Page init runs last, so anything it reaches through this class finds the
@@ -119,32 +156,32 @@ Partial Class _MemberCENTER_OrderShow
     End Function
 
     ''' <summary>
-    ''' These Shared properties read shared members of _Inc_ConfigSetting through the type name.
+    ''' These Shared properties read the shared constants of _Inc_Const through the type name.
     ''' Unlike the instance forwards, they work before Page_Load and without any helper instance.
     ''' </summary>
     Public Shared ReadOnly Property CE_Conn As Object
         Get
-            CE_Conn = _Inc_ConfigSetting.CE_Conn
+            CE_Conn = _Inc_Const.CE_Conn
         End Get
     End Property
     Public Shared ReadOnly Property CE_RS As Object
         Get
-            CE_RS = _Inc_ConfigSetting.CE_RS
+            CE_RS = _Inc_Const.CE_RS
         End Get
     End Property
     Public Shared ReadOnly Property CE_FSO As Object
         Get
-            CE_FSO = _Inc_ConfigSetting.CE_FSO
+            CE_FSO = _Inc_Const.CE_FSO
         End Get
     End Property
     Public Shared ReadOnly Property CE_HTTP As Object
         Get
-            CE_HTTP = _Inc_ConfigSetting.CE_HTTP
+            CE_HTTP = _Inc_Const.CE_HTTP
         End Get
     End Property
     Public Shared ReadOnly Property Charsetutf8 As Object
         Get
-            Charsetutf8 = _Inc_ConfigSetting.Charsetutf8
+            Charsetutf8 = _Inc_Const.Charsetutf8
         End Get
     End Property
     ''' <summary>

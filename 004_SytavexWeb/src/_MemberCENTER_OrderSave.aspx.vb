@@ -59,6 +59,71 @@ End Sub
 #End If
 
 
+'下订单: 登录会员购物车(Cookie)中的商品按会员价(无则按价格)写入订单及订单明细, 订单总价为明细之和; 然后清空购物车
+Public Sub Sytavex_Net_Page_Init()
+ASPX_Conn.Sytavex_Net_Page_Init()
+ASPX_Function.Sytavex_Net_Page_Init()
+ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+Dim cart = Request.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Cart"), total = 0, cmd, MemberID, OrderNo, OrderID, price, num, f
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select ID from Sytavex_Member where ID=? and PassWord=? and IsCheck=1 and IsLock=0"
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "UserID"))))
+cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.cookiepublicname & "_Member", "PassWord")))
+rs = cmd.Execute()
+If rs.EOF Then ReturnMsgBox("Please sign in to place an order.", "Login.aspx")
+MemberID = rs("ID")
+rs.Close()
+If cart Is Nothing OrElse cart.Values.Count = 0 Then ReturnMsgBox("Your cart is empty.", "Shopping.aspx")
+If Trim(Request.Form("TrueName") & "") = "" Or Trim(Request.Form("Address") & "") = "" Then ReturnMsgBox("Please enter your name and address.", "")
+OrderNo = Format(Now(), "yyyyMMddHHmmss") & MemberID
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "insert into Sytavex_Order (OrderNo,MemberID,TrueName,Tel,Mobile,Fax,Address,PostCode,Email,Remark,TotalPrice,State,AddTime) values (?,?,?,?,?,?,?,?,?,?,0,0,Now())"
+cmd.Parameters.Append(cmd.CreateParameter("no", 202, 1, 50, OrderNo))
+cmd.Parameters.Append(cmd.CreateParameter("member", 3, 1, 4, MemberID))
+For Each f In Split("TrueName,Tel,Mobile,Fax,Address,PostCode,Email,Remark", ",")
+cmd.Parameters.Append(cmd.CreateParameter(f, 202, 1, 255, Trim(Request.Form(f) & "")))
+Next
+cmd.Execute()
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select max(ID) as ID from Sytavex_Order where MemberID=?"
+cmd.Parameters.Append(cmd.CreateParameter("member", 3, 1, 4, MemberID))
+rs = cmd.Execute()
+OrderID = rs("ID")
+rs.Close()
+For Each i In cart.Values.AllKeys
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "select ID,Title,Price,MPrice from Sytavex_Product where ID=?"
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, Val(i & "")))
+rs = cmd.Execute()
+num = Int(Val(cart.Values(i) & ""))
+If Not rs.EOF And num > 0 Then
+price = IIf(Val(rs("MPrice") & "") > 0, Val(rs("MPrice") & ""), Val(rs("Price") & ""))
+total = total + price * num
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "insert into Sytavex_OrderItem (OrderID,ProductID,ProductName,Price,Amount) values (?,?,?,?,?)"
+cmd.Parameters.Append(cmd.CreateParameter("order", 3, 1, 4, OrderID))
+cmd.Parameters.Append(cmd.CreateParameter("product", 3, 1, 4, rs("ID")))
+cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 255, rs("Title") & ""))
+cmd.Parameters.Append(cmd.CreateParameter("price", 5, 1, 8, price))
+cmd.Parameters.Append(cmd.CreateParameter("amount", 3, 1, 4, num))
+cmd.Execute()
+End If
+rs.Close()
+Next
+cmd = CreateObject("ADODB.Command")
+cmd.ActiveConnection = Conn
+cmd.CommandText = "update Sytavex_Order set TotalPrice=? where ID=?"
+cmd.Parameters.Append(cmd.CreateParameter("total", 5, 1, 8, total))
+cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, OrderID))
+cmd.Execute()
+Response.Cookies(Sytavex_Net_SysPara.cookiepublicname & "_Cart").Expires = DateAdd("d", -1, Now())
+ReturnMsgBox("Your order " & OrderNo & " is placed.", "OrderShow.aspx?ID=" & OrderID)
+End Sub
 ''' <summary>
 ''' With Sytavex_ASPX_Page_Init set to False, this handler does nothing, no helper is created and the
 ''' host object stays Nothing.
