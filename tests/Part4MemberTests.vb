@@ -32,9 +32,45 @@ Public Class Part4MemberTests
     Public Sub EveryMemberAndOrderPageSendsAVisitorWithoutCookiesAway()
         Part4Site.EnsureInstalled()
         Dim web As New Web()
-        For Each page In {"MemberList", "MemberAdd", "MemberEdit", "MemberLevel", "MemberLevelAdd", "MemberConfig", "MemberMessageList", "MemberMessage", "MemberMessageEdit", "OrderList", "OrderShow"}
+        For Each page In {"MemberList", "MemberAdd", "MemberEdit", "MemberUpdate", "MemberLevel", "MemberLevelAdd", "MemberConfig", "MemberMessageList", "MemberMessage", "MemberMessageEdit", "OrderList", "OrderShow"}
             Assert.Contains("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1"))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub MembersAreAddedListedEditedLockedAndDeletedAndATakenNameIsRefused()
+        Part4Site.EnsureInstalled()
+        Dim web = SignIn(), name = NewName("m"), url = Web.Part4 & "/Admin/MemberUpdate.aspx"
+        Assert.Contains("alert(", web.Post(url & "?Action=Add", "UserName", name, "PassWord", ""))
+        web.Post(url & "?Action=Add", "UserName", name, "PassWord", "secret", "LevelID", "1", "TrueName", "Ann", "Gender", "0", "Email", name & "@example.com")
+        Dim id = Sql("select ID from Sytavex_Member where UserName='" & name & "'")
+        Assert.Contains("taken", web.Post(url & "?Action=Add", "UserName", name, "PassWord", "other"))
+        Assert.Matches("<td>" & id & "</td><td>" & name & "</td><td>Ann</td><td>[^<]+</td><td>" & name & "@example.com</td><td>Yes</td><td>No</td>", web.Get(Web.Part4 & "/Admin/MemberList.aspx?KeyWord=" & name))
+        Assert.Contains("value=""" & name & "@example.com""", web.Get(Web.Part4 & "/Admin/MemberEdit.aspx?ID=" & id))
+        Dim password = Sql("select PassWord from Sytavex_Member where ID=" & id)
+        web.Post(url & "?Action=Edit&ID=" & id, "UserName", name, "PassWord", "", "LevelID", "1", "TrueName", "Anna", "Gender", "0", "IsCheck", "1", "IsLock", "0")
+        Assert.Equal("Anna|" & password, Sql("select TrueName || '|' || PassWord from Sytavex_Member where ID=" & id))
+        web.Get(url & "?Action=Lock&ID=" & id)
+        Assert.Equal(1L, Sql("select IsLock from Sytavex_Member where ID=" & id))
+        web.Get(url & "?Action=UnLock&ID=" & id)
+        Assert.Equal(0L, Sql("select IsLock from Sytavex_Member where ID=" & id))
+        web.Get(url & "?Action=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_Member where ID=" & id))
+    End Sub
+
+    <Fact>
+    Public Sub ApprovingAWaitingMemberMailsTheMember()
+        Part4Site.EnsureInstalled()
+        Dim name = NewName("m")
+        Dim id = AddMember(name, 1, name & "@example.com")
+        Sql("update Sytavex_Member set IsCheck=0 where ID=" & id)
+        Dim web = SignIn()
+        Assert.Contains("MemberUpdate.aspx?Action=Check&amp;ID=" & id & """", web.Get(Web.Part4 & "/Admin/MemberList.aspx?KeyWord=" & name))
+        Assert.Contains("approved", web.Get(Web.Part4 & "/Admin/MemberUpdate.aspx?Action=Check&ID=" & id))
+        Assert.Equal(1L, Sql("select IsCheck from Sytavex_Member where ID=" & id))
+        Dim pickup = Path.Combine(Path.GetDirectoryName(Part4Site.DbPath), "mail")
+        Assert.Contains(Directory.GetFiles(pickup, "*.eml").Select(Function(f) File.ReadAllText(f)), Function(t) t.Contains("To: " & name & "@example.com") And t.Contains(name))
+        Sql("delete from Sytavex_Member where ID=" & id)
     End Sub
 
     <Fact>
@@ -111,7 +147,7 @@ Public Class Part4MemberTests
     End Sub
 
     <Fact>
-    Public Sub AnOrderIsListedAndOpensWithItsLinesAndTotal()
+    Public Sub AnOrderOpensWithItsLinesAndTotalItsStateChangesAndItIsDeleted()
         Part4Site.EnsureInstalled()
         Dim number = NewName("o"), web = SignIn()
         Dim id = Sql("insert into Sytavex_Order (OrderNo,MemberID,TrueName,TotalPrice,State,AddTime) values ('" & number & "',0,'Buyer',25.5,0,datetime('now')); select last_insert_rowid()")
@@ -120,6 +156,10 @@ Public Class Part4MemberTests
         Dim page = web.Get(Web.Part4 & "/Admin/OrderShow.aspx?ID=" & id)
         Assert.Contains("<td>Widget (1)</td><td>10.25</td><td>2</td><td>20.50</td>", page)
         Assert.Contains("<th colspan=""3"">Total</th><td>25.50</td>", page)
-        Sql("delete from Sytavex_OrderItem where OrderID=" & id & "; delete from Sytavex_Order where ID=" & id)
+        web.Post(Web.Part4 & "/Admin/OrderUpdate.aspx?Action=State&ID=" & id, "State", "2")
+        Assert.Contains("<th>State</th><td>Shipped</td>", web.Get(Web.Part4 & "/Admin/OrderShow.aspx?ID=" & id))
+        Assert.Contains("<td>" & number & "</td>", web.Get(Web.Part4 & "/Admin/OrderList.aspx?State=2"))
+        web.Get(Web.Part4 & "/Admin/OrderUpdate.aspx?Action=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select (select count(*) from Sytavex_Order where ID=" & id & ") + (select count(*) from Sytavex_OrderItem where OrderID=" & id & ")"))
     End Sub
 End Class

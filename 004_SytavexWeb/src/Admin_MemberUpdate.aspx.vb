@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 
 
-Partial Class _Admin_MemberUpdate
+Partial Public Class _Admin_MemberUpdate
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' Holds the page itself once Page_Load has run and is Nothing before that. Each helper copies
@@ -116,6 +116,74 @@ Partial Class _Admin_MemberUpdate
     ''' Runs the steps strictly in this order: set the host, create the helpers, then run the page
     ''' logic.
     ''' </summary>
+    '保存会员: Action=Add 添加, Action=Edit&ID= 修改(密码留空则不变), 用户名不能为空也不能重复; Action=Check&ID= 审核通过并发邮件通知会员;
+    'Action=Lock&ID= / UnLock&ID= 锁定/解锁; Action=Del&ID= 删除
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigMail.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", ID = Val(Request.QueryString("ID") & ""), Msg = "Saved."
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        If Action = "Add" Or Action = "Edit" Then
+            Dim UserName = Trim(Request.Form("UserName") & ""), PassWord = Trim(Request.Form("PassWord") & "")
+            If UserName = "" Or (Action = "Add" And PassWord = "") Then ReturnMsgBox("The user name and the password must not be empty.", "")
+            cmd.CommandText = "select ID from Sytavex_Member where UserName=? and ID<>?"
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, UserName))
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+            rs1 = cmd.Execute()
+            If Not rs1.EOF Then ReturnMsgBox("This user name is taken.", "")
+            rs1.Close()
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            sql1 = "UserName,LevelID,TrueName,Gender,Email,Tel,Mobile,QQ,MSN,Company,Address,PostCode,Http" & IIf(Action = "Edit", ",IsCheck,IsLock", "") & IIf(PassWord <> "", ",PassWord", "")
+            For Each f In Split(sql1, ",")
+                If f = "PassWord" Then
+                    cmd.Parameters.Append(cmd.CreateParameter(f, 202, 1, 50, MD5(PassWord, 32)))
+                ElseIf f = "LevelID" Or f = "Gender" Or f = "IsCheck" Or f = "IsLock" Then
+                    cmd.Parameters.Append(cmd.CreateParameter(f, 3, 1, 4, Val(Request.Form(f) & "")))
+                Else
+                    cmd.Parameters.Append(cmd.CreateParameter(f, 202, 1, 255, Trim(Request.Form(f) & "")))
+                End If
+            Next
+            If Action = "Add" Then
+                sql = "insert into Sytavex_Member (" & sql1 & ",IsCheck,IsLock,LoginTimes,AddTime) values (" & Replace(Space(UBound(Split(sql1, ",")) + 1), " ", "?,") & "1,0,0,Now())"
+            Else
+                sql = "update Sytavex_Member set " & Replace(sql1, ",", "=?,") & "=? where ID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+            End If
+            cmd.CommandText = sql
+            cmd.Execute()
+        ElseIf Action = "Check" Then
+            cmd.CommandText = "select UserName,Email from Sytavex_Member where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+            rs = cmd.Execute()
+            If rs.EOF Then ReturnMsgBox("No such member.", "MemberList.aspx")
+            cmd.CommandText = "update Sytavex_Member set IsCheck=1 where ID=?"
+            cmd.Execute()
+            Msg = "The member is approved."
+            If rs("Email") & "" <> "" Then
+                Dim result = ASPX_Admin_Email.SendEmail(rs("Email") & "", "Your member account is approved", "Hello " & Server.HtmlEncode(rs("UserName") & "") & ",<br />your member account has been approved: you can sign in now.")
+                If TypeOf result Is Boolean Then Msg = Msg & " A mail told the member so." Else Msg = Msg & " The mail to the member was not sent: " & result
+            End If
+            rs.Close()
+        ElseIf Action = "Lock" Or Action = "UnLock" Then
+            cmd.CommandText = "update Sytavex_Member set IsLock=? where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("lock", 3, 1, 4, IIf(Action = "Lock", 1, 0)))
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+            cmd.Execute()
+        ElseIf Action = "Del" Then
+            cmd.CommandText = "delete from Sytavex_Member where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+            cmd.Execute()
+            Msg = "Deleted."
+        Else
+            ReturnMsgBox("Unknown action.", "MemberList.aspx")
+        End If
+        ReturnMsgBox(Msg, "MemberList.aspx")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must come before Sytavex_Net_InitIncludeFiles. Otherwise every helper receives
         ' Nothing as its host.

@@ -213,6 +213,34 @@ Partial Public Class _Admin_OrderUpdate
         ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Inc_ConfigSetting = Nothing
     End Sub
+    '订单处理: Action=State&ID= 改订单状态(0 新订单, 1 已确认, 2 已发货, 3 已完成, 4 已取消); Action=Del&ID= 删除订单及其订货行
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action") & "", cmd = CreateObject("ADODB.Command")
+        i = Val(Request.QueryString("ID") & "")
+        cmd.ActiveConnection = Conn
+        If Action = "State" Then
+            Dim State = Val(Request.Form("State") & "")
+            If State < 0 Or State > 4 Then ReturnMsgBox("Unknown order state.", "")
+            sql = "update Sytavex_Order set State=? where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("state", 3, 1, 4, State))
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            cmd.CommandText = sql
+            cmd.Execute()
+            ReturnMsgBox("The order state is changed.", "OrderShow.aspx?ID=" & i)
+        ElseIf Action = "Del" Then
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            cmd.CommandText = "delete from Sytavex_OrderItem where OrderID=?"
+            cmd.Execute()
+            cmd.CommandText = "delete from Sytavex_Order where ID=?"
+            cmd.Execute()
+            ReturnMsgBox("Deleted.", "OrderList.aspx")
+        End If
+        ReturnMsgBox("Unknown action.", "OrderList.aspx")
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The host reference has to be set before Sytavex_Net_InitIncludeFiles runs, because that
         ' method copies this field into every helper. If it were assigned afterwards, each helper
