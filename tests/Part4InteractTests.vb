@@ -62,12 +62,12 @@ Public Class Part4InteractTests
         Dim id = Sql("insert into Sytavex_Vote (Title,VoteType,TimeInterval,IntervalType,IsShow) values ('" & title & "',0,24,'h',1); select last_insert_rowid()")
         Dim red = Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Red'); select last_insert_rowid()")
         Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Blue')")
-        Dim web As New Web(), url = Web.Part4 & "/SubmitVote.aspx?VoteID=" & id
-        Assert.Contains("alert(", web.Post(url, "VoteItem", ""))
-        Assert.Contains("<td>Red</td><td>1</td><td>100%</td></tr><tr><td>Blue</td><td>0</td>", web.Post(url, "VoteItem", red.ToString()))
-        Assert.Contains("already voted", web.Post(url, "VoteItem", red.ToString()))
+        Dim web As New Web(), url = Web.Part4 & "/SubmitVote.aspx?id=" & id
+        Assert.Contains("alert(", web.Post(url, "v", ""))
+        Assert.Contains("<td>Red</td><td>1</td><td>100%</td></tr><tr><td>Blue</td><td>0</td>", web.Post(url, "v", red.ToString()))
+        Assert.Contains("already voted", web.Post(url, "v", red.ToString()))
         Assert.Contains("<td>Red</td><td>1</td>", web.Get(url & "&Action=View"))
-        Assert.Contains("<td>Red</td><td>2</td>", New Web().Post(url, "VoteItem", red.ToString()))
+        Assert.Contains("<td>Red</td><td>2</td>", New Web().Post(url, "v", red.ToString()))
     End Sub
 
     ' A feedback form made through the admin pages, with a required text field and a choice; gives
@@ -101,14 +101,13 @@ Public Class Part4InteractTests
     <Fact>
     Public Sub AVisitorSendsFeedbackThatIsCheckedFilteredThenReadAndAnswered()
         Dim web = Admin(), required As Object = Nothing, choice As Object = Nothing
-        Dim cid = AddFeedForm(web, Unique("f"), required, choice), visitor As New Web(), url = Web.Part4 & "/SubmitFeedBack.aspx?ClassID=" & cid
+        Dim cid = AddFeedForm(web, Unique("f"), required, choice), visitor As New Web(), url = Web.Part4 & "/SubmitFeedBack.aspx?CID=" & cid
         Assert.Contains("name=""Item" & required & """", visitor.Get(url))
-        Assert.Contains("required fields", visitor.Post(url, "Title", "Hello", "Item" & required, "", "Item" & choice, "Sales"))
-        Assert.Contains("required fields", visitor.Post(url, "Title", "", "Item" & required, "Bob", "Item" & choice, "Sales"))
+        Assert.Contains("required fields", visitor.Post(url, "Item" & required, "", "Item" & choice, "Sales"))
         Dim word = Unique("w")
-        Assert.Contains("feedback has been sent", visitor.Post(url, "Title", "Hello", "Item" & required, word & " fuck", "Item" & choice, "Sales", "Content", "More"))
+        Assert.Contains("feedback has been sent", visitor.Post(url, "Item" & required, word & " fuck", "Item" & choice, "Sales"))
         Dim id = Sql("select ID from Sytavex_FeedBack where Content like '%" & word & "%'")
-        Assert.Contains(word & "&nbsp;****<br />Topic:&nbsp;Sales<br />More", web.Get(Web.Part4 & "/Admin/FeedInfoList.aspx?ID=" & id))
+        Assert.Contains(word & "&nbsp;****<br />Topic:&nbsp;Sales", web.Get(Web.Part4 & "/Admin/FeedInfoList.aspx?ID=" & id))
         Assert.Contains("<td>" & id & "</td>", web.Get(Web.Part4 & "/Admin/FeedInfoList.aspx?KeyWord=" & word))
         Dim reply = Web.Part4 & "/Admin/FeedUpdate.aspx?Action=Reply&ID=" & id
         Assert.Contains("must not be empty", web.Post(reply, "ReContent", ""))
@@ -123,7 +122,7 @@ Public Class Part4InteractTests
         Dim required As Object = Nothing, choice As Object = Nothing, cid = AddFeedForm(Admin(), Unique("f"), required, choice)
         Dim member As New Web(), word = Unique("w")
         member.Cookies.Add(New Net.Cookie("SytavexNetPublic_Member", "UserID=987654&UserName=" & word, "/", "127.0.0.1"))
-        member.Post(Web.Part4 & "/SubmitFeedBack.aspx", "ClassID", cid.ToString(), "Title", "Hello", "Item" & required, "Bob")
+        member.Post(Web.Part4 & "/SubmitFeedBack.aspx?CID=" & cid, "Item" & required, "Bob")
         Assert.Equal(word, Sql("select UserName from Sytavex_FeedBack where UserID=987654 and ClassID=" & cid))
     End Sub
 
@@ -152,8 +151,8 @@ Public Class Part4InteractTests
         Assert.Contains("now on the mailing list", web.Post(url, "Email", email))
         Assert.Contains("already on the mailing list", web.Post(url, "Email", email))
         Assert.Equal(1L, Sql("select count(*) from Sytavex_MailList where Email='" & email & "'"))
-        Assert.Contains("left the mailing list", web.Post(url & "?Action=cancel", "Email", email))
-        Assert.Contains("not on the mailing list", web.Post(url & "?Action=cancel", "Email", email))
+        Assert.Contains("left the mailing list", web.Post(url & "?Action=Del", "Email", email))
+        Assert.Contains("not on the mailing list", web.Post(url & "?Action=Del", "Email", email))
     End Sub
 
     <Fact>

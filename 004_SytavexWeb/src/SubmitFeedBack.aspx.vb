@@ -44,29 +44,28 @@ Partial Public Class _SubmitFeedBack
     End Sub
 #End Region
 #Region "过程 Sytavex_Net_Page_Init 页面处理..........................."
-    '访客反馈: GET 显示表单 ClassID 的标题、字段(名为 Item+字段号)与内容; POST 检查标题与必填字段, 按坏词表过滤后存入 Sytavex_FeedBack, 再回到 linkurl 或来源页; 已登录会员的 UserID 与 UserName 取自会员 Cookie
+    '访客反馈: GET 显示表单 CID 的字段(名为 Item+字段号); POST 检查必填字段, 按坏词表过滤后存入 Sytavex_FeedBack, 再回到来源页; 已登录会员的 UserID 与 UserName 取自会员 Cookie
     Public Sub Sytavex_Net_Page_Init()
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Function.Sytavex_Net_Page_Init()
         ASPX_Inc_ConfigFilter.Sytavex_Net_Page_Init()
-        CID = Val(Request("ClassID"))
-        preurl = Request.Form("linkurl") & ""
-        If preurl = "" Then preurl = Request.ServerVariables("HTTP_REFERER") & ""
+        CID = Val(Request("CID"))
+        preurl = Request.ServerVariables("HTTP_REFERER") & ""
         Dim cmd = CreateObject("ADODB.Command"), Content = "", items As Object, Title As Object, value As Object
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select ClassName,Intro from Sytavex_FeedClass where ID=?"
         cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CID))
         rs = cmd.Execute()
         If rs.EOF Then ReturnMsgBox(LangNothing, "")
-        Title = Trim(Request.Form("Title") & "")
+        Title = rs("ClassName") & ""
         cmd = CreateObject("ADODB.Command")
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select ID,ItemName,ItemType,ItemValue,IsMust from Sytavex_FeedItem where ClassID=? order by OrderID,ID"
         cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
         items = cmd.Execute()
         If Request.HttpMethod <> "POST" Then
-            Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(rs("ClassName") & "") & "</title></head><body><h3>" & Server.HtmlEncode(rs("ClassName") & "") & "</h3><p>" & htmlencode2(rs("Intro") & "") & "</p>")
-            Response.Write("<form method=""post"" action=""SubmitFeedBack.aspx?ClassID=" & CID & """><table><tr><td>" & LangTitle & " *</td><td><input type=""text"" name=""Title"" /></td></tr>")
+            Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & Server.HtmlEncode(Title) & "</title></head><body><h3>" & Server.HtmlEncode(Title) & "</h3><p>" & htmlencode2(rs("Intro") & "") & "</p>")
+            Response.Write("<form method=""post"" action=""SubmitFeedBack.aspx?CID=" & CID & """><table>")
             If Request.QueryString("ProName") & "" <> "" Then Response.Write("<tr><td>" & LangFeedProName & "</td><td><input type=""text"" name=""ProName"" value=""" & Server.HtmlEncode(Request.QueryString("ProName")) & """ /></td></tr><tr><td>" & LangFeedProNum & "</td><td><input type=""text"" name=""ProNum"" value=""1"" /></td></tr>")
             Do While Not items.EOF
                 Dim name = "Item" & items("ID"), choices = Split(items("ItemValue") & "", "|"), k
@@ -88,11 +87,9 @@ Partial Public Class _SubmitFeedBack
                 Response.Write("</td></tr>")
                 items.MoveNext()
             Loop
-            Response.Write("<tr><td>" & LangContent & "</td><td><textarea name=""Content"" rows=""5"" cols=""50""></textarea></td></tr>")
             Response.Write("</table><p><input type=""submit"" value=""" & LangSubmit & """ /> <input type=""reset"" value=""" & LangReset & """ /></p></form></body></html>")
             Exit Sub
         End If
-        If Title = "" Then ReturnMsgBox(LangFeedBoxMsg, "")
         Do While Not items.EOF
             value = Trim(Request.Form("Item" & items("ID")) & "")
             If value = "" And items("IsMust") & "" = "1" Then ReturnMsgBox(LangFeedBoxMsg, "")
@@ -101,12 +98,11 @@ Partial Public Class _SubmitFeedBack
         Loop
         items.Close()
         rs.Close()
-        Content = Content & Trim(Request.Form("Content") & "")
         cmd = CreateObject("ADODB.Command")
         cmd.ActiveConnection = Conn
         cmd.CommandText = "insert into Sytavex_FeedBack (ClassID,Title,Content,ProName,ProNum,UserID,UserName,IP,AddTime) values (?,?,?,?,?,?,?,?,Now())"
         cmd.Parameters.Append(cmd.CreateParameter("cid", 3, 1, 4, CID))
-        cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, FilterBadWord(Title, Badstr)))
+        cmd.Parameters.Append(cmd.CreateParameter("title", 202, 1, 255, Title))
         cmd.Parameters.Append(cmd.CreateParameter("content", 203, 1, 0, FilterBadWord(Content, Badstr)))
         cmd.Parameters.Append(cmd.CreateParameter("proname", 202, 1, 255, FilterBadWord(Trim(Request.Form("ProName") & ""), Badstr)))
         cmd.Parameters.Append(cmd.CreateParameter("pronum", 3, 1, 4, Val(Request.Form("ProNum"))))

@@ -55,12 +55,12 @@ Partial Public Class _SubmitVote
     ''' </summary>
     Public ASPX_Conn As _Conn
     Public ASPX_Function As _Function
-    '投票: Action=View 只看结果; 否则把 VoteItem(选项号, 多选以逗号分隔)计入投票 VoteID, 同一投票在 TimeInterval 内(Cookie 记时间)只能投一次; 之后显示结果
+    '投票: Action=View 只看结果; 否则把 v(选项号, 多选以逗号分隔)计入投票 id, 同一投票在 TimeInterval 内(Cookie 记时间)只能投一次; 之后显示结果
     Public Sub Sytavex_Net_Page_Init()
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Function.Sytavex_Net_Page_Init()
         Sytavex_Net_Action = Request.QueryString("Action") & ""
-        id = Val(Request("VoteID"))
+        id = Val(Request.QueryString("id"))
         Dim cmd = CreateObject("ADODB.Command")
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select * from Sytavex_Vote where ID=? and IsShow<>0"
@@ -71,7 +71,7 @@ Partial Public Class _SubmitVote
         t_interval = Val(rs("TimeInterval") & "")
         t_intervaltype = IIf(rs("IntervalType") & "" = "d", "d", "h")
         If Sytavex_Net_Action <> "View" Then
-            v = Request.Form("VoteItem") & ""
+            v = Request.Form("v") & ""
             If v = "" Then ReturnMsgBox(LangSelectDefault, "")
             cookid = "SytavexVote" & id
             ltime = ""

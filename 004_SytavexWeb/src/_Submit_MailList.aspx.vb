@@ -52,16 +52,16 @@ Partial Public Class _SubmitMailList
         ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Function = Nothing
     End Sub
-    '访客订阅邮件列表: Email 为地址, ClassID 为所选类别(逗号分隔, 不选为 0); Action=cancel 退订该地址
+    '访客订阅邮件列表: Email 为地址, CID 为所选类别(逗号分隔, 不选为 0); Action=Del 退订该地址
     Public Sub Sytavex_Net_Page_Init()
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Function.Sytavex_Net_Page_Init()
         Sytavex_Net_Action = Request("Action") & ""
-        CIDStr = Replace(Request("ClassID") & "", " ", "")
+        CIDStr = Replace(Request("CID") & "", " ", "")
         Dim Email = Trim(Request("Email") & ""), added = 0
         Dim cmd, c
         If Not Email Like "*?@?*.?*" Then ReturnMsgBox("Please enter a valid e-mail address.", "")
-        If Sytavex_Net_Action = "cancel" Then
+        If Sytavex_Net_Action = "Del" Then
             cmd = CreateObject("ADODB.Command")
             cmd.ActiveConnection = Conn
             cmd.CommandText = "delete from Sytavex_MailList where Email=?"
