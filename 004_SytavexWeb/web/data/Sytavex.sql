@@ -222,6 +222,9 @@ CREATE TABLE Sytavex_Order (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderNo TEXT, 
 -- Order lines: ProductID names a Sytavex_Product row; ProductName and Price are copied from it when the order is placed.
 CREATE TABLE Sytavex_OrderItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderID INTEGER, ProductID INTEGER, ProductName TEXT, Price REAL DEFAULT 0, Amount INTEGER DEFAULT 1);
 -- Member centre (shopping cart).
+-- The cart itself is a cookie (product ID = quantity); orders placed from it also keep the mobile and fax numbers of its order form.
+ALTER TABLE Sytavex_Order ADD COLUMN Mobile TEXT;
+ALTER TABLE Sytavex_Order ADD COLUMN Fax TEXT;
 -- Skin sets, display and extension classes, keywords, service numbers.
 -- Display classes (Admin/ShowClass.aspx): the mark an article or product carries (showclass), by which the generator picks its top lists.
 CREATE TABLE Sytavex_ShowClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, Orders INTEGER DEFAULT 0);
