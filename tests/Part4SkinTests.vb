@@ -37,6 +37,17 @@ Public Class Part4SkinTests
         Return Regex.Match(page, "<p>(?:&nbsp;&nbsp;-- )?(\d+): (?:Name: )?<input type=""text"" name=""\w+"" value=""" & value & """").Groups(1).Value
     End Function
 
+    ' The generated home page (settings: HtmlPath html/, IndexFileName index, FNExtName html).
+    Private Shared ReadOnly IndexFile As String = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Part4Site.DbPath)), "html", "index.html")
+
+    ' Marks the generated home page as stale, so a test sees whether a save wrote it again.
+    Private Shared Function MarkIndexStale() As String
+        Dim mark = Unique("stale")
+        Directory.CreateDirectory(Path.GetDirectoryName(IndexFile))
+        IO.File.WriteAllText(IndexFile, mark)
+        Return mark
+    End Function
+
     Private Shared Function Sql(text As String) As Object
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part4Site.DbPath)
             conn.Open()
@@ -48,7 +59,7 @@ Public Class Part4SkinTests
     Public Sub EveryPageOfThisPartSendsAVisitorWithoutCookiesAway()
         Part4Site.EnsureInstalled()
         Dim web As New Web()
-        For Each page In {"Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage"}
+        For Each page In {"SkinList", "SkinAdd", "SkinEdit", "SkinClassAdd", "SkinClassEdit", "Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "ExtClassUpdate", "Keyword", "KeywordUpdate", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
             Assert.Contains(Refused, web.Get(Url(page & ".aspx?ID=1")))
         Next
     End Sub
@@ -56,7 +67,7 @@ Public Class Part4SkinTests
     <Fact>
     Public Sub TheMenuLinksThePagesOfThisPart()
         Dim menu = SignIn().Get(Url("Top.aspx"))
-        For Each page In {"Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "editor_smile"}
+        For Each page In {"SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate", "editor_smile"}
             Assert.Contains("href=""/Admin/" & page & ".aspx"" target=""main""", menu)
         Next
     End Sub
@@ -96,17 +107,6 @@ Public Class Part4SkinTests
         Assert.Equal("10002", Sql("select QQNum from Sytavex_ServiceQQ where ID=" & id))
         web.Get(Url("ServiceQQ.aspx?Action=Del&ID=" & id))
         Assert.DoesNotContain(name, web.Get(Url("ServiceQQ.aspx")))
-    End Sub
-
-    <Fact>
-    Public Sub LanguageStringsAreSaved()
-        Dim web = SignIn()
-        Dim page = web.Get(Url("SysLanguage.aspx"))
-        Dim id = Regex.Match(page, "<td>LangNothing</td><td><input type=""text"" name=""L(\d+)""").Groups(1).Value
-        Dim old = Field(page, "L" & id), text = Unique("Nothing at all ")
-        web.Post(Url("SysLanguage.aspx?Action=Save"), "L" & id, text)
-        Assert.Equal(text, Field(web.Get(Url("SysLanguage.aspx")), "L" & id))
-        web.Post(Url("SysLanguage.aspx?Action=Save"), "L" & id, old)
     End Sub
 
     <Fact>
@@ -192,5 +192,98 @@ Public Class Part4SkinTests
         Dim page = New Web().Get(Url("editor_smile.aspx"))
         Assert.Contains("window.opener.InsertSmile(s)", page)
         Assert.Matches("onclick=""return pick\(this.innerHTML\)"">&#x1F600;</a>", page)
+    End Sub
+    <Fact>
+    Public Sub SkinsAndTheirTemplatesAreAddedEditedAndDeleted()
+        Dim web = SignIn(), name = Unique("k")
+        Assert.Contains("alert(", web.Post(Url("SkinClassAdd.aspx?Action=Save"), "SkinTitle", ""))
+        web.Post(Url("SkinClassAdd.aspx?Action=Save"), "SkinTitle", name, "SkinCode", "c", "SkinAuthor", "me", "FileUrl1", "", "FileUrl2", "", "CssJsStr", "<style>p{}</style>", "HeaderStr", "<div>" & name & "</div>", "BottomStr", "b", "IndexStr", "i", "SearchStr", "s", "SiteMapStr", "m")
+        Dim id = Regex.Match(web.Get(Url("SkinList.aspx")), "<h3>(\d+): " & name & "</h3>").Groups(1).Value
+        Assert.NotEqual("", id)
+        Assert.Contains("&lt;div&gt;" & name & "&lt;/div&gt;</textarea>", web.Get(Url("SkinClassEdit.aspx?ID=" & id)))
+        web.Post(Url("SkinClassEdit.aspx?Action=Save&ID=" & id), "SkinName", name, "SkinCode", "c", "SkinAuthor", "me", "FileUrl1", "", "FileUrl2", "", "cssjs", "", "header", "<p>h</p>", "bottom", "", "indextemplate", "", "searchtemplate", "", "sitemaptemplate", "")
+        Assert.Equal("<p>h</p>", Sql("select header from Sytavex_Skin where ID=" & id))
+        Assert.Contains("alert(", web.Post(Url("SkinAdd.aspx?Action=Save"), "SkinID", id, "ParentID", "5", "SkinName", "List", "FName", "list", "Orders", "0", "Skinstr", ""))
+        web.Post(Url("SkinAdd.aspx?Action=Save"), "SkinID", id, "ParentID", "5", "SkinName", "List", "FName", "list", "Orders", "0", "Skinstr", "<ul>{$show_listpro(0,0)}</ul>")
+        Dim tid = Regex.Match(web.Get(Url("SkinList.aspx?SkinID=" & id)), "<tr><td>(\d+)</td><td>Product list</td><td>List</td>").Groups(1).Value
+        Assert.NotEqual("", tid)
+        Assert.Contains("&lt;ul&gt;{$show_listpro(0,0)}&lt;/ul&gt;</textarea>", web.Get(Url("SkinEdit.aspx?ID=" & tid)))
+        web.Post(Url("SkinEdit.aspx?Action=Save&ID=" & tid), "ParentID", "6", "SkinName", "Page", "FName", "page", "Orders", "1", "Skinstr", "<div>x</div>")
+        Assert.Contains("<tr><td>" & tid & "</td><td>Product page</td><td>Page</td>", web.Get(Url("SkinList.aspx?SkinID=" & id)))
+        web.Get(Url("SkinList.aspx?Action=Del&ID=" & tid))
+        Assert.DoesNotContain("<tr><td>" & tid & "</td>", web.Get(Url("SkinList.aspx?SkinID=" & id)))
+        web.Get(Url("SkinList.aspx?Action=DelSkin&ID=" & id))
+        Assert.DoesNotContain(name, web.Get(Url("SkinList.aspx")))
+    End Sub
+
+    <Fact>
+    Public Sub TheSkinInUseIsTheOneTheNextGeneratedPageUses()
+        Dim web = SignIn(), name = Unique("k"), active = Sql("select SysSkinID from Sytavex_Setting")
+        ' A copy of the active skin and its templates whose header carries a mark.
+        Dim id = Sql("insert into Sytavex_Skin (SkinName,cssjs,header,bottom,indextemplate,searchtemplate,sitemaptemplate) select '" & name & "',cssjs,header || '<!--" & name & "-->',bottom,indextemplate,searchtemplate,sitemaptemplate from Sytavex_Skin where ID=" & active & "; select last_insert_rowid()")
+        Sql("insert into Sytavex_SkinClass (SkinID,ParentID,SkinName,Skinstr,FName,Orders) select " & id & ",ParentID,SkinName,Skinstr,FName,Orders from Sytavex_SkinClass where SkinID=" & active)
+        Assert.Contains("now in use", web.Get(Url("SkinList.aspx?Action=Use&ID=" & id)))
+        Assert.Contains("cannot be deleted", web.Get(Url("SkinList.aspx?Action=DelSkin&ID=" & id)))
+        web.Post(Url("DBUpdate.aspx?Action=Update"))
+        Assert.Contains("<!--" & name & "-->", IO.File.ReadAllText(IndexFile))
+        web.Get(Url("SkinList.aspx?Action=Use&ID=" & active))
+        web.Post(Url("DBUpdate.aspx?Action=Update"))
+        Assert.DoesNotContain(name, IO.File.ReadAllText(IndexFile))
+        Assert.Contains("Deleted.", web.Get(Url("SkinList.aspx?Action=DelSkin&ID=" & id)))
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_SkinClass where SkinID=" & id))
+    End Sub
+
+    <Fact>
+    Public Sub ExtensionClassesAreSavedAndTheHomePageIsGeneratedAgain()
+        Dim web = SignIn(), name = Unique("e")
+        Assert.Contains("alert(", web.Post(Url("ExtClassUpdate.aspx?Action=Add"), "ClassName", "", "ParentID", "0", "Orders", "0"))
+        Dim stale = MarkIndexStale()
+        Assert.Contains("generated again", web.Post(Url("ExtClassUpdate.aspx?Action=Add"), "ClassName", name, "ParentID", "0", "Orders", "0"))
+        Assert.DoesNotContain(stale, IO.File.ReadAllText(IndexFile))
+        Dim top = RowID(web.Get(Url("ExtClass.aspx")), name)
+        web.Post(Url("ExtClassUpdate.aspx?Action=Add"), "ClassName", name & "c", "ParentID", top, "Orders", "0")
+        Dim child = RowID(web.Get(Url("ExtClass.aspx")), name & "c")
+        web.Post(Url("ExtClassUpdate.aspx?Action=Edit&ID=" & child), "ClassName", name & "d", "ParentID", top, "Orders", "1")
+        Assert.Equal(CLng(top), Sql("select ParentID from Sytavex_ExtClass where ClassName='" & name & "d'"))
+        web.Get(Url("ExtClassUpdate.aspx?Action=Del&ID=" & top))
+        Assert.DoesNotContain(name, web.Get(Url("ExtClass.aspx")))
+    End Sub
+
+    <Fact>
+    Public Sub KeywordLinksAreSavedAndTheHomePageIsGeneratedAgain()
+        Dim web = SignIn(), name = Unique("w")
+        Assert.Contains("alert(", web.Post(Url("KeywordUpdate.aspx?Action=Add"), "Keyword", name, "LinkUrl", "", "Orders", "0"))
+        Dim stale = MarkIndexStale()
+        Assert.Contains("generated again", web.Post(Url("KeywordUpdate.aspx?Action=Add"), "Keyword", name, "LinkUrl", "http://example.com/a", "Orders", "0"))
+        Assert.DoesNotContain(stale, IO.File.ReadAllText(IndexFile))
+        Dim id = RowID(web.Get(Url("Keyword.aspx")), name)
+        web.Post(Url("KeywordUpdate.aspx?Action=Edit&ID=" & id), "Keyword", name, "LinkUrl", "http://example.com/b", "Orders", "0")
+        Assert.Equal("http://example.com/b", Sql("select LinkUrl from Sytavex_Keyword where ID=" & id))
+        web.Get(Url("KeywordUpdate.aspx?Action=Del&ID=" & id))
+        Assert.DoesNotContain(name, web.Get(Url("Keyword.aspx")))
+    End Sub
+
+    <Fact>
+    Public Sub TheNextGeneratedPageShowsAnEditedLanguageString()
+        Dim web = SignIn()
+        Dim page = web.Get(Url("SysLanguage.aspx"))
+        Dim id = Regex.Match(page, "<td>LangSearchInfo</td><td><input type=""text"" name=""L(\d+)""").Groups(1).Value
+        Dim old = Field(page, "L" & id), text = Unique("Find articles ")
+        web.Post(Url("SysLanguage.aspx?Action=Save"), "L" & id, text)
+        web.Post(Url("DBUpdate.aspx?Action=Update"))
+        Assert.Contains(text, IO.File.ReadAllText(IndexFile))
+        web.Post(Url("SysLanguage.aspx?Action=Save"), "L" & id, old)
+        web.Post(Url("DBUpdate.aspx?Action=Update"))
+    End Sub
+
+    <Fact>
+    Public Sub TheUpgradeAddsAMissingTableAndGeneratesThePagesAgain()
+        Dim web = SignIn()
+        Sql("drop table Sytavex_ServiceQQ")
+        Dim stale = MarkIndexStale()
+        Assert.Contains("Tables added: 1 (Sytavex_ServiceQQ)", web.Post(Url("DBUpdate.aspx?Action=Update")))
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_ServiceQQ"))
+        Assert.DoesNotContain(stale, IO.File.ReadAllText(IndexFile))
+        Assert.Contains("Tables added: 0. Columns added: 0.", web.Post(Url("DBUpdate.aspx?Action=Update")))
     End Sub
 End Class

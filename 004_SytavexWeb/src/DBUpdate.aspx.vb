@@ -1,5 +1,5 @@
 '数据库升级
-Partial Class _Admin_DBUpdate
+Partial Public Class _Admin_DBUpdate
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' The page holds four helpers and re-exposes their members under the same names, so a caller
@@ -19,6 +19,152 @@ Partial Class _Admin_DBUpdate
     Public ASPX_Admin_Admin As _Admin_Admin
     Public ASPX_Admin_Function As _Admin_Function
     Public ASPX_Admin_SysCode As _Admin_SysCode
+    '站点设置与当前皮肤: 升级后重新生成页面时, 生成器经本页读取
+    Public ASPX_Inc_ConfigSetting As _Inc_ConfigSetting
+    Property IndexTitle()
+        Get
+            IndexTitle = ASPX_Inc_ConfigSetting.IndexTitle
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.IndexTitle = value
+        End Set
+    End Property
+    Property NewDays()
+        Get
+            NewDays = ASPX_Inc_ConfigSetting.NewDays
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.NewDays = value
+        End Set
+    End Property
+    Property CateJobID()
+        Get
+            CateJobID = ASPX_Inc_ConfigSetting.CateJobID
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.CateJobID = value
+        End Set
+    End Property
+    Property HtmlPath()
+        Get
+            HtmlPath = ASPX_Inc_ConfigSetting.HtmlPath
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.HtmlPath = value
+        End Set
+    End Property
+    Property FNExtName()
+        Get
+            FNExtName = ASPX_Inc_ConfigSetting.FNExtName
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.FNExtName = value
+        End Set
+    End Property
+    Property FNType()
+        Get
+            FNType = ASPX_Inc_ConfigSetting.FNType
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.FNType = value
+        End Set
+    End Property
+    Property ProFNType()
+        Get
+            ProFNType = ASPX_Inc_ConfigSetting.ProFNType
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.ProFNType = value
+        End Set
+    End Property
+    Property SysSkinID()
+        Get
+            SysSkinID = ASPX_Inc_ConfigSetting.SysSkinID
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.SysSkinID = value
+        End Set
+    End Property
+    Property IndexFileName()
+        Get
+            IndexFileName = ASPX_Inc_ConfigSetting.IndexFileName
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.IndexFileName = value
+        End Set
+    End Property
+    Property SiteName()
+        Get
+            SiteName = ASPX_Inc_ConfigSetting.SiteName
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.SiteName = value
+        End Set
+    End Property
+    Property TemplateHtml()
+        Get
+            TemplateHtml = ASPX_Inc_ConfigSetting.TemplateHtml
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.TemplateHtml = value
+        End Set
+    End Property
+    Property MainMenuID()
+        Get
+            MainMenuID = ASPX_Inc_ConfigSetting.MainMenuID
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.MainMenuID = value
+        End Set
+    End Property
+    Property show_indextemplate()
+        Get
+            show_indextemplate = ASPX_Inc_ConfigSetting.show_indextemplate
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_indextemplate = value
+        End Set
+    End Property
+    Property show_searchtemplate()
+        Get
+            show_searchtemplate = ASPX_Inc_ConfigSetting.show_searchtemplate
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_searchtemplate = value
+        End Set
+    End Property
+    Property show_sitemaptemplate()
+        Get
+            show_sitemaptemplate = ASPX_Inc_ConfigSetting.show_sitemaptemplate
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_sitemaptemplate = value
+        End Set
+    End Property
+    Property show_header()
+        Get
+            show_header = ASPX_Inc_ConfigSetting.show_header
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_header = value
+        End Set
+    End Property
+    Property show_cssjs()
+        Get
+            show_cssjs = ASPX_Inc_ConfigSetting.show_cssjs
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_cssjs = value
+        End Set
+    End Property
+    Property show_bottom()
+        Get
+            show_bottom = ASPX_Inc_ConfigSetting.show_bottom
+        End Get
+        Set(ByVal value)
+            ASPX_Inc_ConfigSetting.show_bottom = value
+        End Set
+    End Property
     ''' <summary>
     ''' Conn, ConnStr and DB keep no copy on the page. A read runs the connection helper's getter
     ''' and an assignment runs its setter, so the value seen here is always the helper's current
@@ -713,6 +859,9 @@ Partial Class _Admin_DBUpdate
         ASPX_Admin_SysCode = New _Admin_SysCode()
         ASPX_Admin_SysCode.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
         ASPX_Admin_SysCode.Sytavex_Net_InitIncludeFiles()
+        ASPX_Inc_ConfigSetting = New _Inc_ConfigSetting()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Host_Class_Object = Sytavex_Net_Host_Class_Object
+        ASPX_Inc_ConfigSetting.Sytavex_Net_InitIncludeFiles()
     End Sub
     ''' <summary>
     ''' Unload follows the creation order, and each helper's own unload runs before its field is
@@ -728,6 +877,8 @@ Partial Class _Admin_DBUpdate
         ASPX_Admin_Function = Nothing
         ASPX_Admin_SysCode.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_SysCode = Nothing
+        ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles()
+        ASPX_Inc_ConfigSetting = Nothing
     End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This must come before the init call. Init copies Sytavex_Net_Host_Class_Object into each
@@ -753,4 +904,56 @@ Partial Class _Admin_DBUpdate
     ''' filled gets Nothing, not an empty string.
     ''' </summary>
     Public SytavexLanguage, LangSkinResult, LangSkinMessage, LangRunSubErr, LangBarMessage, LangSource, LangAuthor, LangPreNextNo, LangInfoPre, LangInfoNext, LangProPre, LangProNext, LangNothing, LangUserName, LangPassword, LangMemberReg, LangSearchHigh, LangSearchLow, LangSearchNumber, LangSelectDefault, LangSelectClass, LangSearchInfo, LangSearchPro, LangSInfoDefault, LangSProDefault, LangSearchErr, LangSearchAdv, LangSAdvIntro, LangSystemErr, LangSystemMsg, LangTrueName, LangGender, LangBirthday, LangIDNum, LangMarry, LangMarryNo, LangMarryYes, LangHeight, LangHeightUnit, LangLocation, LangWorkYear, LangEnLevel, LangNormal, LangGood, LangVeryGood, LangEnClass, LangEnClassRem, LangLanguage, LangPCLevel, LangEduLevel, LangEdu1, LangEdu2, LangEdu3, LangEdu4, LangEdu5, LangEdu6, LangEduIntro, LangWorkIntro, LangSpecial, LangJobFunction, LangSalary, LangSalaryRem, LangAvaliDay, LangAvaliDay1, LangAvaliDay2, LangAvaliDay3, LangAvaliDay4, LangAvaliDay5, LangAvaliDay6, LangSelfIntro, LangMale, LangFemale, LangAge, LangMobile, LangTel, LangEmail, LangQQ, LangMSN, LangIndustry, LangPosition, LangCompany, LangAddress, LangPostCode, LangHttp, LangTitle, LangContent, LangIsMasterShow, LangYes, LangNo, LangReset, LangSubmit, LangVoteSubmit, LangVoteView, LangVoteViewBtn, LangCodeID, LangPrice, LangMPrice, LangDetail, LangOrder, LangSPrice, LangRMB, LangPageFirst, LangPagePrev, LangPageNext, LangPageLast, LangPageTotal, LangPageUnit, LangPageCount, LangJobSalary, LangJobDetail, LangJobName, LangJobNum, LangJobZone, LangJobEnd, LangJobStart, LangJobManage, LangApplyName, LangApply, LangdownNum, LangdownFile, LangProCode, LangClickSelect, LangNavHome, LangMailSubmit, LangMailCancel, LangMailValue, LangVCodeName, LangVCode, LangVCodeTitle, LangFeedProName, LangFeedProNum, LangFeedBoxMsg
+    '数据库升级: 按 data/Sytavex.sql 补上数据库缺少的表(连同其初始数据)和字段, 然后重新生成首页、搜索页和网站地图
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Database upgrade</title></head><body><h3>Database upgrade</h3>")
+        If Request.QueryString("Action") <> "Update" Then
+            Response.Write("<p>Adds the tables and columns of data/Sytavex.sql that the database lacks, then generates the home, search and site-map pages again.</p>")
+            Response.Write("<form method=""post"" action=""DBUpdate.aspx?Action=Update""><p><input type=""submit"" value=""Upgrade"" /></p></form></body></html>")
+            Exit Sub
+        End If
+        Dim tables = New Collections.Generic.List(Of String), created = New Collections.Generic.List(Of String), columns = 0
+        rs = Conn.Execute("select name from sqlite_master where type='table'")
+        Do While Not rs.EOF
+            tables.Add(LCase(rs("name")))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        For Each stmt In Text.RegularExpressions.Regex.Split(IO.File.ReadAllText(Server.MapPath("~/data/Sytavex.sql")), ";\r?\n")
+            sql = Text.RegularExpressions.Regex.Replace(stmt, "(?m)^--.*\n?", "").Trim()
+            Dim m = Text.RegularExpressions.Regex.Match(sql, "^(CREATE TABLE|INSERT INTO|ALTER TABLE) (\w+) ?(?:\((.*)\)$|ADD COLUMN (.*))?", Text.RegularExpressions.RegexOptions.Singleline)
+            If Not m.Success Then Continue For
+            Dim table = LCase(m.Groups(2).Value), defs = New Collections.Generic.List(Of String)
+            If m.Groups(1).Value = "CREATE TABLE" And Not tables.Contains(table) Then
+                Conn.Execute(sql)
+                tables.Add(table) : created.Add(m.Groups(2).Value)
+            ElseIf m.Groups(1).Value = "INSERT INTO" And created.Contains(m.Groups(2).Value) Then
+                Conn.Execute(sql)
+            ElseIf m.Groups(1).Value = "CREATE TABLE" Then
+                For Each d In Text.RegularExpressions.Regex.Split(m.Groups(3).Value, ",(?![^(]*\))")
+                    If Not d.Contains("PRIMARY KEY") Then defs.Add(Trim(d))
+                Next
+            ElseIf m.Groups(1).Value = "ALTER TABLE" And tables.Contains(table) Then
+                defs.Add(Trim(m.Groups(4).Value))
+            End If
+            For Each d In defs
+                rs = Conn.Execute("select count(*) as n from pragma_table_info('" & table & "') where lower(name)='" & LCase(Split(d, " ")(0)) & "'")
+                If rs("n") = 0 Then
+                    Conn.Execute("ALTER TABLE " & m.Groups(2).Value & " ADD COLUMN " & d)
+                    columns = columns + 1
+                End If
+                rs.Close()
+            Next
+        Next
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+        CreatHtmlIndex()
+        CreatHtmlSearch()
+        CreatHtmlSitemap()
+        Response.Write("<p>Tables added: " & created.Count & IIf(created.Count > 0, " (" & Join(created.ToArray(), ", ") & ")", "") & ". Columns added: " & columns & ".</p><p>The home, search and site-map pages were generated again.</p></body></html>")
+    End Sub
+
 End Class

@@ -1,4 +1,4 @@
-Partial Class _Admin_ExtClassUpdate
+Partial Public Class _Admin_ExtClassUpdate
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' Untyped, so this is an Object. Page_Load sets it to this page, and each helper receives this
@@ -1774,5 +1774,32 @@ Partial Class _Admin_ExtClassUpdate
 #End Region
 
 #End Region
+
+    '保存扩展类别: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同子类); 名称不能为空; 保存后重新生成首页
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action"), ClassName = Trim(Request.Form("ClassName"))
+        i = CInt(Val(Request.QueryString("ID")))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        If Action = "Del" Then
+            cmd.CommandText = "delete from Sytavex_ExtClass where ID=? or ParentID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        Else
+            If ClassName = "" Then ReturnMsgBox("The name must not be empty.", "")
+            cmd.CommandText = IIf(Action = "Add", "insert into Sytavex_ExtClass (ClassName,ParentID,Orders) values (?,?,?)", "update Sytavex_ExtClass set ClassName=?,ParentID=?,Orders=? where ID=?")
+            cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 50, ClassName))
+            cmd.Parameters.Append(cmd.CreateParameter("parent", 3, 1, 4, CInt(Val(Request.Form("ParentID")))))
+            cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+        End If
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        cmd.Execute()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+        CreatHtmlIndex()
+        ReturnMsgBox("Saved; the home page was generated again.", "ExtClass.aspx")
+    End Sub
 
 End Class

@@ -1,6 +1,6 @@
 Imports System.Web.UI
 
-Partial Class _Admin_KeywordUpdate
+Partial Public Class _Admin_KeywordUpdate
     Inherits Page
 
     ''' <summary>
@@ -1159,5 +1159,30 @@ Partial Class _Admin_KeywordUpdate
     Public Function strAnsi2Unicode(ByRef asContents As Object) As Object
         Return ASPX_Admin_Function.ASPX_Inc_Base64.strAnsi2Unicode(asContents)
     End Function
+
+    '保存关键字链接: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除; 关键字与链接不能为空; 保存后重新生成首页
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action"), KeyStr = Trim(Request.Form("Keyword")), LinkUrl = Trim(Request.Form("LinkUrl"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        If Action = "Del" Then
+            cmd.CommandText = "delete from Sytavex_Keyword where ID=?"
+        Else
+            If KeyStr = "" Or LinkUrl = "" Then ReturnMsgBox("The keyword and the link must not be empty.", "")
+            cmd.CommandText = IIf(Action = "Add", "insert into Sytavex_Keyword (Keyword,LinkUrl,Orders) values (?,?,?)", "update Sytavex_Keyword set Keyword=?,LinkUrl=?,Orders=? where ID=?")
+            cmd.Parameters.Append(cmd.CreateParameter("keyword", 202, 1, 50, KeyStr))
+            cmd.Parameters.Append(cmd.CreateParameter("link", 202, 1, 255, LinkUrl))
+            cmd.Parameters.Append(cmd.CreateParameter("orders", 3, 1, 4, CInt(Val(Request.Form("Orders")))))
+        End If
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CInt(Val(Request.QueryString("ID")))))
+        cmd.Execute()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+        CreatHtmlIndex()
+        ReturnMsgBox("Saved; the home page was generated again.", "Keyword.aspx")
+    End Sub
 
 End Class
