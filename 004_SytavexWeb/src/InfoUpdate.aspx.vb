@@ -104,6 +104,62 @@ Partial Public Class _Admin_InfoUpdate
         ASPX_Admin_Function.Sytavex_Net_UnloadIncludeFiles()
         ASPX_Admin_Function = Nothing
     End Sub
+    '保存文章: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同生成的文章页); 标题不能为空;
+    '保存后经生成器重新生成该文章页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)
+    Public Sub Sytavex_Net_Page_Init()
+        ASPX_Conn.Sytavex_Net_Page_Init()
+        ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+        ASPX_Admin_Function.Sytavex_Net_Page_Init()
+        ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+        ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+        Dim Action = Request.QueryString("Action"), oldcid = 0
+        i = Val(Request.QueryString("ID"))
+        Dim cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select ID,ParentID,AddTime from Sytavex_Info where ID=?"
+        cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        rs = cmd.Execute()
+        If Action <> "Add" Then
+            If rs.EOF Then ReturnMsgBox("No such article.", "InfoList.aspx")
+            oldcid = rs("ParentID")
+            If Action = "Del" Or Action = "Edit" Then DelFile("/" & HtmlPath & makefntype((rs("AddTime")), FNType, oldcid, i) & "." & FNExtName)
+        End If
+        rs.Close()
+        If Action = "Del" Then
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "delete from Sytavex_Info where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+            cmd.Execute()
+            CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+            ReturnMsgBox("Article deleted.", "InfoList.aspx?cid=" & oldcid)
+        End If
+        If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The title must not be empty.", "")
+        cid = Val(Request.Form("ParentID"))
+        If Action = "Add" Then
+            sql = "insert into Sytavex_Info (ParentID,Title,TitStyle,Author,Source,Keywords,Description,Pic,ShowClass,IsTop,Content,Hits,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,0,Now())"
+        Else
+            sql = "update Sytavex_Info set ParentID=?,Title=?,TitStyle=?,Author=?,Source=?,Keywords=?,Description=?,Pic=?,ShowClass=?,IsTop=?,Content=? where ID=?"
+        End If
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = sql
+        cmd.Parameters.Append(cmd.CreateParameter("ParentID", 3, 1, 4, cid))
+        For Each sql1 In New String() {"Title", "TitStyle", "Author", "Source", "Keywords", "Description", "Pic"}
+            cmd.Parameters.Append(cmd.CreateParameter(sql1, 202, 1, 255, Trim(Request.Form(sql1) & "")))
+        Next
+        cmd.Parameters.Append(cmd.CreateParameter("ShowClass", 3, 1, 4, Val(Request.Form("ShowClass"))))
+        cmd.Parameters.Append(cmd.CreateParameter("IsTop", 3, 1, 4, Val(Request.Form("IsTop"))))
+        cmd.Parameters.Append(cmd.CreateParameter("Content", 203, 1, 1073741823, Request.Form("Content") & ""))
+        If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        cmd.Execute()
+        If Action = "Add" Then i = Conn.Execute("select max(ID) from Sytavex_Info")(0)
+        CreatHtmlC(i)
+        CreatHtmlL(cid, "Sytavex_Info", PerPageInfo)
+        If oldcid <> 0 And oldcid <> cid Then CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+        ReturnMsgBox("Article saved.", "InfoList.aspx?cid=" & cid)
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This assignment must come before the init call. The field starts as Nothing on a new
         ' page, so with the order reversed every module would be given Nothing as its host.

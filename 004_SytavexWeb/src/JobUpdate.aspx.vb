@@ -1,6 +1,6 @@
 Imports System.Web
 Imports System.Web.UI.Page
-Partial Class _Admin_JobUpdate
+Partial Public Class _Admin_JobUpdate
 Inherits System.Web.UI.Page
 
 ''' <summary>
@@ -57,6 +57,58 @@ ASPX_Inc_ConfigSetting.Sytavex_Net_UnloadIncludeFiles
 ASPX_Inc_ConfigSetting = nothing
 
 End Sub
+'保存招聘职位: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同生成的职位页); 职位名称不能为空;
+'保存后经生成器重新生成该职位页和招聘栏目(设置中的 CateJobID)的列表页
+Public Sub Sytavex_Net_Page_Init()
+	ASPX_Conn.Sytavex_Net_Page_Init()
+	ASPX_Admin_Function.Sytavex_Net_Page_Init()
+	ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+	ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+	Dim Action = Request.QueryString("Action")
+	i = Val(Request.QueryString("ID"))
+	Dim cmd = CreateObject("ADODB.Command")
+	cmd.ActiveConnection = Conn
+	cmd.CommandText = "select ID,AddTime from Sytavex_Job where ID=?"
+	cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+	rs = cmd.Execute()
+	If Action <> "Add" Then
+		If rs.EOF Then ReturnMsgBox("No such job opening.", "JobList.aspx")
+		DelFile("/" & HtmlPath & makefntype((rs("AddTime")), FNType, CateJobID, i) & "." & FNExtName)
+	End If
+	rs.Close()
+	If Action = "Del" Then
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "delete from Sytavex_Job where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+		cmd.Execute()
+		CreatHtmlJobL()
+		ReturnMsgBox("Job opening deleted.", "JobList.aspx")
+	End If
+	If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The job title must not be empty.", "")
+	If Action = "Add" Then
+		sql = "insert into Sytavex_Job (Title,JobNum,JobZone,JobSalary,JobStart,JobEnd,Content,Hits,AddTime) values (?,?,?,?,?,?,?,0,Now())"
+	Else
+		sql = "update Sytavex_Job set Title=?,JobNum=?,JobZone=?,JobSalary=?,JobStart=?,JobEnd=?,Content=? where ID=?"
+	End If
+	cmd = CreateObject("ADODB.Command")
+	cmd.ActiveConnection = Conn
+	cmd.CommandText = sql
+	For Each sql1 In New String() {"Title", "JobNum", "JobZone", "JobSalary"}
+		cmd.Parameters.Append(cmd.CreateParameter(sql1, 202, 1, 255, Trim(Request.Form(sql1) & "")))
+	Next
+	For Each sql1 In New String() {"JobStart", "JobEnd"}
+		cmd.Parameters.Append(cmd.CreateParameter(sql1, 7, 1, 8, If(IsDate(Request.Form(sql1)), CDate(Request.Form(sql1)), DBNull.Value)))
+	Next
+	cmd.Parameters.Append(cmd.CreateParameter("Content", 203, 1, 1073741823, Request.Form("Content") & ""))
+	If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+	cmd.Execute()
+	If Action = "Add" Then i = Conn.Execute("select max(ID) from Sytavex_Job")(0)
+	CreatHtmlJobC(i)
+	CreatHtmlJobL()
+	ReturnMsgBox("Job opening saved.", "JobList.aspx")
+End Sub
+
 ''' <summary>
 ''' Order matters here: the host is set to this page before the includes are built, so each include
 ''' receives a non-null host, and the page init runs only after all four include objects exist,

@@ -104,6 +104,71 @@ Partial Public Class _Admin_ProShowUpdate
 		ASPX_Admin_Function=Nothing
 	End Sub
 
+	'保存产品: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同其图片和生成的产品页); 名称不能为空;
+	'保存后经生成器重新生成该产品页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)
+	Public Sub Sytavex_Net_Page_Init()
+		ASPX_Conn.Sytavex_Net_Page_Init()
+		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
+		ASPX_Admin_Function.Sytavex_Net_Page_Init()
+		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
+		ASPX_Admin_SysCode.ASPX_Inc_Language.Sytavex_Net_Page_Init()
+		Dim Action = Request.QueryString("Action"), oldcid = 0
+		i = Val(Request.QueryString("ID"))
+		Dim cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = "select ID,ParentID,AddTime from Sytavex_Product where ID=?"
+		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+		rs = cmd.Execute()
+		If Action <> "Add" Then
+			If rs.EOF Then ReturnMsgBox("No such product.", "ProShowList.aspx")
+			oldcid = rs("ParentID")
+			If Action = "Del" Or Action = "Edit" Then DelFile("/" & HtmlPath & makefntype((rs("AddTime")), ProFNType, oldcid, i) & "." & FNExtName)
+		End If
+		rs.Close()
+		If Action = "Del" Then
+			cmd = CreateObject("ADODB.Command")
+			cmd.ActiveConnection = Conn
+			cmd.CommandText = "delete from Sytavex_Product where ID=?"
+			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+			cmd.Execute()
+			cmd = CreateObject("ADODB.Command")
+			cmd.ActiveConnection = Conn
+			cmd.CommandText = "delete from Sytavex_ProImage where ProID=?"
+			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+			cmd.Execute()
+			CreatHtmlProL(oldcid)
+			ReturnMsgBox("Product deleted.", "ProShowList.aspx?cid=" & oldcid)
+		End If
+		If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The name must not be empty.", "")
+		cid = Val(Request.Form("ParentID"))
+		If Action = "Add" Then
+			sql = "insert into Sytavex_Product (ParentID,Title,TitStyle,CodeID,FileUrl1,FileUrl2,FileUrl3,Keywords,Description,Price,MPrice,ShowClass,IsTop,ProPara,Intro,Content,Hits,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,0,Now())"
+		Else
+			sql = "update Sytavex_Product set ParentID=?,Title=?,TitStyle=?,CodeID=?,FileUrl1=?,FileUrl2=?,FileUrl3=?,Keywords=?,Description=?,Price=?,MPrice=?,ShowClass=?,IsTop=?,ProPara=?,Intro=?,Content=? where ID=?"
+		End If
+		cmd = CreateObject("ADODB.Command")
+		cmd.ActiveConnection = Conn
+		cmd.CommandText = sql
+		cmd.Parameters.Append(cmd.CreateParameter("ParentID", 3, 1, 4, cid))
+		For Each sql1 In New String() {"Title", "TitStyle", "CodeID", "FileUrl1", "FileUrl2", "FileUrl3", "Keywords", "Description"}
+			cmd.Parameters.Append(cmd.CreateParameter(sql1, 202, 1, 255, Trim(Request.Form(sql1) & "")))
+		Next
+		cmd.Parameters.Append(cmd.CreateParameter("Price", 5, 1, 8, Val(Request.Form("Price"))))
+		cmd.Parameters.Append(cmd.CreateParameter("MPrice", 5, 1, 8, Val(Request.Form("MPrice"))))
+		cmd.Parameters.Append(cmd.CreateParameter("ShowClass", 3, 1, 4, Val(Request.Form("ShowClass"))))
+		cmd.Parameters.Append(cmd.CreateParameter("IsTop", 3, 1, 4, Val(Request.Form("IsTop"))))
+		cmd.Parameters.Append(cmd.CreateParameter("ProPara", 203, 1, 1073741823, Request.Form("ProPara") & ""))
+		cmd.Parameters.Append(cmd.CreateParameter("Intro", 203, 1, 1073741823, Request.Form("Intro") & ""))
+		cmd.Parameters.Append(cmd.CreateParameter("Content", 203, 1, 1073741823, Request.Form("Content") & ""))
+		If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+		cmd.Execute()
+		If Action = "Add" Then i = Conn.Execute("select max(ID) from Sytavex_Product")(0)
+		CreatHtmlProC(i)
+		CreatHtmlProL(cid)
+		If oldcid <> 0 And oldcid <> cid Then CreatHtmlProL(oldcid)
+		ReturnMsgBox("Product saved.", "ProShowList.aspx?cid=" & cid)
+	End Sub
+
 	''' <summary>
 	''' A new page instance, with new modules, is built on every request, so no module state carries
 	''' over between requests. The order matters. The host is set first so the modules receive this
@@ -764,33 +829,33 @@ End Sub
 		Return ASPX_Admin_SysCode.ASPX_Admin_SysCodeEncode.w(a,b)
 	End Function
 	''' <summary>
-	''' The Shared read-only values come from Sytavex_Net_Contants or are fixed literals. They touch
+	''' The Shared read-only values come from _Inc_Const or are fixed literals. They touch
 	''' no module, so they can be read without a page instance and before
 	''' Sytavex_Net_InitIncludeFiles.
 	''' </summary>
 	Public Shared ReadOnly Property CE_Conn()
 		Get
-			Return Sytavex_Net_Contants.CE_Conn
+			Return _Inc_Const.CE_Conn
 		End Get
 	End Property
 	Public Shared ReadOnly Property CE_RS()
 		Get
-			Return Sytavex_Net_Contants.CE_RS
+			Return _Inc_Const.CE_RS
 		End Get
 	End Property
 	Public Shared ReadOnly Property CE_FSO()
 		Get
-			Return Sytavex_Net_Contants.CE_FSO
+			Return _Inc_Const.CE_FSO
 		End Get
 	End Property
 	Public Shared ReadOnly Property CE_HTTP()
 		Get
-			Return Sytavex_Net_Contants.CE_HTTP
+			Return _Inc_Const.CE_HTTP
 		End Get
 	End Property
 	Public Shared ReadOnly Property Charsetutf8()
 		Get
-			Return Sytavex_Net_Contants.Charsetutf8
+			Return _Inc_Const.Charsetutf8
 		End Get
 	End Property
 	''' <summary>
@@ -822,7 +887,7 @@ End Sub
 	''' </summary>
 	Public Shared ReadOnly Property BASE_64_CHARACTERS()
 		Get
-			Return Sytavex_Net_Contants.BASE_64_CHARACTERS
+			Return _Inc_Const.BASE_64_CHARACTERS
 		End Get
 	End Property
 	Public Property InstalledObjects()
