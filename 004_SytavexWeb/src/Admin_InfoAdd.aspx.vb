@@ -99,7 +99,15 @@ Partial Public Class _Admin_InfoAdd
         Response.Write("</select></td></tr>")
         Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
         Response.Write(row("Title", "Title") & row("TitStyle", "Title style") & row("Author", "Author") & row("Source", "Source"))
-        Response.Write(row("Keywords", "Keywords") & row("Description", "Meta description") & row("Pic", "Picture") & row("ShowClass", "Display class"))
+        Response.Write(row("Keywords", "Keywords") & row("Description", "Meta description") & row("Pic", "Picture"))
+        Response.Write("<tr><td>Display class</td><td><select name=""ShowClass""><option value=""0"">None</option>")
+        rs_c = Conn.Execute("select ID,ClassName from Sytavex_ShowClass order by Orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = If(edit, rs("ShowClass"), 0), " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("ClassName") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></td></tr>")
         Response.Write("<tr><td>On top</td><td><input type=""checkbox"" name=""IsTop"" value=""1""" & If(v("IsTop") = "1", " checked=""checked""", "") & " /></td></tr>")
         Response.Write("<tr><td>Content</td><td><textarea name=""Content"" rows=""15"" cols=""80"">" & v("Content") & "</textarea></td></tr>")
         Response.Write("</table><p><input type=""submit"" value=""" & If(edit, "Save article", "Add article") & """ /></p></form></body></html>")

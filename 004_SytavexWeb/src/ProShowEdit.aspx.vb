@@ -121,7 +121,15 @@ End Sub
         Response.Write("</select></td></tr>")
         Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
         Response.Write(row("Title", "Name") & row("TitStyle", "Name style") & row("CodeID", "Code") & row("Price", "Price") & row("MPrice", "Member price"))
-        Response.Write(row("FileUrl1", "Small image") & row("FileUrl2", "Large image") & row("FileUrl3", "Attachment") & row("Keywords", "Keywords") & row("Description", "Meta description") & row("ShowClass", "Display class"))
+        Response.Write(row("FileUrl1", "Small image") & row("FileUrl2", "Large image") & row("FileUrl3", "Attachment") & row("Keywords", "Keywords") & row("Description", "Meta description"))
+        Response.Write("<tr><td>Display class</td><td><select name=""ShowClass""><option value=""0"">None</option>")
+        rs_c = Conn.Execute("select ID,ClassName from Sytavex_ShowClass order by Orders,ID")
+        Do While Not rs_c.EOF
+            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = rs("ShowClass"), " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("ClassName") & "") & "</option>")
+            rs_c.MoveNext()
+        Loop
+        rs_c.Close()
+        Response.Write("</select></td></tr>")
         Response.Write("<tr><td>On top</td><td><input type=""checkbox"" name=""IsTop"" value=""1""" & If(v("IsTop") = "1", " checked=""checked""", "") & " /></td></tr>")
         Response.Write("<tr><td>Parameters</td><td><textarea name=""ProPara"" rows=""5"" cols=""80"">" & v("ProPara") & "</textarea></td></tr>")
         Response.Write("<tr><td>Summary</td><td><textarea name=""Intro"" rows=""5"" cols=""80"">" & v("Intro") & "</textarea></td></tr>")
