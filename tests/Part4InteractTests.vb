@@ -55,19 +55,41 @@ Public Class Part4InteractTests
         Assert.Equal(0L, Sql("select count(*) from Sytavex_AD where ID=" & id))
     End Sub
 
+    ' A poll with the options Red and Blue, made through the poll save; gives its ID and Red's.
+    Private Shared Function AddPoll(web As Web, title As String, ByRef red As Object) As Object
+        web.Post(Web.Part4 & "/Admin/VoteUpdate.aspx?Action=Add", "Title", title, "VoteType", "0", "TimeInterval", "24", "IntervalType", "h", "IsShow", "1", "NewItem1", "Red", "NewItem2", "Blue")
+        Dim id = Sql("select ID from Sytavex_Vote where Title='" & title & "'")
+        red = Sql("select ID from Sytavex_VoteItem where ItemName='Red' and VoteID=" & id)
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub PollsAreSavedWithTheirOptionsWrittenOutForThePagesAndDeleted()
+        Dim web = Admin(), title = Unique("p"), red As Object = Nothing, url = Web.Part4 & "/Admin/VoteUpdate.aspx?Action="
+        Assert.Contains("href=""/Admin/Vote.aspx""", web.Get(Web.Part4 & "/Admin/Top.aspx"))
+        Assert.Contains("must not be empty", web.Post(url & "Add", "Title", "", "NewItem1", "a", "NewItem2", "b"))
+        Assert.Contains("at least two options", web.Post(url & "Add", "Title", title, "NewItem1", "a"))
+        Dim id = AddPoll(web, title, red), blue = Sql("select ID from Sytavex_VoteItem where ItemName='Blue' and VoteID=" & id)
+        Dim script = IO.Path.Combine(IO.Path.GetDirectoryName(IO.Path.GetDirectoryName(Part4Site.DbPath)), "vote", id & ".js")
+        Assert.Contains("name=\""v\"" value=\""" & red & "\""", IO.File.ReadAllText(script))
+        web.Post(url & "Edit&ID=" & id, "Title", title, "IsShow", "1", "ItemName" & red, "Crimson", "ItemName" & blue, "", "NewItem1", "Black")
+        Assert.Contains("<td>" & title & "</td><td>Crimson: 0; Black: 0</td><td>Yes</td>", web.Get(Web.Part4 & "/Admin/Vote.aspx"))
+        Assert.Contains(" Crimson", IO.File.ReadAllText(script))
+        web.Get(url & "Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_VoteItem where VoteID=" & id))
+        Assert.False(IO.File.Exists(script))
+    End Sub
+
     <Fact>
     Public Sub AVisitorVotesOnceAndSeesTheCountASecondVoteIsRefused()
-        Part4Site.EnsureInstalled()
-        Dim title = Unique("v")
-        Dim id = Sql("insert into Sytavex_Vote (Title,VoteType,TimeInterval,IntervalType,IsShow) values ('" & title & "',0,24,'h',1); select last_insert_rowid()")
-        Dim red = Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Red'); select last_insert_rowid()")
-        Sql("insert into Sytavex_VoteItem (VoteID,ItemName) values (" & id & ",'Blue')")
+        Dim red As Object = Nothing, admin = Part4InteractTests.Admin(), id = AddPoll(admin, Unique("v"), red)
         Dim web As New Web(), url = Web.Part4 & "/SubmitVote.aspx?id=" & id
         Assert.Contains("alert(", web.Post(url, "v", ""))
         Assert.Contains("<td>Red</td><td>1</td><td>100%</td></tr><tr><td>Blue</td><td>0</td>", web.Post(url, "v", red.ToString()))
         Assert.Contains("already voted", web.Post(url, "v", red.ToString()))
         Assert.Contains("<td>Red</td><td>1</td>", web.Get(url & "&Action=View"))
         Assert.Contains("<td>Red</td><td>2</td>", New Web().Post(url, "v", red.ToString()))
+        admin.Get(Web.Part4 & "/Admin/VoteUpdate.aspx?Action=Del&ID=" & id)
     End Sub
 
     ' A feedback form made through the admin pages, with a required text field and a choice; gives

@@ -565,6 +565,7 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/LinkList.aspx"" target=""main"">Links</a> | ")
         Response.Write("<a href=""/Admin/LinkClass.aspx"" target=""main"">Link classes</a> | ")
         Response.Write("<a href=""/Admin/ADItem.aspx"" target=""main"">Ads</a> | ")
+        Response.Write("<a href=""/Admin/Vote.aspx"" target=""main"">Polls</a> | ")
         Response.Write("<a href=""/Admin/FeedClassList.aspx"" target=""main"">Feedback forms</a> | ")
         Response.Write("<a href=""/Admin/FeedInfoList.aspx"" target=""main"">Received feedback</a> | ")
         Response.Write("<a href=""/Admin/CommentDel.aspx"" target=""main"">Comments</a> | ")
