@@ -154,6 +154,20 @@ Public Class Part4ContentTests
         End Try
     End Sub
 
+    ' The seed settings name no job catalog (CateJobID 0): the opening is saved, with no list page.
+    <Fact>
+    Public Sub AJobOpeningIsSavedWhileTheSettingsNameNoJobCatalog()
+        Part4Site.EnsureInstalled()
+        Dim web = SignIn(), title = Name(), before = Sql("select CateJobID from Sytavex_Setting")
+        Sql("update Sytavex_Setting set CateJobID=0")
+        Try
+            Assert.Contains("alert('Job opening saved.')", web.Post(Web.Part4 & "/Admin/JobUpdate.aspx?Action=Add", "Title", title, "Content", "Job body"))
+        Finally
+            Sql("update Sytavex_Setting set CateJobID=" & Val(before & ""))
+            Sql("delete from Sytavex_Job where Title='" & title & "'")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ADownloadIsRefusedBelowItsMemberLevelAndSentWhenTheLevelAllowsAndItsCountGoesUp()
         Part4Site.EnsureInstalled()

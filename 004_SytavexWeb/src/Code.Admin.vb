@@ -418,6 +418,8 @@ End Sub
         Dim host = Sytavex_Net_Host_Class_Object, p, n, html
         If table = "Sytavex_Job" Then n = Rows("select count(*) from Sytavex_Job")(0) Else n = Rows("select count(*) from [" & table & "] where ParentID=?" & filter, Val(ParentID & ""))(0)
         n = PageCount(n, perpage)
+        ' A catalog that doesn't exist (a job catalog the settings don't name yet) has no list file.
+        If ListFile(ParentID, 1) = "" Then n = 0
         For p = 1 To n
             html = ASPX_Admin_SysCodeEncode.LoadTemplate(ParentID, kind)
             ASPX_Admin_SysCodeEncode.w(ListFile(ParentID, p), ASPX_Admin_SysCodeEncode.ShowHtml(p))
