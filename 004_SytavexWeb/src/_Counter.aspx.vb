@@ -344,6 +344,36 @@ Partial Public Class _Counter
 
 
 
+  '点击计数: ID 为条目号, SID 为种类(1 文章, 2 产品, 3 下载, 4 职位), 条目的 Hits 加一; 不带 ID 时计入本站访问数(Sytavex_Counter); 以 document.write 输出点击数
+  Public Sub Sytavex_Net_Page_Init()
+    ASPX_Conn.Sytavex_Net_Page_Init()
+    ASPX_Function.Sytavex_Net_Page_Init()
+    ID = Val(Request.QueryString("ID"))
+    SID = Val(Request.QueryString("SID"))
+    tablename = Choose(Math.Max(1, Math.Min(4, SID)), "Sytavex_Info", "Sytavex_Product", "Sytavex_Down", "Sytavex_Job")
+    Dim cmd = CreateObject("ADODB.Command")
+    cmd.ActiveConnection = Conn
+    If ID > 0 Then
+      sqlStr = "update " & tablename & " set Hits=Hits+1 where ID=?"
+      sql = "select Hits from " & tablename & " where ID=?"
+    Else
+      rs = Conn.Execute("select ID from Sytavex_Counter where SID=0 and PostID=0")
+      If rs.EOF Then Conn.Execute("insert into Sytavex_Counter (SID,PostID,Clicks) values (0,0,0)")
+      rs.Close()
+      sqlStr = "update Sytavex_Counter set Clicks=Clicks+1,LastTime=Now() where SID=0 and PostID=?"
+      sql = "select Clicks from Sytavex_Counter where SID=0 and PostID=?"
+    End If
+    cmd.CommandText = sqlStr
+    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, ID))
+    cmd.Execute()
+    cmd.CommandText = sql
+    rs = cmd.Execute()
+    clicks = 0
+    If Not rs.EOF Then clicks = Val(rs(0) & "")
+    rs.Close()
+    Response.ContentType = "application/x-javascript"
+    Response.Write("document.write('" & clicks & "');")
+  End Sub
   Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     ' This must be set before Sytavex_Net_InitIncludeFiles, which copies it into each helper.
     ' Moving it later would hand the helpers an unset value.
