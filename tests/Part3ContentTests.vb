@@ -118,4 +118,46 @@ Public Class Part3ContentTests
         web.Get(edit & "?Result=Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from SytaVex_Block where ID=?", id))
     End Sub
+
+    ' A navigation item opens an about page or a sort picked in FlashSort, or a link with its address.
+    <Fact>
+    Public Sub NavigationItemsArePickedAddedUnderEachOtherListedInOrderEditedAndDeleted()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), page = Unique("p"), first = Unique("f"), second = Unique("s"), edit = Web.Part3 & "/System/FlashNavEdit.aspx"
+        Assert.Contains("href=""/System/FlashNavList.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        web.Post(Web.Part3 & "/System/AboutEdit.aspx?Result=Save&ID=0", "AboutName", page, "ParentID", "0")
+        Dim pageId = CLng(Sql("select ID from SytaVex_About where AboutName=?", page))
+        Assert.Contains("getElementById('SortID').value='" & pageId & "'", web.Get(Web.Part3 & "/System/FlashSort.aspx?Datafrom=About"))
+        Dim sortName = Unique("v"), sortId = AddSort(web, "Video", sortName, 0)
+        Assert.Contains(">" & sortName & "</a>", web.Get(Web.Part3 & "/System/FlashSort.aspx?Datafrom=Video"))
+        Assert.Contains("Enter the name of the item.", web.Post(edit & "?Result=Save&ID=0", "NavName", "", "FlashMould", "About", "SortID", CStr(pageId)))
+        Assert.Contains("Enter the address of the link.", web.Post(edit & "?Result=Save&ID=0", "NavName", first, "FlashMould", "Link", "NavUrl", ""))
+        Assert.Contains("Pick the page or sort", web.Post(edit & "?Result=Save&ID=0", "NavName", first, "FlashMould", "About", "SortID", "0"))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", "NavName", first, "FlashMould", "About", "SortID", CStr(pageId), "Sequence", "2"))
+        Dim firstId = CLng(Sql("select ID from SytaVex_FlashNav where NavName=?", first))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=0", "NavName", second, "FlashMould", "Link", "NavUrl", "http://example.org/", "ParentID", CStr(firstId), "Sequence", "1"))
+        Dim secondId = CLng(Sql("select ID from SytaVex_FlashNav where NavName=?", second))
+        Assert.Contains("<td>--" & second & "</td><td></td><td>Link http://example.org/</td>", web.Get(Web.Part3 & "/System/FlashNavList.aspx"))
+        Assert.Contains(Saved, web.Post(edit & "?Result=Save&ID=" & firstId, "NavName", first, "NavOtherName", "Start", "FlashMould", "Video", "SortID", CStr(sortId), "Sequence", "3"))
+        Assert.Equal("Video", Sql("select FlashMould from SytaVex_FlashNav where ID=?", firstId))
+        Assert.Contains("value=""Start""", web.Get(edit & "?ID=" & firstId))
+        web.Get(edit & "?Result=Del&ID=" & firstId)
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_FlashNav where ID in (?,?)", firstId, secondId))
+    End Sub
+
+    <Fact>
+    Public Sub RotationSlidesAreListedAddedEditedAndDeleted()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), file = Unique("r") & ".jpg", url = Web.Part3 & "/System/RotationEdit.aspx?Result="
+        Assert.Contains("href=""/System/RotationEdit.aspx?Result=List""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Assert.Contains("Enter the file of the picture.", web.Post(url & "Edit&Job=Save&ID=0", "FlashType", "Image", "FlashText", ""))
+        Assert.Contains(Saved, web.Post(url & "Edit&Job=Save&ID=0", "FlashType", "Image", "FlashText", file))
+        Dim id = CLng(Sql("select ID from SytaVex_Rotation where FlashText=?", file))
+        Assert.Contains("<td>" & id & "</td><td>Image</td><td>" & file & "</td>", web.Get(url & "List"))
+        Assert.Contains(Saved, web.Post(url & "Edit&Job=Save&ID=" & id, "FlashType", "Text", "FlashText", file & " text"))
+        Assert.Contains("value=""" & file & " text""", web.Get(url & "Edit&ID=" & id))
+        Assert.Equal("Text", Sql("select FlashType from SytaVex_Rotation where ID=?", id))
+        web.Get(url & "Edit&Job=Del&ID=" & id)
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_Rotation where ID=?", id))
+    End Sub
 End Class

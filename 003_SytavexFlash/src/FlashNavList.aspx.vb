@@ -431,4 +431,30 @@ Partial Public Class _System_FlashNavList
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
 
+    'Flash 导航列表: 各级按顺序号排列, 下级列在上级之下, 每项可修改、删除
+    Public Sub Flash_Page_Init()
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Flash navigation</title></head><body><h3>Flash navigation</h3><p><a href=""/System/FlashNavEdit.aspx"">Add a navigation item</a></p>")
+        Response.Write("<table border=""1""><tr><th>ID</th><th>Name</th><th>Other name</th><th>Opens</th><th>Order</th><th></th></tr>")
+        WriteNavItems(0, 0)
+        Response.Write("</table></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '列出 ParentID 的下级导航(各接着列出自己的下级)
+    Private Sub WriteNavItems(ByVal ParentID, ByVal Depth)
+        Dim cmd, rs
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from SytaVex_FlashNav where ParentID=? order by Sequence,ID"
+        cmd.Parameters.Append(cmd.CreateParameter("parent", 3, 1, 0, ParentID))
+        rs = cmd.Execute()
+        Do While Not rs.EOF
+            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & New String("-"c, 2 * Depth) & Server.HtmlEncode(rs("NavName") & "") & "</td><td>" & Server.HtmlEncode(rs("NavOtherName") & "") & "</td><td>" & Server.HtmlEncode(rs("FlashMould") & "") & " " & IIf(rs("FlashMould") & "" = "Link", Server.HtmlEncode(rs("NavUrl") & ""), rs("SortID")) & "</td><td>" & rs("Sequence") & "</td><td><a href=""/System/FlashNavEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/FlashNavEdit.aspx?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this item and the items under it?');"">Delete</a></td></tr>")
+            WriteNavItems(rs("ID"), Depth + 1)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
 End Class

@@ -4,7 +4,7 @@ Option Explicit On
 Imports Sytavex
 Imports System.Web
 
-Partial Class _System_FlashNavEdit
+Partial Public Class _System_FlashNavEdit
     Inherits System.Web.UI.Page
     ''' <summary>
     ''' This holds the page itself once Page_Load runs. It is the back-reference that each include
@@ -439,6 +439,104 @@ Partial Class _System_FlashNavEdit
     '检查非法字符
     Public Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
+    End Function
+
+    'Flash 导航: 无 Result 时为表单(有 ID 为修改, 否则添加, 添加时可选上级导航); Result=Save 保存(须有名称; FlashMould 为 Link 时须有地址, 否则须在 FlashSort 中选出页面或分类); Result=Del 删除(连同下级)
+    Public Sub Flash_Page_Init()
+        Dim rs, Options, Moulds, m
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Result = Request("Result") & ""
+        ID = Val(Request("ID") & "")
+        Select Case Result
+            Case "Save"
+                NavName = Trim(Request.Form("NavName") & "") : NavOtherName = Request.Form("NavOtherName") & "" : NavUrl = Trim(Request.Form("NavUrl") & "")
+                FlashMould = Request.Form("FlashMould") & "" : SortID = Val(Request.Form("SortID") & "") : Sequence = Val(Request.Form("Sequence") & "")
+                NavImage = Request.Form("NavImage") & "" : AboutType = Val(Request.Form("AboutType") & "") : ProductType = Val(Request.Form("ProductType") & "")
+                If NavName = "" Then
+                    Result = "Enter the name of the item."
+                ElseIf FlashMould = "Link" And NavUrl = "" Then
+                    Result = "Enter the address of the link."
+                ElseIf FlashMould <> "Link" And SortID = 0 Then
+                    Result = "Pick the page or sort that the item opens."
+                End If
+                If Result <> "Save" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
+                End If
+                If ID = 0 Then
+                    ParentID = Val(Request.Form("ParentID") & "")
+                    SortPath = "0,"
+                    rs = Query("select SortPath from SytaVex_FlashNav where ID=?", ParentID)
+                    If rs.EOF Then ParentID = 0 Else SortPath = rs("SortPath") & ""
+                    rs.Close()
+                    Query("insert into SytaVex_FlashNav (NavName,NavOtherName,NavUrl,FlashMould,SortID,Sequence,NavImage,AboutType,ProductType,ParentID,SortPath) values (?,?,?,?,?,?,?,?,?,?,?)", NavName, NavOtherName, NavUrl, FlashMould, SortID, Sequence, NavImage, AboutType, ProductType, ParentID, SortPath)
+                    rs = Query("select max(ID) as NewID from SytaVex_FlashNav")
+                    ID = rs("NewID")
+                    rs.Close()
+                    Query("update SytaVex_FlashNav set SortPath=? where ID=?", SortPath & ID & ",", ID)
+                Else
+                    Query("update SytaVex_FlashNav set NavName=?,NavOtherName=?,NavUrl=?,FlashMould=?,SortID=?,Sequence=?,NavImage=?,AboutType=?,ProductType=? where ID=?", NavName, NavOtherName, NavUrl, FlashMould, SortID, Sequence, NavImage, AboutType, ProductType, ID)
+                End If
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/FlashNavList.aspx")
+            Case "Del"
+                rs = Query("select SortPath from SytaVex_FlashNav where ID=?", ID)
+                If Not rs.EOF Then
+                    SortPath = rs("SortPath") & ""
+                    rs.Close()
+                    Query("delete from SytaVex_FlashNav where SortPath like ?", SortPath & "%")
+                Else
+                    rs.Close()
+                End If
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/FlashNavList.aspx")
+        End Select
+        Options = ""
+        FlashMould = "About"
+        If ID <> 0 Then
+            rs = Query("select * from SytaVex_FlashNav where ID=?", ID)
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such item.", "/System/FlashNavList.aspx")
+            End If
+            NavName = rs("NavName") : NavOtherName = rs("NavOtherName") : NavUrl = rs("NavUrl") : FlashMould = rs("FlashMould") & "" : SortID = rs("SortID")
+            Sequence = rs("Sequence") : NavImage = rs("NavImage") : AboutType = rs("AboutType") : ProductType = rs("ProductType")
+            rs.Close()
+        Else
+            rs = Query("select ID,NavName,SortPath from SytaVex_FlashNav order by SortPath")
+            Do While Not rs.EOF
+                Options = Options & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("NavName") & "") & "</option>"
+                rs.MoveNext()
+            Loop
+            rs.Close()
+        End If
+        Moulds = ""
+        For Each m In New String() {"About", "News", "Image", "Video", "Link"}
+            Moulds = Moulds & "<option value=""" & m & """" & IIf(m = FlashMould, " selected=""selected""", "") & ">" & m & "</option>"
+        Next
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Navigation item</title></head><body><h3>" & IIf(ID = 0, "Add a navigation item", "Edit a navigation item") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/FlashNavEdit.aspx?Result=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Name: <input type=""text"" name=""NavName"" value=""" & Server.HtmlEncode(NavName & "") & """ /> Other name: <input type=""text"" name=""NavOtherName"" value=""" & Server.HtmlEncode(NavOtherName & "") & """ /></p>")
+        If ID = 0 Then Response.Write("<p>Under: <select name=""ParentID""><option value=""0"">(top level)</option>" & Options & "</select></p>")
+        Response.Write("<p>Opens: <select name=""FlashMould"" id=""FlashMould"">" & Moulds & "</select> <input type=""hidden"" name=""SortID"" id=""SortID"" value=""" & Val(SortID & "") & """ /><input type=""text"" id=""SortName"" readonly=""readonly"" value=""" & IIf(Val(SortID & "") = 0, "", "No. " & SortID) & """ /> <a href=""/System/FlashSort.aspx"" onclick=""window.open(this.href+'?Datafrom='+document.getElementById('FlashMould').value,'pick','width=400,height=500');return false;"">Pick</a></p>")
+        Response.Write("<p>Link address: <input type=""text"" name=""NavUrl"" size=""50"" value=""" & Server.HtmlEncode(NavUrl & "") & """ /></p>")
+        Response.Write("<p>Order: <input type=""text"" name=""Sequence"" size=""4"" value=""" & Val(Sequence & "") & """ /> Picture: <input type=""text"" name=""NavImage"" value=""" & Server.HtmlEncode(NavImage & "") & """ /></p>")
+        Response.Write("<p>About type: <input type=""text"" name=""AboutType"" size=""3"" value=""" & Val(AboutType & "") & """ /> Product type: <input type=""text"" name=""ProductType"" size=""3"" value=""" & Val(ProductType & "") & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Private Function Query(ByVal Text, ByVal ParamArray Values())
+        Dim cmd, v
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Query = cmd.Execute()
     End Function
 
 End Class

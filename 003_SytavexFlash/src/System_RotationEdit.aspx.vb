@@ -397,4 +397,70 @@ End Function
 '// Page Class & ADO Class Definition - End
 '*************************************************************************
 '*************************************************************************
+    '// 管理员验证已通过(CheckAdmin 已填 CompanyAdminName), 否则结束
+    Sub AppSysPass()
+        If CompanyAdminName & "" = "" Then Error_Reponse("Please sign in first.")
+    End Sub
+    '// 轮换图片列表: 返回表格及添加链接
+    Function FlashList()
+        Dim rs, Html
+        Html = "<html><head>" & _Include_Const.Charsetutf8 & "<title>Rotation slides</title></head><body><h3>Rotation slides</h3><p><a href=""/System/RotationEdit.aspx?Result=Edit"">Add a slide</a></p>"
+        Html = Html & "<table border=""1""><tr><th>ID</th><th>Type</th><th>Picture or text</th><th></th></tr>"
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select * from SytaVex_Rotation order by ID", Conn, 1, 1)
+        Do While Not rs.EOF
+            Html = Html & "<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("FlashType") & "") & "</td><td>" & Server.HtmlEncode(rs("FlashText") & "") & "</td><td><a href=""/System/RotationEdit.aspx?Result=Edit&amp;ID=" & rs("ID") & """>Edit</a> <a href=""/System/RotationEdit.aspx?Result=Edit&amp;Job=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this slide?');"">Delete</a></td></tr>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        FlashList = Html & "</table></body></html>"
+    End Function
+    '// 轮换图片: 表单(有 ID 为修改, 否则添加); Job=Save 保存(须有图片文件或文字); Job=Del 删除
+    Sub FlashEdit()
+        Dim cmd, rs
+        ID = Val(Request("ID") & "")
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        Select Case Request("Job") & ""
+            Case "Save"
+                FlashText = Trim(Request.Form("FlashText") & "")
+                FlashType = IIf(Request.Form("FlashType") & "" = "Text", "Text", "Image")
+                If FlashText = "" Then
+                    Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox(IIf(FlashType = "Text", "Enter the text of the slide.", "Enter the file of the picture."), "")
+                End If
+                cmd.CommandText = IIf(ID = 0, "insert into SytaVex_Rotation (FlashText,FlashType) values (?,?)", "update SytaVex_Rotation set FlashText=?,FlashType=? where ID=?")
+                cmd.Parameters.Append(cmd.CreateParameter("text", 203, 1, Len(FlashText), FlashText))
+                cmd.Parameters.Append(cmd.CreateParameter("type", 202, 1, 10, FlashType))
+                If ID <> 0 Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+                cmd.Execute()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/RotationEdit.aspx?Result=List")
+            Case "Del"
+                cmd.CommandText = "delete from SytaVex_Rotation where ID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+                cmd.Execute()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/RotationEdit.aspx?Result=List")
+        End Select
+        FlashType = "Image"
+        If ID <> 0 Then
+            cmd.CommandText = "select * from SytaVex_Rotation where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+            rs = cmd.Execute()
+            If rs.EOF Then
+                rs.Close()
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such slide.", "/System/RotationEdit.aspx?Result=List")
+            End If
+            FlashText = rs("FlashText") : FlashType = rs("FlashType") & ""
+            rs.Close()
+        End If
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Rotation slide</title></head><body><h3>" & IIf(ID = 0, "Add a slide", "Edit a slide") & "</h3>")
+        Response.Write("<form method=""post"" action=""/System/RotationEdit.aspx?Result=Edit&amp;Job=Save&amp;ID=" & ID & """>")
+        Response.Write("<p>Type: <select name=""FlashType""><option value=""Image"">Image</option><option value=""Text""" & IIf(FlashType = "Text", " selected=""selected""", "") & ">Text</option></select></p>")
+        Response.Write("<p>Picture file or text: <input type=""text"" name=""FlashText"" size=""60"" value=""" & Server.HtmlEncode(FlashText & "") & """ /></p>")
+        Response.Write("<p><input type=""submit"" value=""Save"" /> <a href=""/System/RotationEdit.aspx?Result=List"">Back to the list</a></p></form></body></html>")
+    End Sub
+
 End Class
