@@ -160,4 +160,48 @@ Public Class Part3ContentTests
         web.Get(url & "Edit&Job=Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from SytaVex_Rotation where ID=?", id))
     End Sub
+
+    <Fact>
+    Public Sub TheTickedItemsOfAKindAreDeletedInBulkAndTheOthersStay()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), names = {Unique("x"), Unique("y"), Unique("z")}, ids As New List(Of String)
+        Assert.Contains("href=""/System/List.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        For Each name In names
+            web.Post(Web.Part3 & "/System/BlockEdit.aspx?Result=Save&ID=0", "BlockName", name, "Content", "bulk")
+            ids.Add(CStr(Sql("select ID from SytaVex_Block where BlockName=?", name)))
+        Next
+        Assert.Contains("name=""Selectid"" value=""" & ids(2) & """", web.Get(Web.Part3 & "/System/List.aspx?Datafrom=Block"))
+        Assert.Contains("Tick the items to delete.", web.Post(Web.Part3 & "/System/DelContent.aspx?Result=Block"))
+        Assert.Contains("There is no such content.", web.Post(Web.Part3 & "/System/DelContent.aspx?Result=FlashCompanyAdmin", "Selectid", ids(0)))
+        Assert.Contains("2 deleted.", web.Post(Web.Part3 & "/System/DelContent.aspx?Result=Block", "Selectid", ids(0), "Selectid", ids(1)))
+        Assert.Equal(0L, Sql("select count(*) from SytaVex_Block where ID in (?,?)", ids(0), ids(1)))
+        Assert.Equal(1L, Sql("select count(*) from SytaVex_Block where ID=?", ids(2)))
+        Sql("delete from SytaVex_Block where ID=?", ids(2))
+    End Sub
+
+    <Fact>
+    Public Sub SearchFindsAWordInTheTitlesAndTextsOfTheContent()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), word = Unique("w"), title = Unique("t")
+        Assert.Contains("href=""/System/Search.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Dim about = Sql("insert into SytaVex_About (AboutName,Content) values (?,?); select last_insert_rowid()", title, "text with " & word & " inside")
+        Dim block = Sql("insert into SytaVex_Block (BlockName,Content) values (?,?); select last_insert_rowid()", word & " block", "")
+        Dim page = web.Get(Web.Part3 & "/System/Search.aspx?Keyword=" & word)
+        Assert.Contains("<td>About</td><td>" & about & "</td><td>" & title & "</td><td><a href=""/System/AboutEdit.aspx?ID=" & about & """>", page)
+        Assert.Contains("<td>Block</td><td>" & block & "</td>", page)
+        Assert.Contains("<p>2 found.</p>", page)
+        Assert.Contains("Enter a word to search for.", web.Get(Web.Part3 & "/System/Search.aspx?Keyword="))
+        Sql("delete from SytaVex_About where ID=?", about)
+        Sql("delete from SytaVex_Block where ID=?", block)
+    End Sub
+
+    <Fact>
+    Public Sub TheDataPageShowsTheDatabaseAndTheRowsOfEachTable()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), page = web.Get(Web.Part3 & "/System/Admin_Data.aspx")
+        Assert.Contains("href=""/System/Admin_Data.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Assert.Contains("Database: data/SytavexFlash.db", page)
+        Assert.Contains("<td id=""FlashCompanyAdmin"">" & Sql("select count(*) from FlashCompanyAdmin") & "</td>", page)
+        Assert.Contains("<td id=""SytaVex_Config"">1</td>", page)
+    End Sub
 End Class

@@ -495,4 +495,36 @@ Partial Public Class _System_Search
         ReplaceBadChar = (ASPX_System_CheckAdmin.ReplaceBadChar(strChar))
 
     End Function
+    '搜索内容: 在新闻、图片、视频、关于我们页面和区块的名称与内容中找 Keyword, 列出找到的各条及其修改链接
+    Public Sub Flash_Page_Init()
+        Dim cmd, rs, Kind
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Keyword = Trim(Request("Keyword") & "")
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Search</title></head><body><h3>Search the content</h3>")
+        Response.Write("<form method=""get"" action=""/System/Search.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> <input type=""submit"" value=""Search"" /></form>")
+        If Request.QueryString("Keyword") IsNot Nothing And Keyword = "" Then Response.Write("<p>Enter a word to search for.</p>")
+        If Keyword <> "" Then
+            Result = 0
+            Response.Write("<table border=""1""><tr><th>Kind</th><th>ID</th><th>Title</th><th></th></tr>")
+            For Each Kind In New String() {"News", "Image", "Video", "About", "Block"}
+                cmd = CreateObject("ADODB.Command")
+                cmd.ActiveConnection = Conn
+                cmd.CommandText = "select ID," & Kind & "Name as Title from SytaVex_" & Kind & " where " & Kind & "Name like ? or " & IIf(Kind = "Video", "VideoContent", "Content") & " like ? order by ID desc"
+                cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 255, "%" & Keyword & "%"))
+                cmd.Parameters.Append(cmd.CreateParameter("content", 202, 1, 255, "%" & Keyword & "%"))
+                rs = cmd.Execute()
+                Do While Not rs.EOF
+                    Result = Result + 1
+                    Response.Write("<tr><td>" & Kind & "</td><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("Title") & "") & "</td><td><a href=""/System/" & Kind & "Edit.aspx?ID=" & rs("ID") & """>Edit</a></td></tr>")
+                    rs.MoveNext()
+                Loop
+                rs.Close()
+            Next
+            Response.Write("</table><p>" & Result & " found.</p>")
+        End If
+        Response.Write("</body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

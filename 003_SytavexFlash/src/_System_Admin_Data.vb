@@ -417,4 +417,22 @@ Inherits System.Web.UI.Page
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
 
+    '数据页: 数据库文件及其大小, 各表的记录数
+    Public Sub Flash_Page_Init()
+        Dim rs, Table, FileName
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        FileName = Server.MapPath("~/" & _Include_ConnSiteData.DB)
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Data</title></head><body><h3>Data</h3>")
+        Response.Write("<p>Database: " & _Include_ConnSiteData.DB & ", " & FormatNumber(New System.IO.FileInfo(FileName).Length / 1024, 1) & " KB, changed " & System.IO.File.GetLastWriteTime(FileName) & "</p>")
+        Response.Write("<table border=""1""><tr><th>Table</th><th>Rows</th></tr>")
+        For Each Table In New String() {"FlashCompanyAdmin", "SytaVex_ManageLog", "SytaVex_Config", "SytaVex_Message", "SytaVex_About", "SytaVex_News", "SytaVex_NewsSort", "SytaVex_Image", "SytaVex_ImageSort", "SytaVex_Video", "SytaVex_VideoSort", "SytaVex_Block", "SytaVex_FlashNav", "SytaVex_Rotation"}
+            rs = Conn.Execute("select count(*) as Rows from " & Table)
+            Response.Write("<tr><td>" & Table & "</td><td id=""" & Table & """>" & rs("Rows") & "</td></tr>")
+            rs.Close()
+        Next
+        Response.Write("</table></body></html>")
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

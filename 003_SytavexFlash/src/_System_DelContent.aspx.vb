@@ -408,4 +408,33 @@ Partial Public Class _System_DelContent
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
 
+    '成批删除: Result 为种类(同 List 的 Datafrom), Selectid 为勾选的编号(以逗号分开), 逐条删除后回到该种类的列表
+    Public Sub Flash_Page_Init()
+        Dim cmd
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        Result = Request("Result") & ""
+        Selectid = Request.Form("Selectid") & ""
+        If Result <> "News" And Result <> "Image" And Result <> "Video" And Result <> "Block" And Result <> "Message" And Result <> "Rotation" Then
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("There is no such content.", "/System/List.aspx")
+        End If
+        If Selectid = "" Then
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("Tick the items to delete.", "")
+        End If
+        selectx = Split(Selectid, ",")
+        len_idx = UBound(selectx)
+        For ix = 0 To len_idx
+            tempx = Val(Trim(selectx(ix)))
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "delete from SytaVex_" & Result & " where ID=?"
+            cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, tempx))
+            cmd.Execute()
+        Next
+        Flash_UnloadIncludeFiles()
+        Call New Sytavex.Web._Function().ReturnMsgBox((len_idx + 1) & " deleted.", "/System/List.aspx?Datafrom=" & Result)
+    End Sub
+
 End Class

@@ -430,4 +430,37 @@ Partial Public Class _System_List
 			' Runs only after the helpers exist, so page logic can use the delegating members.
 			Flash_Page_Init()
 	End Sub
+	'成批删除的列表: Datafrom 为 News、Image、Video、Block、Message 或 Rotation, 列出其各条(带勾选框), 提交到 DelContent; 无 Datafrom 时列出可选的种类
+	Public Sub Flash_Page_Init()
+		Dim rs, NameField, Kind
+		ASPX_Include_Const.Flash_Page_Init()
+		ASPX_System_CheckAdmin.Flash_Page_Init()
+		Datafrom = Request("Datafrom") & ""
+		Select Case Datafrom
+			Case "News", "Image", "Video", "Block" : NameField = Datafrom & "Name"
+			Case "Message" : NameField = "mMesName"
+			Case "Rotation" : NameField = "FlashText"
+			Case Else : Datafrom = ""
+		End Select
+		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Delete in bulk</title></head><body><h3>Delete in bulk</h3><p>")
+		For Each Kind In New String() {"News", "Image", "Video", "Block", "Message", "Rotation"}
+			Response.Write("<a href=""/System/List.aspx?Datafrom=" & Kind & """>" & Kind & "</a> ")
+		Next
+		Response.Write("</p>")
+		If Datafrom <> "" Then
+			Result = 0
+			Response.Write("<form method=""post"" action=""/System/DelContent.aspx?Result=" & Datafrom & """ onsubmit=""return confirm('Delete the ticked items?');""><table border=""1""><tr><th></th><th>ID</th><th>" & Datafrom & "</th></tr>")
+			rs = CreateObject(_Include_Const.CE_RS)
+			rs.Open("select ID," & NameField & " as ItemName from SytaVex_" & Datafrom & " order by ID desc", Conn, 1, 1)
+			Do While Not rs.EOF
+				Result = Result + 1
+				Response.Write("<tr><td><input type=""checkbox"" name=""Selectid"" value=""" & rs("ID") & """ /></td><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("ItemName") & "") & "</td></tr>")
+				rs.MoveNext()
+			Loop
+			rs.Close()
+			Response.Write("</table><p>" & Result & " items. <input type=""submit"" value=""Delete the ticked items"" /></p></form>")
+		End If
+		Response.Write("</body></html>")
+		Flash_UnloadIncludeFiles()
+	End Sub
 End Class
