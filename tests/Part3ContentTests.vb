@@ -204,4 +204,52 @@ Public Class Part3ContentTests
         Assert.Contains("<td id=""FlashCompanyAdmin"">" & Sql("select count(*) from FlashCompanyAdmin") & "</td>", page)
         Assert.Contains("<td id=""SytaVex_Config"">1</td>", page)
     End Sub
+
+    ' The settings row is shared with the other part-3 tests: the test posts every field back as it
+    ' was when it ends.
+    <Fact>
+    Public Sub SiteSettingsAreSavedWithTheMusicAndSlideShowListsAndAnEmptyTitleIsRefused()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), url = Web.Part3 & "/System/SetSite.aspx?Action=Save", title = Unique("site")
+        Assert.Contains("href=""/System/SetSite.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Dim names = {"SiteTitle", "SiteUrl", "ComName", "Address", "ZipCode", "Telephone", "Fax", "Email", "Keywords", "Descriptions", "IcpNumber", "Copyright", "SiteDetail", "SiteJs", "FlashLogo", "FlashVideoMain", "textBgColor", "menuOverColor", "menuOutColor", "btnOverColor", "btnOutColor", "menuBgColor", "menuMainOverColor", "menuMainOutColor", "htmlBgColor"}
+        Dim was As New List(Of String), changed As New List(Of String)
+        For Each name In names
+            was.Add(name) : was.Add(CStr(Sql("select " & name & " from SytaVex_Config")))
+            changed.Add(name) : changed.Add(If(name = "SiteTitle", title, CStr(Sql("select " & name & " from SytaVex_Config"))))
+        Next
+        Dim music = CStr(Sql("select FlashMusic from SytaVex_Config")), slides = CStr(Sql("select FlashSlideShow from SytaVex_Config"))
+        Try
+            Assert.Contains("Enter the site title.", web.Post(url, "SiteTitle", ""))
+            changed.AddRange({"Show_Text", "Song A", "Show_Url", "music/a.mp3", "Show_Text", "", "Show_Url", "", "SlideShow_Text", "One", "SlideShow_Url", "one.jpg", "SlideShow_Exp", "The first"})
+            Assert.Contains(Saved, web.Post(url, changed.ToArray()))
+            Assert.Equal(title, Sql("select SiteTitle from SytaVex_Config"))
+            Assert.Equal("Song A|music/a.mp3", Sql("select FlashMusic from SytaVex_Config"))
+            Assert.Equal("One|one.jpg|The first", Sql("select FlashSlideShow from SytaVex_Config"))
+            Dim form = web.Get(Web.Part3 & "/System/SetSite.aspx")
+            Assert.Contains("name=""SiteTitle"" size=""50"" value=""" & title & """", form)
+            Assert.Contains("name=""Show_Url"" size=""40"" value=""music/a.mp3""", form)
+        Finally
+            web.Post(url, was.ToArray())
+            Sql("update SytaVex_Config set FlashMusic=?, FlashSlideShow=?", music, slides)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ATemplateFileIsEditedOnDiskAndAPathOutOfTheFolderIsRefused()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), name = Unique("t") & ".htm"
+        Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(Part3Site.DbPath), "../System/themes/Skin1/" & name)
+        Assert.Contains("href=""/System/ModifyTemplate.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        IO.File.WriteAllText(file, "<p>old</p>")
+        Try
+            Assert.Contains(">Skin1/" & name & "</a>", web.Get(Web.Part3 & "/System/ModifyTemplate.aspx"))
+            Assert.Contains("&lt;p&gt;old&lt;/p&gt;</textarea>", web.Get(Web.Part3 & "/System/ModifyTemplate.aspx?File=Skin1/" & name))
+            Assert.Contains(Saved, web.Post(Web.Part3 & "/System/ModifyTemplate.aspx?Action=Save&File=Skin1/" & name, "Content", "<p>new</p>"))
+            Assert.Equal("<p>new</p>", IO.File.ReadAllText(file))
+            Assert.Contains("There is no such template file.", web.Post(Web.Part3 & "/System/ModifyTemplate.aspx?Action=Save&File=../../web.config", "Content", "x"))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
 End Class

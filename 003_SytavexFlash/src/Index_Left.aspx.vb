@@ -457,6 +457,8 @@ Partial Public Class _System_Admin_Index_Left
         Response.Write("<li><a href=""/System/List.aspx"" target=""main"">Delete in bulk</a></li>")
         Response.Write("<li><a href=""/System/Search.aspx"" target=""main"">Search the content</a></li>")
         Response.Write("<li><a href=""/System/Admin_Data.aspx"" target=""main"">Data</a></li>")
+        Response.Write("<li><a href=""/System/SetSite.aspx"" target=""main"">Site settings</a></li>")
+        Response.Write("<li><a href=""/System/ModifyTemplate.aspx"" target=""main"">Template files</a></li>")
         Response.Write("<li><a href=""/Index.aspx"" target=""_blank"">View the site</a></li>")
         Response.Write("<li><a href=""/System/Admin_Login.aspx"" target=""_top"">Sign out</a></li>")
         Response.Write("</ul></body></html>")

@@ -5,7 +5,7 @@ Imports System.Web.UI.WebControls
 Imports System.Web.UI.WebControls.WebParts
 Imports System.Web.UI.HtmlControls
 
-Partial Class _System_SetSite
+Partial Public Class _System_SetSite
     Inherits Page
 '   公共区
     Public Flash_Host_Class_Object
@@ -396,4 +396,82 @@ Partial Class _System_SetSite
     Public Shadows Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
+    '网站设置的字段及其说明(表 SytaVex_Config 的一行)
+    Private ReadOnly SiteFields As String() = {"SiteTitle", "SiteUrl", "ComName", "Address", "ZipCode", "Telephone", "Fax", "Email", "Keywords", "Descriptions", "IcpNumber", "Copyright", "SiteDetail", "SiteJs", "FlashLogo", "FlashVideoMain", "textBgColor", "menuOverColor", "menuOutColor", "btnOverColor", "btnOutColor", "menuBgColor", "menuMainOverColor", "menuMainOutColor", "htmlBgColor"}
+    Private ReadOnly SiteLabels As String() = {"Site title", "Site address", "Company", "Address", "Post code", "Telephone", "Fax", "E-mail", "Keywords", "Description", "Registration number", "Copyright", "Site text", "Script", "Logo", "Main video", "Text background colour", "Menu colour under the mouse", "Menu colour", "Button colour under the mouse", "Button colour", "Menu bar colour", "Main menu colour under the mouse", "Main menu colour", "Page background colour"}
+    '网站设置: 无 Action 时为表单(网站信息, 背景音乐列表, 幻灯片列表; Num_1、Num_2 为多留的空行数); Action=Save 保存(须有网站标题)
+    '背景音乐 FlashMusic 存为 "名称|地址" 各条以 "$$$" 相连; 幻灯片 FlashSlideShow 存为 "文字|地址|说明" 各条以 "$$$" 相连
+    Sub Flash_Page_Init()
+        Dim rs, cmd, f, Parts
+        ASPX_Include_Const.Flash_Page_Init()
+        ASPX_System_CheckAdmin.Flash_Page_Init()
+        If Request.QueryString("Action") & "" = "Save" Then
+            If Trim(Request.Form("SiteTitle") & "") = "" Then
+                Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Enter the site title.", "")
+            End If
+            Show_Text = Request.Form.GetValues("Show_Text") : Show_Url = Request.Form.GetValues("Show_Url")
+            tempFlashMusic = ""
+            If Not Show_Text Is Nothing And Not Show_Url Is Nothing Then
+                For i = 0 To Math.Min(UBound(Show_Text), UBound(Show_Url))
+                    If Trim(Show_Text(i)) <> "" Or Trim(Show_Url(i)) <> "" Then tempFlashMusic = tempFlashMusic & IIf(tempFlashMusic = "", "", "$$$") & Replace(Trim(Show_Text(i)), "|", "") & "|" & Replace(Trim(Show_Url(i)), "|", "")
+                Next
+            End If
+            SlideShow_Text = Request.Form.GetValues("SlideShow_Text") : SlideShow_Url = Request.Form.GetValues("SlideShow_Url") : SlideShow_Exp = Request.Form.GetValues("SlideShow_Exp")
+            tempFlashSlideShow = ""
+            If Not SlideShow_Text Is Nothing And Not SlideShow_Url Is Nothing And Not SlideShow_Exp Is Nothing Then
+                For i = 0 To Math.Min(Math.Min(UBound(SlideShow_Text), UBound(SlideShow_Url)), UBound(SlideShow_Exp))
+                    If Trim(SlideShow_Text(i)) <> "" Or Trim(SlideShow_Url(i)) <> "" Then tempFlashSlideShow = tempFlashSlideShow & IIf(tempFlashSlideShow = "", "", "$$$") & Replace(Trim(SlideShow_Text(i)), "|", "") & "|" & Replace(Trim(SlideShow_Url(i)), "|", "") & "|" & Replace(Trim(SlideShow_Exp(i)), "|", "")
+                Next
+            End If
+            cmd = CreateObject("ADODB.Command")
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "update SytaVex_Config set " & Join(SiteFields, "=?,") & "=?,FlashMusic=?,FlashSlideShow=?"
+            For Each f In SiteFields
+                cmd.Parameters.Append(cmd.CreateParameter(f, 203, 1, 0, Trim(Request.Form(f) & "")))
+            Next
+            cmd.Parameters.Append(cmd.CreateParameter("FlashMusic", 203, 1, 0, tempFlashMusic))
+            cmd.Parameters.Append(cmd.CreateParameter("FlashSlideShow", 203, 1, 0, tempFlashSlideShow))
+            cmd.Execute()
+            Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/SetSite.aspx")
+        End If
+        Num_1 = Math.Max(Val(Request("Num_1") & ""), 1) : Num_2 = Math.Max(Val(Request("Num_2") & ""), 1)
+        rs = CreateObject(_Include_Const.CE_RS)
+        rs.Open("select * from SytaVex_Config", Conn, 1, 1)
+        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Site settings</title></head><body><h3>Site settings</h3>")
+        Response.Write("<form method=""post"" action=""/System/SetSite.aspx?Action=Save""><table>")
+        For i = 0 To UBound(SiteFields)
+            f = SiteFields(i)
+            If f = "SiteDetail" Or f = "SiteJs" Then
+                Response.Write("<tr><td>" & SiteLabels(i) & "</td><td><textarea name=""" & f & """ rows=""4"" cols=""60"">" & Server.HtmlEncode(rs(f) & "") & "</textarea></td></tr>")
+            Else
+                Response.Write("<tr><td>" & SiteLabels(i) & "</td><td><input type=""text"" name=""" & f & """ size=""50"" value=""" & Server.HtmlEncode(rs(f) & "") & """ /></td></tr>")
+            End If
+        Next
+        Response.Write("</table><h4>Background music</h4><table><tr><th>Name</th><th>File</th></tr>")
+        For Each Parts In Split(rs("FlashMusic") & "", "$$$")
+            If Parts <> "" Then
+                Show_Text_1 = Split(Parts & "|", "|")(0) : Show_Url_1 = Split(Parts & "|", "|")(1)
+                Response.Write("<tr><td><input type=""text"" name=""Show_Text"" value=""" & Server.HtmlEncode(Show_Text_1) & """ /></td><td><input type=""text"" name=""Show_Url"" size=""40"" value=""" & Server.HtmlEncode(Show_Url_1) & """ /></td></tr>")
+            End If
+        Next
+        For i = 1 To Num_1
+            Response.Write("<tr><td><input type=""text"" name=""Show_Text"" /></td><td><input type=""text"" name=""Show_Url"" size=""40"" /></td></tr>")
+        Next
+        Response.Write("</table><p><a href=""/System/SetSite.aspx?Num_1=" & Num_1 + 1 & "&amp;Num_2=" & Num_2 & """>More rows</a></p><h4>Slide show</h4><table><tr><th>Text</th><th>Picture</th><th>Explanation</th></tr>")
+        For Each Parts In Split(rs("FlashSlideShow") & "", "$$$")
+            If Parts <> "" Then
+                SlideShow_Text_1 = Split(Parts & "||", "|")(0) : SlideShow_Url_1 = Split(Parts & "||", "|")(1) : SlideShow_Exp_1 = Split(Parts & "||", "|")(2)
+                Response.Write("<tr><td><input type=""text"" name=""SlideShow_Text"" value=""" & Server.HtmlEncode(SlideShow_Text_1) & """ /></td><td><input type=""text"" name=""SlideShow_Url"" value=""" & Server.HtmlEncode(SlideShow_Url_1) & """ /></td><td><input type=""text"" name=""SlideShow_Exp"" size=""40"" value=""" & Server.HtmlEncode(SlideShow_Exp_1) & """ /></td></tr>")
+            End If
+        Next
+        For i = 1 To Num_2
+            Response.Write("<tr><td><input type=""text"" name=""SlideShow_Text"" /></td><td><input type=""text"" name=""SlideShow_Url"" /></td><td><input type=""text"" name=""SlideShow_Exp"" size=""40"" /></td></tr>")
+        Next
+        Response.Write("</table><p><a href=""/System/SetSite.aspx?Num_1=" & Num_1 & "&amp;Num_2=" & Num_2 + 1 & """>More rows</a></p><p><input type=""submit"" value=""Save"" /></p></form></body></html>")
+        rs.Close()
+        Flash_UnloadIncludeFiles()
+    End Sub
+
 End Class

@@ -1,1 +1,1 @@
-<%@ Page AutoEventWireup="false" Inherits="Sytavex.Flash._System_AboutEdit" %>
+<%@ Page AutoEventWireup="false" ValidateRequest="false" Inherits="Sytavex.Flash._System_AboutEdit" %>

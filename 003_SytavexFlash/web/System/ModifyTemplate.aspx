@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="true" ValidateRequest="false" Inherits="Sytavex.Flash._System_ModifyTemplate" %>
