@@ -252,4 +252,29 @@ Public Class Part3ContentTests
             IO.File.Delete(file)
         End Try
     End Sub
+
+    ' A visitor's message (written straight to the table: the visitor's form is not part of the
+    ' admin) is opened from the list, answered through MessageEdit and stamped with the reply time
+    ' and the administrator; a missing subject is refused and nothing is written.
+    <Fact>
+    Public Sub AMessageIsAnsweredWithTheReplyTimeAndAMissingSubjectIsRefused()
+        Part3Site.EnsureInstalled()
+        Dim web = Part3Site.SignIn(), subject = Unique("m")
+        Assert.Contains("href=""/System/MessageList.aspx""", web.Get(Web.Part3 & "/System/Admin_Index_Left.aspx"))
+        Dim id = Sql("insert into SytaVex_Message (mMesName,mContent,mLinkman,mCompany,mTelephone,mEmail,mAddTime) values (?,?,?,?,?,?,?); select last_insert_rowid()", subject, "When do you open", "Ann", "Acme", "555", "ann@example.org", "2026-01-02 10:00:00")
+        Dim form = web.Get(Web.Part3 & "/System/MessageList.aspx?Keyword=" & subject & "&ID=" & id)
+        Assert.Contains("<td>" & subject & "</td><td>Ann</td><td>Acme</td>", form)
+        Assert.Contains("action=""/System/MessageEdit.aspx?Result=1&amp;ID=" & id & """", form)
+        Assert.Contains("name=""mAddTime"" value=""2026-01-02 10:00:00""", form)
+        Dim fields = {"mMesName", subject, "mContent", "When do you open", "mLinkman", "Ann", "mCompany", "Acme", "mTelephone", "555", "mEmail", "ann@example.org", "mAddTime", "2026-01-02 10:00:00", "mReplyTime", "", "mReplyContent", "At nine"}
+        Dim refused = CType(fields.Clone(), String())
+        refused(1) = ""
+        Assert.Contains("alert('<li>", web.Post(Web.Part3 & "/System/MessageEdit.aspx?Result=1&ID=" & id, refused))
+        Assert.Equal(DBNull.Value, Sql("select mReplyContent from SytaVex_Message where ID=?", id))
+        Assert.Contains("EnableSiteManageCode&Job=message", web.Post(Web.Part3 & "/System/MessageEdit.aspx?Result=1&ID=" & id, fields))
+        Assert.Equal("At nine", Sql("select mReplyContent from SytaVex_Message where ID=?", id))
+        Assert.Equal(Part3Site.AdminName, Sql("select mAdminMark from SytaVex_Message where ID=?", id))
+        Assert.NotEqual("", Sql("select ifnull(mReplyTime,'') || '' from SytaVex_Message where ID=?", id))
+        Sql("delete from SytaVex_Message where ID=?", id)
+    End Sub
 End Class

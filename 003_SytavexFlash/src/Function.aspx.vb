@@ -396,4 +396,54 @@ Partial Public Class _System_MessageList
        Public Function ReplaceBadChar(ByRef strChar)
            ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
        End Function
-   End Class
+          '留言列表: 按关键字(主题、内容)筛选, 点一条即在下面列出其表单供回复, 提交到 MessageEdit(Result=1);
+       '表单打开时把已有的回复记入 Cookies Data 的 ReplyContent, MessageEdit 据此判断回复是否改过而记下回复时间
+       Public Sub Flash_Page_Init()
+           Dim cmd, rs, ID, f
+           ASPX_Include_Const.Flash_Page_Init()
+           ASPX_System_CheckAdmin.Flash_Page_Init()
+           Keyword = Trim(Request("Keyword") & "")
+           ID = Val(Request("ID") & "")
+           cmd = CreateObject("ADODB.Command")
+           cmd.ActiveConnection = Conn
+           Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Messages</title></head><body><h3>Visitors' messages</h3>")
+           Response.Write("<form method=""get"" action=""/System/MessageList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> <input type=""submit"" value=""Find"" /></form>")
+           Response.Write("<table border=""1""><tr><th>ID</th><th>Subject</th><th>Contact</th><th>Company</th><th>Sent</th><th>Answered</th><th></th></tr>")
+           cmd.CommandText = "select * from SytaVex_Message where (?='' or mMesName like ? or mContent like ?) order by ID desc"
+           cmd.Parameters.Append(cmd.CreateParameter("word", 202, 1, 255, Keyword))
+           cmd.Parameters.Append(cmd.CreateParameter("name", 202, 1, 255, "%" & Keyword & "%"))
+           cmd.Parameters.Append(cmd.CreateParameter("content", 202, 1, 255, "%" & Keyword & "%"))
+           rs = cmd.Execute()
+           Do While Not rs.EOF
+               Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("mMesName") & "") & "</td><td>" & Server.HtmlEncode(rs("mLinkman") & "") & "</td><td>" & Server.HtmlEncode(rs("mCompany") & "") & "</td><td>" & rs("mAddTime") & "</td><td>" & rs("mReplyTime") & "</td><td><a href=""/System/MessageList.aspx?ID=" & rs("ID") & """>Answer</a></td></tr>")
+               rs.MoveNext()
+           Loop
+           rs.Close()
+           Response.Write("</table>")
+           If ID <> 0 Then
+               cmd = CreateObject("ADODB.Command")
+               cmd.ActiveConnection = Conn
+               cmd.CommandText = "select * from SytaVex_Message where ID=?"
+               cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
+               rs = cmd.Execute()
+               If Not rs.EOF Then
+                   Response.Cookies("Data")("ReplyContent") = rs("mReplyContent") & ""
+                   Response.Write("<h3>Message " & ID & "</h3><form method=""post"" action=""/System/MessageEdit.aspx?Result=1&amp;ID=" & ID & """><table>")
+                   For Each f In New String() {"mMesName|Subject", "mLinkman|Contact", "mCompany|Company", "mAddress|Address", "mZipCode|Post code", "mTelephone|Telephone", "mFax|Fax", "mMobile|Mobile", "mEmail|E-mail"}
+                       Response.Write("<tr><td>" & Split(f, "|")(1) & "</td><td><input type=""text"" name=""" & Split(f, "|")(0) & """ size=""50"" value=""" & Server.HtmlEncode(rs(Split(f, "|")(0)) & "") & """ /></td></tr>")
+                   Next
+                   Response.Write("<tr><td>Message</td><td><textarea name=""mContent"" rows=""6"" cols=""60"">" & Server.HtmlEncode(rs("mContent") & "") & "</textarea></td></tr>")
+                   Response.Write("<tr><td>Answer</td><td><textarea name=""mReplyContent"" rows=""6"" cols=""60"">" & Server.HtmlEncode(rs("mReplyContent") & "") & "</textarea></td></tr></table>")
+                   Response.Write("<input type=""hidden"" name=""mAddTime"" value=""" & DbTime(rs("mAddTime")) & """ /><input type=""hidden"" name=""mReplyTime"" value=""" & DbTime(rs("mReplyTime")) & """ />")
+                   Response.Write("<p>Sent " & rs("mAddTime") & IIf(rs("mReplyTime") & "" = "", "", ", answered " & rs("mReplyTime") & " by " & Server.HtmlEncode(rs("mAdminMark") & "")) & ". <input type=""submit"" value=""Save"" /></p></form>")
+               End If
+               rs.Close()
+           End If
+           Response.Write("</body></html>")
+           Flash_UnloadIncludeFiles()
+       End Sub
+       '时间按数据库中的写法(yyyy-MM-dd HH:mm:ss)写入表单; 不是时间的照原样
+       Private Function DbTime(ByVal Value)
+           If IsDate(Value) Then DbTime = Format(CDate(Value), "yyyy-MM-dd HH:mm:ss") Else DbTime = Server.HtmlEncode(Value & "")
+       End Function
+End Class

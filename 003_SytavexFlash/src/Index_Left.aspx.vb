@@ -459,6 +459,7 @@ Partial Public Class _System_Admin_Index_Left
         Response.Write("<li><a href=""/System/Admin_Data.aspx"" target=""main"">Data</a></li>")
         Response.Write("<li><a href=""/System/SetSite.aspx"" target=""main"">Site settings</a></li>")
         Response.Write("<li><a href=""/System/ModifyTemplate.aspx"" target=""main"">Template files</a></li>")
+        Response.Write("<li><a href=""/System/MessageList.aspx"" target=""main"">Messages</a></li>")
         Response.Write("<li><a href=""/Index.aspx"" target=""_blank"">View the site</a></li>")
         Response.Write("<li><a href=""/System/Admin_Login.aspx"" target=""_top"">Sign out</a></li>")
         Response.Write("</ul></body></html>")

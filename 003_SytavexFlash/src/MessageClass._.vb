@@ -427,4 +427,20 @@ Partial Public Class _System_MessageEdit
   
   
   
+#Region "读取请求值与打开连接"
+  '读取请求值: Kind 为 4 时取数字(不是数字时为 0), 否则取文字
+  Function SytavexRequest(ByVal Name, ByVal Kind)
+    Dim Value
+    Value = Request(Name) & ""
+    If Kind = 4 Then
+      SytavexRequest = IIf(IsNumeric(Value), Val(Value), 0)
+    Else
+      SytavexRequest = Value
+    End If
+  End Function
+  '以连接字符串打开数据库连接
+  Sub ConnRs(ByVal Connection, ByVal ConnectionString)
+    Connection.Open(ConnectionString)
+  End Sub
+#End Region
 End Class

@@ -126,10 +126,10 @@ Sub MesEdit()
   
   Response.Write("<script language=JavaScript src=""themes/Skin1/script/AlertMessage.js""></script>")
  
-  Response.Write ("<script language=""JavaScript"">AlertAndGotoUrl(""修改成功!"",""../index.aspx?Modules=EnableSiteManageCode?Job=message"");</script>")
+  Response.Write ("<script language=""JavaScript"">AlertAndGotoUrl(""修改成功!"",""../index.aspx?Modules=EnableSiteManageCode&Job=message"");</script>")
 
-  Response.End()
   Flash_UnloadIncludeFiles()
+  Response.End()
 End Sub
 
 ''' <summary>
@@ -166,7 +166,8 @@ End Function
 
 #Region "系统初始化处理过程"
 Sub Flash_Page_Init()
-  
+  ASPX_Include_Const.Flash_Page_Init()
+  ASPX_System_CheckAdmin.Flash_Page_Init()
   MesEdit()
   
 End Sub

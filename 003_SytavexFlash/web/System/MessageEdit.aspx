@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="false" ValidateRequest="false" Inherits="Sytavex.Flash._System_MessageEdit" %>

@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="false" Inherits="Sytavex.Flash._System_MessageList" %>
