@@ -491,7 +491,7 @@ Partial Public Class _System_NewsEdit
         Response.Write("<p>Summary: <textarea name=""ShortReadme"" rows=""3"" cols=""60"">" & Server.HtmlEncode(ShortReadme & "") & "</textarea></p>")
         Response.Write("<p>Content: <textarea name=""Content"" rows=""12"" cols=""60"">" & Server.HtmlEncode(Content & "") & "</textarea></p>")
         Response.Write("<p>Small picture: <input type=""text"" name=""FlashImageS"" value=""" & Server.HtmlEncode(FlashImageS & "") & """ /> Big picture: <input type=""text"" name=""FlashImageB"" value=""" & Server.HtmlEncode(FlashImageB & "") & """ /></p>")
-        Response.Write("<p>Flash file: <input type=""text"" name=""FlashUrl"" value=""" & Server.HtmlEncode(FlashUrl & "") & """ /> Width: <input type=""text"" name=""FlashWidth"" size=""5"" value=""" & FlashWidth & """ /> Height: <input type=""text"" name=""FlashHeight"" size=""5"" value=""" & FlashHeight & """ /> Views: <input type=""text"" name=""FlashBrowse"" size=""5"" value=""" & FlashBrowse & """ /></p>")
+        Response.Write("<p>Flash file: <input type=""text"" name=""FlashUrl"" value=""" & Server.HtmlEncode(FlashUrl & "") & """ /> Width: <input type=""text"" name=""FlashWidth"" size=""5"" value=""" & FlashWidth & """ /> Height: <input type=""text"" name=""FlashHeight"" size=""5"" value=""" & FlashHeight & """ /> Opens in a new window: <select name=""FlashBrowse""><option value=""0"">No</option><option value=""1""" & IIf(Val(FlashBrowse & "") <> 0, " selected=""selected""", "") & ">Yes</option></select></p>")
         Response.Write("<p><input type=""submit"" value=""Save"" /></p></form>" & IIf(ID = 0, "", "<p>Added " & AddTime & "</p>") & "</body></html>")
         Flash_UnloadIncludeFiles()
     End Sub
