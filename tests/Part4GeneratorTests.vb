@@ -121,6 +121,17 @@ Public Class Part4GeneratorTests
         Assert.Equal(w & "/aboutus", host.Gen.makefndiy("about<us>", id))
     End Sub
 
+    <Fact>
+    Public Sub TheSignInBoxPostsTheFieldsOfTheMemberCentresSignInForm()
+        Dim host = NewHost()
+        Dim box = CStr(host.Gen.show_loginbox(0)), form = New Web().Get(Web.Part4 & "/MemberCENTER/Login.aspx")
+        Assert.Contains("action=""/MemberCENTER/LoginCheck.aspx""", box)
+        Dim fields = Text.RegularExpressions.Regex.Matches(form, "<input type=""(?:text|password)"" name=""\w+""")
+        Assert.Equal(2, fields.Count)
+        For Each field As Text.RegularExpressions.Match In fields
+            Assert.Contains(field.Value, box)
+        Next
+    End Sub
     ' A request for the generator's objects, and a page over the site's database that hosts the
     ' generator: the settings it reads, the language fields (filled from the database) and the
     ' host members the generator calls back.
@@ -146,7 +157,7 @@ Public Class Part4GeneratorTests
         Public Conn, TemplateHtml, FName, MainMenuID
         Public HtmlPath = "html/", FNExtName = "html", FNType = 1, ProFNType = 1, NewDays = 3, SysSkinID = 1, CateJobID = 0
         Public PerPageInfo = 20, PerPagePic = 12, PerPagePro = 12, PerPageShop = 12, PerPageDown = 20, PerPageJob = 20
-        Public LangRunSubErr, LangNothing, LangPageTotal, LangPageUnit, LangPageCount, LangPageFirst, LangPagePrev, LangPageNext, LangPageLast
+        Public LangRunSubErr, LangNothing, LangPageTotal, LangPageUnit, LangPageCount, LangPageFirst, LangPagePrev, LangPageNext, LangPageLast, LangUserName, LangPassword, LangSubmit, LangMemberReg
         Public ASPX_Admin_Function As Sytavex.Web._Admin_Function
         Public Gen As Sytavex.Web._Admin_SysCode
 

@@ -643,12 +643,12 @@ End Sub
         show_skinlist = TopList(rs, rs.RecordCount, Function(r) IIf(r("ID") = Val(Sytavex_Net_Host_Class_Object.SysSkinID & ""), "<b class=""current"">" & H(r("SkinName")) & "</b>", H(r("SkinName"))))
     End Function
     ''' <summary>
-    ''' The member sign-in form, posted to /MemberCENTER/LoginCheck.aspx (UserName, PassWord), with
+    ''' The member sign-in form, posted to /MemberCENTER/LoginCheck.aspx (UserID, UserPW), with
     ''' the register link; styleid 1 puts it on one line.
     ''' </summary>
     Public Function show_loginbox(ByRef styleid as Object) as Object
         Dim host = Sytavex_Net_Host_Class_Object, sep = IIf(Val(styleid & "") = 1, " ", "<br />")
-        show_loginbox = "<form action=""/MemberCENTER/LoginCheck.aspx"" method=""post"">" & host.LangUserName & " <input type=""text"" name=""UserName"" />" & sep & host.LangPassword & " <input type=""password"" name=""PassWord"" />" & sep & _
+        show_loginbox = "<form action=""/MemberCENTER/LoginCheck.aspx"" method=""post"">" & host.LangUserName & " <input type=""text"" name=""UserID"" />" & sep & host.LangPassword & " <input type=""password"" name=""UserPW"" />" & sep & _
             "<input type=""submit"" value=""" & host.LangSubmit & """ /> <a href=""/MemberCENTER/Reg.aspx"">" & host.LangMemberReg & "</a></form>"
     End Function
     ''' <summary>

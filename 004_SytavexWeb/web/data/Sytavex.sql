@@ -166,7 +166,7 @@ INSERT INTO Sytavex_SkinClass (SkinID, ParentID, SkinName, Skinstr, FName, Order
 (1, 7, 'Shop list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listshop(0,0)}</div>', 'list_shop.html', 7),
 (1, 8, 'Shop page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="images">{$show_proimage(0,0)}</div><div id="content">{$field:Content}</div><div id="prenext">{$prenext}</div>', 'show_shop.html', 8),
 (1, 9, 'Download list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listdown(0)}</div>', 'list_down.html', 9),
-(1, 10, 'Download page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div>', 'show_down.html', 10),
+(1, 10, 'Download page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div><p><a href="/DownLoad.aspx?ID={$field:ID}">Download</a> (<script type="text/javascript" src="/DownLoadNum.aspx?ID={$field:ID}"></script>)</p>', 'show_down.html', 10),
 (1, 11, 'Job list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listjob}</div>', 'list_job.html', 11),
 (1, 12, 'Job page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div><div id="apply">{$show_applyjob}</div>', 'show_job.html', 12);
 -- Articles, products and images, job openings and applications, downloads.
