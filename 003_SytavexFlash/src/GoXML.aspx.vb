@@ -470,8 +470,8 @@ Partial Public Class _GoXML
         Return ASPX_Include_ConnSiteData.ASPX_Include_Function.ASPX_Include_Base64.strAnsi2Unicode(asContents)
     End Function
 
-    '动画读取的 XML 数据: 网站设置(标题、标志、音乐、颜色与域名授权), 及新闻、公司介绍、图片、视频, 各按管理员排定的
-    '顺序(Sequence, 其次 ID); Type 只取其中一类, ID 只取该类中的一项
+    '动画读取的 XML 数据: 网站设置(标题、标志、音乐、颜色与域名授权), 及导航、轮换、新闻、公司介绍、图片、视频, 各按
+    '管理员排定的顺序(Sequence, 其次 ID; 轮换按 ID); Type 只取其中一类, ID 只取该类中的一项
     Public Sub Flash_Page_Init()
         Dim xml
         sType = LCase(Request("Type") & "")
@@ -488,6 +488,49 @@ Partial Public Class _GoXML
         xml.WriteAttributeString("video", FlashVideoMain & "")
         xml.WriteAttributeString("copyright", Copyright & "")
         xml.WriteAttributeString("domain", tempDomain & "")
+        If sType = "" Or sType = "nav" Then
+            rs = Rows("select * from SytaVex_FlashNav", "Sequence,ID")
+            xml.WriteStartElement("navigation")
+            Do While Not rs.EOF
+                FlashMould = rs("FlashMould") & ""
+                typeID = rs("SortID") & ""
+                openMode = IIf(FlashMould = "Link", "_blank", "_self")
+                deepLink = IIf(rs("NavOtherName") & "" = "", rs("NavName") & "", rs("NavOtherName") & "")
+                bgURL = rs("NavImage") & ""
+                xml.WriteStartElement("item")
+                xml.WriteAttributeString("id", rs("ID") & "")
+                xml.WriteAttributeString("parent", rs("ParentID") & "")
+                xml.WriteAttributeString("name", rs("NavName") & "")
+                xml.WriteAttributeString("url", rs("NavUrl") & "")
+                xml.WriteAttributeString("openMode", openMode)
+                xml.WriteAttributeString("deepLink", deepLink)
+                xml.WriteAttributeString("typeID", typeID)
+                xml.WriteAttributeString("FlashMould", FlashMould)
+                xml.WriteAttributeString("bgURL", bgURL)
+                xml.WriteEndElement()
+                rs.MoveNext()
+            Loop
+            rs.Close()
+            xml.WriteEndElement()
+        End If
+        If sType = "" Or sType = "rotation" Then
+            rs = Rows("select * from SytaVex_Rotation", "ID")
+            xml.WriteStartElement("rotation")
+            Do While Not rs.EOF
+                tempFlash = rs("FlashType") & ""
+                tempFlashText = IIf(tempFlash = "Image", "", rs("FlashText") & "")
+                tempFlashUrl = IIf(tempFlash = "Image", rs("FlashText") & "", "")
+                xml.WriteStartElement("item")
+                xml.WriteAttributeString("id", rs("ID") & "")
+                xml.WriteAttributeString("type", tempFlash)
+                xml.WriteAttributeString("text", tempFlashText)
+                xml.WriteAttributeString("url", tempFlashUrl)
+                xml.WriteEndElement()
+                rs.MoveNext()
+            Loop
+            rs.Close()
+            xml.WriteEndElement()
+        End If
         If sType = "" Or sType = "news" Then
             tempSQL = "select ID,NewsName,ShortReadme,Content,FlashImageS,FlashImageB,FlashUrl,FlashBrowse from SytaVex_News"
             Items(xml, "news", tempSQL, "NewsName", "FlashImageB", "FlashUrl")
@@ -509,14 +552,20 @@ Partial Public Class _GoXML
         Flash_UnloadIncludeFiles()
     End Sub
 
-    '一类内容: 每项一个 item (编号、标题、图片、链接、打开方式、简介及其余各列), 内容为元素文本
-    Private Sub Items(xml, section, sqlText, titleField, imageField, urlField)
-        Dim cmd, n
+    '执行 sqlText (有 ID 时只取该项), 按 orderBy 排序
+    Private Function Rows(sqlText, orderBy)
+        Dim cmd
         cmd = CreateObject("ADODB.Command")
         cmd.ActiveConnection = Conn
-        cmd.CommandText = sqlText & IIf(sID > 0, " where ID=?", "") & " order by Sequence,ID"
+        cmd.CommandText = sqlText & IIf(sID > 0, " where ID=?", "") & " order by " & orderBy
         If sID > 0 Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, sID))
-        rs = cmd.Execute()
+        Rows = cmd.Execute()
+    End Function
+
+    '一类内容: 每项一个 item (编号、标题、图片、链接、打开方式、简介及其余各列), 内容为元素文本
+    Private Sub Items(xml, section, sqlText, titleField, imageField, urlField)
+        Dim n
+        rs = Rows(sqlText, "Sequence,ID")
         xml.WriteStartElement(section)
         Do While Not rs.EOF
             tempID = rs("ID")
