@@ -208,4 +208,53 @@ Public Class Part4InteractTests
         web.Get(Web.Part4 & "/LogOut.aspx")
         Assert.Contains("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/LinkList.aspx"))
     End Sub
+
+    <Fact>
+    Public Sub AVisitorCommentsOnAnArticleAndTheAdminDeletesTheComment()
+        Dim web = Admin(), word = Unique("c"), visitor As New Web()
+        Dim id = Sql("insert into Sytavex_Info (Title) values ('" & word & "'); select last_insert_rowid()")
+        Dim url = Web.Part4 & "/CommentSave.aspx?SID=1&PostID=" & id
+        Assert.Contains("<h3><a href=", visitor.Get(Web.Part4 & "/Comment.aspx?SID=1&PostID=" & id))
+        Assert.Contains("alert(", visitor.Post(url, "UserName", "Ann", "Content", ""))
+        Assert.Contains("alert(", visitor.Post(Web.Part4 & "/CommentSave.aspx?SID=2&PostID=999999", "UserName", "Ann", "Content", "x"))
+        Assert.Contains("comment has been saved", visitor.Post(url, "UserName", word, "Content", "Great fuck post"))
+        Dim page = visitor.Get(Web.Part4 & "/Comment.aspx?SID=1&PostID=" & id)
+        Assert.Contains("<p>1. " & word & " ", page)
+        Assert.Contains("<p>Great&nbsp;****&nbsp;post</p>", page)
+        Dim cid = Sql("select ID from Sytavex_Comment where UserName='" & word & "'")
+        Assert.Contains("<td>" & cid & "</td><td>Article " & id & "</td><td>" & word & "</td>", web.Get(Web.Part4 & "/Admin/CommentDel.aspx"))
+        web.Get(Web.Part4 & "/Admin/CommentDel.aspx?ID=" & cid)
+        Assert.Equal(0L, Sql("select count(*) from Sytavex_Comment where ID=" & cid))
+    End Sub
+
+    <Fact>
+    Public Sub CommentsFromALimitedNameAreRefused()
+        Part4Site.EnsureInstalled()
+        Dim name = Unique("n"), id = Sql("insert into Sytavex_Info (Title) values ('x'); select last_insert_rowid()")
+        Sql("update Sytavex_Filter set LimitUser=LimitUser || '|" & name & "'")
+        Assert.Contains("may not post", New Web().Post(Web.Part4 & "/CommentSave.aspx?SID=1&PostID=" & id, "UserName", name, "Content", "hello"))
+        Sql("update Sytavex_Filter set LimitUser=replace(LimitUser, '|" & name & "', '')")
+    End Sub
+
+    <Fact>
+    Public Sub TheCounterAddsToAnItemsHits()
+        Part4Site.EnsureInstalled()
+        Dim id = Sql("insert into Sytavex_Product (Title,Hits) values ('x',5); select last_insert_rowid()"), url = Web.Part4 & "/Counter.aspx?SID=2&ID=" & id
+        Assert.Equal("document.write('6');", New Web().Get(url))
+        Assert.Equal("document.write('7');", New Web().Get(url))
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorAppliesForAnOpenJobAndAClosedOneIsRefused()
+        Part4Site.EnsureInstalled()
+        Dim name = Unique("j"), web As New Web()
+        Dim open = Sql("insert into Sytavex_Job (Title,JobEnd) values ('Clerk','2099-01-01 00:00:00'); select last_insert_rowid()")
+        Dim closed = Sql("insert into Sytavex_Job (Title,JobEnd) values ('Old','2000-01-01 00:00:00'); select last_insert_rowid()")
+        Dim url = Web.Part4 & "/SubmitApplyJob.aspx?JobID=" & open
+        Assert.Contains("name=""TrueName""", web.Get(url))
+        Assert.Contains("closed", web.Get(Web.Part4 & "/SubmitApplyJob.aspx?JobID=" & closed))
+        Assert.Contains("required fields", web.Post(url, "TrueName", name, "Email", ""))
+        Assert.Contains("application has been sent", web.Post(url, "TrueName", name, "Email", "a@example.org", "Gender", "0", "EduLevel", "Master"))
+        Assert.Equal("Clerk|0|Master", Sql("select JobName || '|' || Gender || '|' || EduLevel from Sytavex_JobApply where TrueName='" & name & "'"))
+    End Sub
 End Class
