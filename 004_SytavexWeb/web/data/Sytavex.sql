@@ -166,7 +166,7 @@ INSERT INTO Sytavex_SkinClass (SkinID, ParentID, SkinName, Skinstr, FName, Order
 (1, 7, 'Shop list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listshop(0,0)}</div>', 'list_shop.html', 7),
 (1, 8, 'Shop page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="images">{$show_proimage(0,0)}</div><div id="content">{$field:Content}</div><div id="prenext">{$prenext}</div>', 'show_shop.html', 8),
 (1, 9, 'Download list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listdown(0)}</div>', 'list_down.html', 9),
-(1, 10, 'Download page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div>', 'show_down.html', 10),
+(1, 10, 'Download page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div><p><a href="/DownLoad.aspx?ID={$field:ID}">Download</a> (<script type="text/javascript" src="/DownLoadNum.aspx?ID={$field:ID}"></script>)</p>', 'show_down.html', 10),
 (1, 11, 'Job list', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$catalog_name}</h2><div id="list">{$show_listjob}</div>', 'list_job.html', 11),
 (1, 12, 'Job page', '<div id="nav">{$show_nav(0)}</div><div id="sub">{$show_subnav(0,0,1)}</div><h2>{$field:Title}</h2><div id="content">{$field:Content}</div><div id="apply">{$show_applyjob}</div>', 'show_job.html', 12);
 -- Articles, products and images, job openings and applications, downloads.
@@ -180,7 +180,7 @@ CREATE TABLE Sytavex_ProImage (ID INTEGER PRIMARY KEY AUTOINCREMENT, ProID INTEG
 CREATE TABLE Sytavex_Job (ID INTEGER PRIMARY KEY AUTOINCREMENT, Title TEXT, JobNum TEXT, JobZone TEXT, JobSalary TEXT, JobStart DATETIME, JobEnd DATETIME, Content TEXT, Hits INTEGER DEFAULT 0, AddTime DATETIME);
 -- Job applications (the show_applyjob form, /SubmitApplyJob.aspx; Admin/JobApplyList.aspx, JobApplyShow.aspx): JobID names a Sytavex_Job row, JobName is its Title when sent; Gender 1 male, 0 female; Marry 0 single, 1 married; StateID 0 new, 1 read.
 CREATE TABLE Sytavex_JobApply (ID INTEGER PRIMARY KEY AUTOINCREMENT, JobID INTEGER DEFAULT 0, JobName TEXT, TrueName TEXT, Gender INTEGER DEFAULT 1, Birthday TEXT, IDNum TEXT, Marry INTEGER DEFAULT 0, Height TEXT, Location TEXT, WorkYear TEXT, EnLevel TEXT, EnClass TEXT, Language TEXT, PCLevel TEXT, EduLevel TEXT, EduIntro TEXT, WorkIntro TEXT, Special TEXT, JobFunction TEXT, Salary TEXT, AvaliDay TEXT, SelfIntro TEXT, Mobile TEXT, Tel TEXT, Email TEXT, QQ TEXT, MSN TEXT, Address TEXT, PostCode TEXT, StateID INTEGER DEFAULT 0, AddTime DATETIME, AddIP TEXT);
--- Downloads (saved through Admin/InfoUpdate.aspx in a download catalog; /DownLoad.aspx, /DownLoadNum.aspx): FilePath the file URL; LevelID the Sytavex_MemberLevel a visitor needs (0 everybody); Clicks counts downloads.
+-- Downloads (/DownLoad.aspx, /DownLoadNum.aspx; the generator lists them in their catalog): FilePath the file URL; LevelID the Sytavex_MemberLevel a visitor needs (0 everybody); Clicks counts downloads.
 CREATE TABLE Sytavex_Down (ID INTEGER PRIMARY KEY AUTOINCREMENT, ParentID INTEGER DEFAULT 0, Title TEXT, TitStyle TEXT, FilePath TEXT, FileSize TEXT, LevelID INTEGER DEFAULT 0, Keywords TEXT, Description TEXT, Content TEXT, IsTop INTEGER DEFAULT 0, Clicks INTEGER DEFAULT 0, Hits INTEGER DEFAULT 0, AddTime DATETIME);
 -- Links, ads, polls, feedback, comments, mailing list, guestbook and counter.
 -- Link classes (Admin/LinkClass.aspx).
@@ -222,6 +222,9 @@ CREATE TABLE Sytavex_Order (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderNo TEXT, 
 -- Order lines: ProductID names a Sytavex_Product row; ProductName and Price are copied from it when the order is placed.
 CREATE TABLE Sytavex_OrderItem (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderID INTEGER, ProductID INTEGER, ProductName TEXT, Price REAL DEFAULT 0, Amount INTEGER DEFAULT 1);
 -- Member centre (shopping cart).
+-- The cart itself is a cookie (product ID = quantity); orders placed from it also keep the mobile and fax numbers of its order form.
+ALTER TABLE Sytavex_Order ADD COLUMN Mobile TEXT;
+ALTER TABLE Sytavex_Order ADD COLUMN Fax TEXT;
 -- Skin sets, display and extension classes, keywords, service numbers.
 -- Display classes (Admin/ShowClass.aspx): the mark an article or product carries (showclass), by which the generator picks its top lists.
 CREATE TABLE Sytavex_ShowClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, ClassName TEXT, Orders INTEGER DEFAULT 0);
