@@ -470,8 +470,9 @@ Partial Public Class _GoXML
         Return ASPX_Include_ConnSiteData.ASPX_Include_Function.ASPX_Include_Base64.strAnsi2Unicode(asContents)
     End Function
 
-    '动画读取的 XML 数据: 网站设置(标题、标志、音乐、颜色与域名授权), 及导航、轮换、新闻、公司介绍、图片、视频, 各按
-    '管理员排定的顺序(Sequence, 其次 ID; 轮换按 ID); Type 只取其中一类, ID 只取该类中的一项
+    '动画读取的 XML 数据: 网站设置(标题、标志、颜色与域名授权), 及导航、轮换、背景音乐、幻灯片、新闻、公司介绍、图片、
+    '视频, 各按管理员排定的顺序(Sequence, 其次 ID; 轮换按 ID; 音乐与幻灯片按设置中的先后); Type 只取其中一类, ID 只取
+    '该类中的一项
     Public Sub Flash_Page_Init()
         Dim xml
         sType = LCase(Request("Type") & "")
@@ -484,7 +485,6 @@ Partial Public Class _GoXML
         xml.WriteAttributeString("title", SiteTitle & "")
         xml.WriteAttributeString("url", SiteUrl & "")
         xml.WriteAttributeString("logo", FlashLogo & "")
-        xml.WriteAttributeString("music", FlashMusic & "")
         xml.WriteAttributeString("video", FlashVideoMain & "")
         xml.WriteAttributeString("copyright", Copyright & "")
         xml.WriteAttributeString("domain", tempDomain & "")
@@ -529,6 +529,36 @@ Partial Public Class _GoXML
                 rs.MoveNext()
             Loop
             rs.Close()
+            xml.WriteEndElement()
+        End If
+        If sType = "" Or sType = "music" Then
+            '背景音乐存为 "名称|地址", 各条以 "$$$" 相连
+            xml.WriteStartElement("music")
+            For Each tempFlash In Split(FlashMusic & "", "$$$")
+                If tempFlash <> "" Then
+                    xml.WriteStartElement("item")
+                    xml.WriteAttributeString("text", Split(tempFlash & "|", "|")(0))
+                    xml.WriteAttributeString("url", Split(tempFlash & "|", "|")(1))
+                    xml.WriteEndElement()
+                End If
+            Next
+            xml.WriteEndElement()
+        End If
+        If sType = "" Or sType = "slide" Then
+            '幻灯片存为 "文字|地址|说明", 各条以 "$$$" 相连
+            xml.WriteStartElement("slides")
+            For Each tempSlide In Split(FlashSlideShow & "", "$$$")
+                If tempSlide <> "" Then
+                    tempSlideText = Split(tempSlide & "||", "|")(0)
+                    tempSlideUrl = Split(tempSlide & "||", "|")(1)
+                    tempSlideDes = Split(tempSlide & "||", "|")(2)
+                    xml.WriteStartElement("item")
+                    xml.WriteAttributeString("text", tempSlideText)
+                    xml.WriteAttributeString("url", tempSlideUrl)
+                    xml.WriteAttributeString("description", tempSlideDes)
+                    xml.WriteEndElement()
+                End If
+            Next
             xml.WriteEndElement()
         End If
         If sType = "" Or sType = "news" Then
