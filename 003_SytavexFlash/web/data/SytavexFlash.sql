@@ -12,8 +12,7 @@ CREATE TABLE SytaVex_Config (ID INTEGER PRIMARY KEY AUTOINCREMENT, SiteTitle TEX
 INSERT INTO SytaVex_Config (SiteTitle, SiteUrl, ComName, Address, ZipCode, Telephone, Fax, Email, Keywords, Descriptions, IcpNumber, SiteDetail, SiteJs, FlashMusic, FlashSlideShow, FlashLogo, FlashVideoMain, textBgColor, menuOverColor, menuOutColor, btnOverColor, btnOutColor, menuBgColor, menuMainOverColor, menuMainOutColor, htmlBgColor, Copyright, FlashMovie) VALUES ('Sytavex Flash', 'http://localhost/', 'Sytavex', '', '', '', '', 'webmaster@localhost', 'flash,company', 'A company site in Flash.', '', 'Welcome to our site.', '', '', '', 'images/logo.png', '', '0xFFFFFF', '0xFF6600', '0x333333', '0xFF6600', '0x666666', '0x000000', '0xFF6600', '0xFFFFFF', '#000000', 'Copyright Sytavex', 'flash/sytavex.swf');
 -- Guest messages (MessageEdit, MessageOrder), with the admin's reply.
 CREATE TABLE SytaVex_Message (ID INTEGER PRIMARY KEY AUTOINCREMENT, mMesName TEXT, mContent TEXT, mLinkman TEXT, mAdminMark TEXT, mCompany TEXT, mAddress TEXT, mZipCode TEXT, mTelephone TEXT, mFax TEXT, mMobile TEXT, mEmail TEXT, mAddTime DATETIME, mReplyContent TEXT, mReplyTime DATETIME);
--- The content tables below are created here because the welcome page counts them (SysCome): they
--- belong to part 3's include issue, and the content admin adds columns to them by ALTER TABLE.
+-- Content that the welcome page counts (SysCome).
 -- Sequence is the order the admin gives (as FlashNavEdit's field); the feed lists by it.
 -- About pages (AboutEdit, AboutList).
 CREATE TABLE SytaVex_About (ID INTEGER PRIMARY KEY AUTOINCREMENT, AboutName TEXT, Content TEXT, AddTime DATETIME, UpdateTime DATETIME, ParentID INTEGER DEFAULT 0, SortPath TEXT, SeoKeywords TEXT, SeoDescription TEXT, ShortReadme TEXT, AboutImage TEXT, AboutType INTEGER DEFAULT 0, Sequence INTEGER DEFAULT 0);

@@ -152,7 +152,6 @@ INSERT INTO Sytavex_Language (LangName, LangValue) VALUES
 ('LangFeedBoxMsg','Please fill in the required fields.');
 -- Sections (Admin/CatalogUpdate.aspx).
 CREATE TABLE sytavex_catalog (ID INTEGER PRIMARY KEY, MainID INTEGER DEFAULT 0, ShowOrders INTEGER DEFAULT 0, orders INTEGER DEFAULT 0, titstyle TEXT, title TEXT, enname TEXT, likenum TEXT, linkurl TEXT, filename TEXT, filetype TEXT, Hide INTEGER DEFAULT 0, isbuilder INTEGER DEFAULT 0, showlist INTEGER DEFAULT 0, catalogtemp TEXT, listtemp TEXT, class TEXT, newinfo INTEGER DEFAULT 0, pagesize INTEGER DEFAULT 20, order_class TEXT, ColumnPower TEXT, isbottom INTEGER DEFAULT 0, accessorylist TEXT, click INTEGER DEFAULT 0);
--- Catalogs: the columns the catalog pages name go into sytavex_catalog above.
 -- Generator and front pages.
 -- Skin templates (the generator's LoadTemplate): SkinID names the Sytavex_Skin row; ParentID is the page kind: 1 article list, 2 article page, 3 single page, 4 picture list, 5 product list, 6 product page, 7 shop list, 8 shop page, 9 download list, 10 download page, 11 job list, 12 job page; a catalog's listtemp/catalogtemp may name a row, else the skin's first row of the kind serves; Skinstr is the template text (README: template tags); FName the template's file name.
 CREATE TABLE Sytavex_SkinClass (ID INTEGER PRIMARY KEY AUTOINCREMENT, SkinID INTEGER DEFAULT 1, ParentID INTEGER DEFAULT 1, SkinName TEXT, Skinstr TEXT, FName TEXT, Orders INTEGER DEFAULT 0);
