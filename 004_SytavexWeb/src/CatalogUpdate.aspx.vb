@@ -742,8 +742,12 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
         For i=0 To Ubound(ID)
             ' The file lookup runs before the rows are deleted, because each row holds its file
             ' name and extension; the direct children's files go with the row's own.
-            Sql = "select filename,filetype from sytavex_catalog where id='" & CInt(ID(i)) & "' or mainid='" & CInt(ID(i)) & "'"
-		    rs = conn.Execute(Sql)
+            Sql = "select filename,filetype from sytavex_catalog where id='" & CInt(ID(i)) & "'"
+		    Dim cmd = CreateObject("ADODB.Command")
+		    cmd.ActiveConnection = Conn
+		    cmd.CommandText = "select filename,filetype from sytavex_catalog where mainid=?"
+		    cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, CInt(ID(i))))
+		    For Each rs In {conn.Execute(Sql), cmd.Execute()}
 		    Do While Not rs.eof
 
                 ' The extension comes from the stored filetype, not from ExtName. Each name is
@@ -757,6 +761,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
                 End If
                 rs.MoveNext
             Loop
+		    Next
 		    conn.execute("Delete from sytavex_catalog where id='" & CInt(ID(i)) & "'")
             ' Removes the row's direct children, meaning rows whose mainid equals this ID.
             conn.execute("Delete from sytavex_catalog where mainid='" & CInt(ID(i)) & "'")
