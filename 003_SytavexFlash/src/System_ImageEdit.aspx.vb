@@ -472,14 +472,7 @@ Partial Public Class _System_ImageEdit
     End Sub
     '执行带参数的 SQL(? 依次取 Values), 返回记录集
     Private Function Query(ByVal Text, ByVal ParamArray Values())
-        Dim cmd, v
-        cmd = CreateObject("ADODB.Command")
-        cmd.ActiveConnection = Conn
-        cmd.CommandText = Text
-        For Each v In Values
-            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
-        Next
-        Query = cmd.Execute()
+        Query = ASPX_Include_ConnSiteData.Query(Text, Values)
     End Function
 
 End Class

@@ -452,13 +452,7 @@ Partial Public Class _System_VideoList
     End Sub
     '执行带参数的 SQL(? 依次取 Values), 返回记录集
     Private Function Query(ByVal Text As String, ByVal ParamArray Values() As Object) As ADODB.Recordset
-        Dim cmd As ADODB.Command = CType(CreateObject("ADODB.Command"), ADODB.Command)
-        cmd.ActiveConnection = Conn
-        cmd.CommandText = Text
-        For Each v As Object In Values
-            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
-        Next
-        Return CType(cmd.Execute(), ADODB.Recordset)
+        Return CType(ASPX_Include_ConnSiteData.Query(Text, Values), ADODB.Recordset)
     End Function
 
 End Class

@@ -43,6 +43,18 @@ Public Class _Include_ConnSiteData
         HasDataBase = System.IO.File.Exists(Server.MapPath("~/" & DB))
     End Function
 
+    '执行带参数的 SQL(? 依次取 Values), 返回记录集
+    Public Function Query(ByVal Text, ByVal ParamArray Values())
+        Dim cmd, v
+        cmd = CreateObject("ADODB.Command")
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = Text
+        For Each v In Values
+            cmd.Parameters.Append(cmd.CreateParameter("", 12, 1, 0, v))
+        Next
+        Query = cmd.Execute()
+    End Function
+
     Public Function CloseConn()
         If Not Conn Is Nothing Then
             If Conn.State <> 0 Then Conn.Close()
