@@ -59,13 +59,19 @@ Partial Public Class _System_CheckAdmin
     '网站数据库连接, 第一次用到时经 _Include_ConnSiteData 打开
     Public ReadOnly Property MainConn()
         Get
+            MainConn = SiteData.Conn
+        End Get
+    End Property
+    '连接模块(参数查询及树形表的各项操作), 第一次用到时建立
+    Private ReadOnly Property SiteData() As _Include_ConnSiteData
+        Get
             If ASPX_Include_ConnSiteData Is Nothing Then
                 ASPX_Include_ConnSiteData = New _Include_ConnSiteData()
                 ASPX_Include_ConnSiteData.Flash_Host_Class_Object = Flash_Host_Class_Object
                 ASPX_Include_ConnSiteData.Flash_InitIncludeFiles()
                 ASPX_Include_ConnSiteData.Flash_Page_Init()
             End If
-            MainConn = ASPX_Include_ConnSiteData.Conn
+            SiteData = ASPX_Include_ConnSiteData
         End Get
     End Property
 #End Region
@@ -92,6 +98,64 @@ Partial Public Class _System_CheckAdmin
     '未登录或登录已失效: 提示后转到登录页, 结束页面
     Private Sub GoLogin()
         Call New Sytavex.Web._Function().ReturnMsgBox("Please sign in first.", "/System/Admin_Login.aspx")
+    End Sub
+#End Region
+#Region "分类树页面"
+    '新闻、图片、视频分类页: 无 Flash_Action 时列出分类树及添加表单; Edit 为修改表单; Save 保存(添加时按上级分类记下 SortPath); Del 删除分类及其下级
+    'Table 为分类表, PageUrl 为该页地址, Noun 为所分的内容(小写, 如 news)
+    Public Sub SortPage(ByVal Table, ByVal PageUrl, ByVal Noun)
+        Dim Data As _Include_ConnSiteData, rs, Flash_Action, ID, ParentID, SortName, SortPath, Depth, Options
+        Data = SiteData
+        Flash_Action = g_Request("Flash_Action") & ""
+        ID = Val(g_Request("ID") & "")
+        Select Case Flash_Action
+            Case "Save"
+                SortName = Trim(g_Request.Form("SortName") & "")
+                If SortName = "" Then
+                    Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+                    Call New Sytavex.Web._Function().ReturnMsgBox("Enter the sort name.", "")
+                End If
+                If ID = 0 Then
+                    ParentID = Val(g_Request.Form("ParentID") & "")
+                    SortPath = Data.ParentSortPath(Table, ParentID)
+                    Data.Query("insert into " & Table & " (SortName,ParentID,SortPath) values (?,?,?)", SortName, ParentID, SortPath)
+                    Data.SetNewSortPath(Table, SortPath)
+                Else
+                    Data.Query("update " & Table & " set SortName=? where ID=?", SortName, ID)
+                End If
+                Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", PageUrl)
+            Case "Del"
+                Data.DeleteTree(Table, ID)
+                Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", PageUrl)
+        End Select
+        g_Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>" & StrConv(Noun, VbStrConv.ProperCase) & " sorts</title></head><body>")
+        If Flash_Action = "Edit" Then
+            rs = Data.Query("select * from " & Table & " where ID=?", ID)
+            If rs.EOF Then
+                rs.Close()
+                Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such sort.", PageUrl)
+            End If
+            g_Response.Write("<h3>Edit a " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=" & ID & """>")
+            g_Response.Write("<p>Name: <input type=""text"" name=""SortName"" value=""" & g_Server.HtmlEncode(rs("SortName") & "") & """ /> <input type=""submit"" value=""Save"" /></p></form>")
+            rs.Close()
+        Else
+            g_Response.Write("<h3>" & StrConv(Noun, VbStrConv.ProperCase) & " sorts</h3><table border=""1""><tr><th>ID</th><th>Name</th><th></th></tr>")
+            Options = ""
+            rs = Data.Query("select * from " & Table & " order by SortPath")
+            Do While Not rs.EOF
+                Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
+                g_Response.Write("<tr><td>" & rs("ID") & "</td><td>" & New String("-"c, 2 * Depth) & g_Server.HtmlEncode(rs("SortName") & "") & "</td><td><a href=""" & PageUrl & "?Flash_Action=Edit&amp;ID=" & rs("ID") & """>Edit</a> <a href=""" & PageUrl & "?Flash_Action=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this sort and its sub-sorts?');"">Delete</a></td></tr>")
+                Options = Options & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * Depth) & g_Server.HtmlEncode(rs("SortName") & "") & "</option>"
+                rs.MoveNext()
+            Loop
+            rs.Close()
+            g_Response.Write("</table><h3>Add a " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=0"">")
+            g_Response.Write("<p>Name: <input type=""text"" name=""SortName"" /> Under: <select name=""ParentID""><option value=""0"">(top level)</option>" & Options & "</select> <input type=""submit"" value=""Add"" /></p></form>")
+        End If
+        g_Response.Write("</body></html>")
     End Sub
 #End Region
 #Region "接收管理员登录信息"

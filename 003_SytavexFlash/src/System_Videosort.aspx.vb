@@ -380,79 +380,12 @@ End Function
 Function ReplaceBadChar(ByRef strChar)
 	ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
 End Function
-	'视频分类: 无 Flash_Action 时列出分类树及添加表单; Edit 为修改表单; Save 保存(添加时按上级分类记下 SortPath); Del 删除分类及其下级
+	'视频分类: 分类树的列表、添加、改名与删除, 见 _System_CheckAdmin.SortPage
 	Public Sub Flash_Page_Init()
-		Dim ID, ParentID, SortName, Depth
 		ASPX_Include_Const.Flash_Page_Init()
 		ASPX_System_CheckAdmin.Flash_Page_Init()
-		Flash_Action = Request("Flash_Action") & ""
-		ID = Val(Request("ID") & "")
-		Select Case Flash_Action
-			Case "Save"
-				SortName = Trim(Request.Form("SortName") & "")
-				If SortName = "" Then
-					Flash_UnloadIncludeFiles()
-					Call New Sytavex.Web._Function().ReturnMsgBox("Enter the sort name.", "")
-				End If
-				If ID = 0 Then
-					ParentID = Val(Request.Form("ParentID") & "")
-					SortPath = "0,"
-					rs = Query("select SortPath from SytaVex_VideoSort where ID=?", ParentID)
-					If rs.EOF Then ParentID = 0 Else SortPath = rs("SortPath") & ""
-					rs.Close()
-					Query("insert into SytaVex_VideoSort (SortName,ParentID,SortPath) values (?,?,?)", SortName, ParentID, SortPath)
-					rs = Query("select max(ID) as NewID from SytaVex_VideoSort")
-					ID = rs("NewID")
-					rs.Close()
-					Query("update SytaVex_VideoSort set SortPath=? where ID=?", SortPath & ID & ",", ID)
-				Else
-					Query("update SytaVex_VideoSort set SortName=? where ID=?", SortName, ID)
-				End If
-				Flash_UnloadIncludeFiles()
-				Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/VideoSort.aspx")
-			Case "Del"
-				rs = Query("select SortPath from SytaVex_VideoSort where ID=?", ID)
-				If Not rs.EOF Then
-					SortPath = rs("SortPath") & ""
-					rs.Close()
-					Query("delete from SytaVex_VideoSort where SortPath like ?", SortPath & "%")
-				Else
-					rs.Close()
-				End If
-				Flash_UnloadIncludeFiles()
-				Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/VideoSort.aspx")
-		End Select
-		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Video sorts</title></head><body>")
-		If Flash_Action = "Edit" Then
-			rs = Query("select * from SytaVex_VideoSort where ID=?", ID)
-			If rs.EOF Then
-				rs.Close()
-				Flash_UnloadIncludeFiles()
-				Call New Sytavex.Web._Function().ReturnMsgBox("There is no such sort.", "/System/VideoSort.aspx")
-			End If
-			Response.Write("<h3>Edit a video sort</h3><form method=""post"" action=""/System/VideoSort.aspx?Flash_Action=Save&amp;ID=" & ID & """>")
-			Response.Write("<p>Name: <input type=""text"" name=""SortName"" value=""" & Server.HtmlEncode(rs("SortName") & "") & """ /> <input type=""submit"" value=""Save"" /></p></form>")
-			rs.Close()
-		Else
-			Response.Write("<h3>Video sorts</h3><table border=""1""><tr><th>ID</th><th>Name</th><th></th></tr>")
-			sql = ""
-			rs = Query("select * from SytaVex_VideoSort order by SortPath")
-			Do While Not rs.EOF
-				Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
-				Response.Write("<tr><td>" & rs("ID") & "</td><td>" & New String("-"c, 2 * Depth) & Server.HtmlEncode(rs("SortName") & "") & "</td><td><a href=""/System/VideoSort.aspx?Flash_Action=Edit&amp;ID=" & rs("ID") & """>Edit</a> <a href=""/System/VideoSort.aspx?Flash_Action=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this sort and its sub-sorts?');"">Delete</a></td></tr>")
-				sql = sql & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * Depth) & Server.HtmlEncode(rs("SortName") & "") & "</option>"
-				rs.MoveNext()
-			Loop
-			rs.Close()
-			Response.Write("</table><h3>Add a video sort</h3><form method=""post"" action=""/System/VideoSort.aspx?Flash_Action=Save&amp;ID=0"">")
-			Response.Write("<p>Name: <input type=""text"" name=""SortName"" /> Under: <select name=""ParentID""><option value=""0"">(top level)</option>" & sql & "</select> <input type=""submit"" value=""Add"" /></p></form>")
-		End If
-		Response.Write("</body></html>")
+		ASPX_System_CheckAdmin.SortPage("SytaVex_VideoSort", "/System/VideoSort.aspx", "video")
 		Flash_UnloadIncludeFiles()
 	End Sub
-	'执行带参数的 SQL(? 依次取 Values), 返回记录集
-	Private Function Query(ByVal Text, ByVal ParamArray Values())
-		Query = ASPX_Include_ConnSiteData.Query(Text, Values)
-	End Function
 
 End Class

@@ -55,6 +55,59 @@ Public Class _Include_ConnSiteData
         Query = cmd.Execute()
     End Function
 
+    '树形表(关于页面、导航及各分类表)的 SortPath 为 "0,上级,...,自己,": Table 中 ID 一行的 SortPath, 无此行时为 ""
+    Public Function SortPathOf(ByVal Table, ByVal ID)
+        Dim rs
+        SortPathOf = ""
+        rs = Query("select SortPath from " & Table & " where ID=?", ID)
+        If Not rs.EOF Then SortPathOf = rs("SortPath") & ""
+        rs.Close()
+    End Function
+
+    '添加在 ParentID 之下的一行所取的 SortPath: 上级的 SortPath; 无此上级时为顶层 "0,", ParentID 归 0
+    Public Function ParentSortPath(ByVal Table, ByRef ParentID)
+        Dim rs
+        ParentSortPath = "0,"
+        rs = Query("select SortPath from " & Table & " where ID=?", ParentID)
+        If rs.EOF Then ParentID = 0 Else ParentSortPath = rs("SortPath") & ""
+        rs.Close()
+    End Function
+
+    '刚添加的一行(最大的 ID)的 SortPath 为上级的 SortPath 接上自己的 ID
+    Public Sub SetNewSortPath(ByVal Table, ByVal SortPath)
+        Dim rs, ID
+        rs = Query("select max(ID) as NewID from " & Table)
+        ID = rs("NewID")
+        rs.Close()
+        Query("update " & Table & " set SortPath=? where ID=?", SortPath & ID & ",", ID)
+    End Sub
+
+    '删除 ID 一行及其下级各行(SortPath 以它的 SortPath 开头)
+    Public Sub DeleteTree(ByVal Table, ByVal ID)
+        Dim rs, SortPath
+        rs = Query("select SortPath from " & Table & " where ID=?", ID)
+        If Not rs.EOF Then
+            SortPath = rs("SortPath") & ""
+            rs.Close()
+            Query("delete from " & Table & " where SortPath like ?", SortPath & "%")
+        Else
+            rs.Close()
+        End If
+    End Sub
+
+    '树的下拉选项(按 SortPath 排, 每深一级名称前多 "--"): SelectedID 一项选中, 它的 SortPath 放入 SelectedPath
+    Public Function SortOptions(ByVal Table, ByVal NameField, Optional ByVal SelectedID = 0, Optional ByRef SelectedPath = Nothing)
+        Dim rs
+        SortOptions = ""
+        rs = Query("select ID," & NameField & ",SortPath from " & Table & " order by SortPath")
+        Do While Not rs.EOF
+            If rs("ID") = SelectedID Then SelectedPath = rs("SortPath") & ""
+            SortOptions = SortOptions & "<option value=""" & rs("ID") & """" & IIf(rs("ID") = SelectedID, " selected=""selected""", "") & ">" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs(NameField) & "") & "</option>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Function
+
     Public Function CloseConn()
         If Not Conn Is Nothing Then
             If Conn.State <> 0 Then Conn.Close()
