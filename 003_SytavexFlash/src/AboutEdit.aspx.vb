@@ -418,29 +418,16 @@ Flash_Page_Init()
 				ShortReadme = Request.Form("ShortReadme") & "" : AboutImage = Request.Form("AboutImage") & "" : AboutType = Val(Request.Form("AboutType") & "")
 				If ID = 0 Then
 					ParentID = Val(Request.Form("ParentID") & "")
-					SortPath = "0,"
-					rs = Query("select SortPath from SytaVex_About where ID=?", ParentID)
-					If rs.EOF Then ParentID = 0 Else SortPath = rs("SortPath") & ""
-					rs.Close()
+					SortPath = ASPX_Include_ConnSiteData.ParentSortPath("SytaVex_About", ParentID)
 					Query("insert into SytaVex_About (AboutName,Content,SeoKeywords,SeoDescription,ShortReadme,AboutImage,AboutType,ParentID,SortPath,AddTime,UpdateTime) values (?,?,?,?,?,?,?,?,?,?,?)", AboutName, Content, SeoKeywords, SeoDescription, ShortReadme, AboutImage, AboutType, ParentID, SortPath, Now(), Now())
-					rs = Query("select max(ID) as NewID from SytaVex_About")
-					ID = rs("NewID")
-					rs.Close()
-					Query("update SytaVex_About set SortPath=? where ID=?", SortPath & ID & ",", ID)
+					ASPX_Include_ConnSiteData.SetNewSortPath("SytaVex_About", SortPath)
 				Else
 					Query("update SytaVex_About set AboutName=?,Content=?,SeoKeywords=?,SeoDescription=?,ShortReadme=?,AboutImage=?,AboutType=?,UpdateTime=? where ID=?", AboutName, Content, SeoKeywords, SeoDescription, ShortReadme, AboutImage, AboutType, Now(), ID)
 				End If
 				Flash_UnloadIncludeFiles()
 				Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/AboutList.aspx")
 			Case "Del"
-				rs = Query("select SortPath from SytaVex_About where ID=?", ID)
-				If Not rs.EOF Then
-					SortPath = rs("SortPath") & ""
-					rs.Close()
-					Query("delete from SytaVex_About where SortPath like ?", SortPath & "%")
-				Else
-					rs.Close()
-				End If
+				ASPX_Include_ConnSiteData.DeleteTree("SytaVex_About", ID)
 				Flash_UnloadIncludeFiles()
 				Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/AboutList.aspx")
 		End Select
@@ -456,12 +443,7 @@ Flash_Page_Init()
 			AboutImage = rs("AboutImage") : AboutType = rs("AboutType") : AddTime = rs("AddTime") : UpdateTime = rs("UpdateTime")
 			rs.Close()
 		Else
-			rs = Query("select ID,AboutName,SortPath from SytaVex_About order by SortPath")
-			Do While Not rs.EOF
-				Options = Options & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("AboutName") & "") & "</option>"
-				rs.MoveNext()
-			Loop
-			rs.Close()
+			Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_About", "AboutName")
 		End If
 		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>About page</title></head><body><h3>" & IIf(ID = 0, "Add an about page", "Edit an about page") & "</h3>")
 		Response.Write("<form method=""post"" action=""/System/AboutEdit.aspx?Result=Save&amp;ID=" & ID & """>")

@@ -442,9 +442,7 @@ Partial Public Class _System_NewsEdit
             Case "Save"
                 NewsName = Trim(Request.Form("NewsName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                rs = Query("select SortPath from SytaVex_NewsSort where ID=?", SortID)
-                If Not rs.EOF Then SortPath = rs("SortPath") & ""
-                rs.Close()
+                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_NewsSort", SortID)
                 If NewsName = "" Then
                     Result = "Enter the news title."
                 ElseIf SortPath = "" Then

@@ -475,9 +475,7 @@ Partial Public Class _System_VideoEdit
             Case "Save"
                 VideoName = Trim(Request.Form("VideoName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                rs = Query("select SortPath from SytaVex_VideoSort where ID=?", SortID)
-                If Not rs.EOF Then SortPath = rs("SortPath") & ""
-                rs.Close()
+                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_VideoSort", SortID)
                 If VideoName = "" Then
                     Result = "Enter the video title."
                 ElseIf SortPath = "" Then

@@ -466,29 +466,16 @@ Partial Public Class _System_FlashNavEdit
                 End If
                 If ID = 0 Then
                     ParentID = Val(Request.Form("ParentID") & "")
-                    SortPath = "0,"
-                    rs = Query("select SortPath from SytaVex_FlashNav where ID=?", ParentID)
-                    If rs.EOF Then ParentID = 0 Else SortPath = rs("SortPath") & ""
-                    rs.Close()
+                    SortPath = ASPX_Include_ConnSiteData.ParentSortPath("SytaVex_FlashNav", ParentID)
                     Query("insert into SytaVex_FlashNav (NavName,NavOtherName,NavUrl,FlashMould,SortID,Sequence,NavImage,AboutType,ProductType,ParentID,SortPath) values (?,?,?,?,?,?,?,?,?,?,?)", NavName, NavOtherName, NavUrl, FlashMould, SortID, Sequence, NavImage, AboutType, ProductType, ParentID, SortPath)
-                    rs = Query("select max(ID) as NewID from SytaVex_FlashNav")
-                    ID = rs("NewID")
-                    rs.Close()
-                    Query("update SytaVex_FlashNav set SortPath=? where ID=?", SortPath & ID & ",", ID)
+                    ASPX_Include_ConnSiteData.SetNewSortPath("SytaVex_FlashNav", SortPath)
                 Else
                     Query("update SytaVex_FlashNav set NavName=?,NavOtherName=?,NavUrl=?,FlashMould=?,SortID=?,Sequence=?,NavImage=?,AboutType=?,ProductType=? where ID=?", NavName, NavOtherName, NavUrl, FlashMould, SortID, Sequence, NavImage, AboutType, ProductType, ID)
                 End If
                 Flash_UnloadIncludeFiles()
                 Call New Sytavex.Web._Function().ReturnMsgBox("Saved.", "/System/FlashNavList.aspx")
             Case "Del"
-                rs = Query("select SortPath from SytaVex_FlashNav where ID=?", ID)
-                If Not rs.EOF Then
-                    SortPath = rs("SortPath") & ""
-                    rs.Close()
-                    Query("delete from SytaVex_FlashNav where SortPath like ?", SortPath & "%")
-                Else
-                    rs.Close()
-                End If
+                ASPX_Include_ConnSiteData.DeleteTree("SytaVex_FlashNav", ID)
                 Flash_UnloadIncludeFiles()
                 Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/FlashNavList.aspx")
         End Select
@@ -505,12 +492,7 @@ Partial Public Class _System_FlashNavEdit
             Sequence = rs("Sequence") : NavImage = rs("NavImage") : AboutType = rs("AboutType") : ProductType = rs("ProductType")
             rs.Close()
         Else
-            rs = Query("select ID,NavName,SortPath from SytaVex_FlashNav order by SortPath")
-            Do While Not rs.EOF
-                Options = Options & "<option value=""" & rs("ID") & """>" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("NavName") & "") & "</option>"
-                rs.MoveNext()
-            Loop
-            rs.Close()
+            Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_FlashNav", "NavName")
         End If
         Moulds = ""
         For Each m In New String() {"About", "News", "Image", "Video", "Link"}

@@ -418,9 +418,7 @@ Partial Public Class _System_ImageEdit
             Case "Save"
                 ImageName = Trim(Request.Form("ImageName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                rs = Query("select SortPath from SytaVex_ImageSort where ID=?", SortID)
-                If Not rs.EOF Then SortPath = rs("SortPath") & ""
-                rs.Close()
+                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_ImageSort", SortID)
                 If ImageName = "" Then
                     Result = "Enter the image title."
                 ElseIf SortPath = "" Then

@@ -424,20 +424,13 @@ Partial Public Class _System_VideoList
 
     '视频列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除; 本文件为 Option Strict On, 记录集按 ADODB 的类型取用
     Public Sub Flash_Page_Init()
-        Dim rs As ADODB.Recordset, Options As String = "", Depth As Integer
+        Dim rs As ADODB.Recordset, Options As String
         ASPX_Include_Const.Flash_Page_Init()
         ASPX_System_CheckAdmin.Flash_Page_Init()
         Keyword = Trim(Request("Keyword") & "")
         SortID = Val(Request("SortID") & "")
         SortPath = ""
-        rs = Query("select * from SytaVex_VideoSort order by SortPath")
-        Do While Not CBool(rs.EOF)
-            Depth = UBound(Split(Convert.ToString(rs("SortPath")), ",")) - 2
-            If CDbl(rs("ID")) = CDbl(SortID) Then SortPath = Convert.ToString(rs("SortPath"))
-            Options = Options & "<option value=""" & Convert.ToString(rs("ID")) & """" & If(CDbl(rs("ID")) = CDbl(SortID), " selected=""selected""", "") & ">" & New String("-"c, 2 * Depth) & Server.HtmlEncode(Convert.ToString(rs("SortName"))) & "</option>"
-            rs.MoveNext()
-        Loop
-        rs.Close()
+        Options = CStr(ASPX_Include_ConnSiteData.SortOptions("SytaVex_VideoSort", "SortName", SortID, SortPath))
         Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Videos</title></head><body><h3>Videos</h3>")
         Response.Write("<form method=""get"" action=""/System/VideoList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(CStr(Keyword)) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/VideoEdit.aspx"">Add a video</a></form>")
         Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")

@@ -400,14 +400,7 @@ Partial Public Class _System_ImageList
         Keyword = Trim(Request("Keyword") & "")
         SortID = Val(Request("SortID") & "")
         SortPath = ""
-        Options = ""
-        rs = Query("select * from SytaVex_ImageSort order by SortPath")
-        Do While Not rs.EOF
-            If rs("ID") = SortID Then SortPath = rs("SortPath") & ""
-            Options = Options & "<option value=""" & rs("ID") & """" & IIf(rs("ID") = SortID, " selected=""selected""", "") & ">" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("SortName") & "") & "</option>"
-            rs.MoveNext()
-        Loop
-        rs.Close()
+        Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_ImageSort", "SortName", SortID, SortPath)
         Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Images</title></head><body><h3>Images</h3>")
         Response.Write("<form method=""get"" action=""/System/ImageList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/ImageEdit.aspx"">Add an image</a></form>")
         Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")

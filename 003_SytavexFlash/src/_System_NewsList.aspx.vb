@@ -391,14 +391,7 @@ Partial Public Class _System_NewsList
         Keyword = Trim(Request("Keyword") & "")
         SortID = Val(Request("SortID") & "")
         SortPath = ""
-        Options = ""
-        rs = Query("select * from SytaVex_NewsSort order by SortPath")
-        Do While Not rs.EOF
-            If rs("ID") = SortID Then SortPath = rs("SortPath") & ""
-            Options = Options & "<option value=""" & rs("ID") & """" & IIf(rs("ID") = SortID, " selected=""selected""", "") & ">" & New String("-"c, 2 * (UBound(Split(rs("SortPath") & "", ",")) - 2)) & Server.HtmlEncode(rs("SortName") & "") & "</option>"
-            rs.MoveNext()
-        Loop
-        rs.Close()
+        Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_NewsSort", "SortName", SortID, SortPath)
         Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>News</title></head><body><h3>News</h3>")
         Response.Write("<form method=""get"" action=""/System/NewsList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/NewsEdit.aspx"">Add news</a></form>")
         Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")
