@@ -433,12 +433,7 @@ Flash_Page_Init()
 		End Select
 		Options = ""
 		If ID <> 0 Then
-			rs = Query("select * from SytaVex_About where ID=?", ID)
-			If rs.EOF Then
-				rs.Close()
-				Flash_UnloadIncludeFiles()
-				Call New Sytavex.Web._Function().ReturnMsgBox("There is no such page.", "/System/AboutList.aspx")
-			End If
+			rs = ASPX_System_CheckAdmin.FoundOrBack(Query("select * from SytaVex_About where ID=?", ID), "There is no such page.", "/System/AboutList.aspx")
 			AboutName = rs("AboutName") : Content = rs("Content") : SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme")
 			AboutImage = rs("AboutImage") : AboutType = rs("AboutType") : AddTime = rs("AddTime") : UpdateTime = rs("UpdateTime")
 			rs.Close()

@@ -100,6 +100,17 @@ Partial Public Class _System_CheckAdmin
         Call New Sytavex.Web._Function().ReturnMsgBox("Please sign in first.", "/System/Admin_Login.aspx")
     End Sub
 #End Region
+#Region "取一行"
+    '查得的一行(记录集 rs): 无此行时关闭 rs, 提示 Message 后转到 Url, 结束页面
+    Public Function FoundOrBack(ByVal rs, ByVal Message, ByVal Url)
+        If rs.EOF Then
+            rs.Close()
+            Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox(Message, Url)
+        End If
+        FoundOrBack = rs
+    End Function
+#End Region
 #Region "分类树页面"
     '新闻、图片、视频分类页: 无 Flash_Action 时列出分类树及添加表单; Edit 为修改表单; Save 保存(添加时按上级分类记下 SortPath); Del 删除分类及其下级
     'Table 为分类表, PageUrl 为该页地址, Noun 为所分的内容(小写, 如 news)
@@ -132,12 +143,7 @@ Partial Public Class _System_CheckAdmin
         End Select
         g_Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>" & StrConv(Noun, VbStrConv.ProperCase) & " sorts</title></head><body>")
         If Flash_Action = "Edit" Then
-            rs = Data.Query("select * from " & Table & " where ID=?", ID)
-            If rs.EOF Then
-                rs.Close()
-                Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such sort.", PageUrl)
-            End If
+            rs = FoundOrBack(Data.Query("select * from " & Table & " where ID=?", ID), "There is no such sort.", PageUrl)
             g_Response.Write("<h3>Edit a " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=" & ID & """>")
             g_Response.Write("<p>Name: <input type=""text"" name=""SortName"" value=""" & g_Server.HtmlEncode(rs("SortName") & "") & """ /> <input type=""submit"" value=""Save"" /></p></form>")
             rs.Close()

@@ -469,12 +469,7 @@ Partial Public Class _System_NewsEdit
                 Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/NewsList.aspx")
         End Select
         If ID <> 0 Then
-            rs = Query("select n.*,s.SortName from SytaVex_News n left join SytaVex_NewsSort s on n.SortID=s.ID where n.ID=?", ID)
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such news.", "/System/NewsList.aspx")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(Query("select n.*,s.SortName from SytaVex_News n left join SytaVex_NewsSort s on n.SortID=s.ID where n.ID=?", ID), "There is no such news.", "/System/NewsList.aspx")
             NewsName = rs("NewsName") : SortID = rs("SortID") : SortName = rs("SortName") : Content = rs("Content") : AddTime = rs("AddTime")
             SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme") : FlashImageS = rs("FlashImageS")
             FlashImageB = rs("FlashImageB") : FlashBrowse = rs("FlashBrowse") : FlashWidth = rs("FlashWidth") : FlashHeight = rs("FlashHeight") : FlashUrl = rs("FlashUrl")

@@ -501,12 +501,7 @@ Partial Public Class _System_VideoEdit
                 Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/VideoList.aspx")
         End Select
         If ID <> 0 Then
-            rs = Query("select n.*,s.SortName from SytaVex_Video n left join SytaVex_VideoSort s on n.SortID=s.ID where n.ID=?", ID)
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such video.", "/System/VideoList.aspx")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(Query("select n.*,s.SortName from SytaVex_Video n left join SytaVex_VideoSort s on n.SortID=s.ID where n.ID=?", ID), "There is no such video.", "/System/VideoList.aspx")
             VideoName = rs("VideoName") : SortID = rs("SortID") : SortName = rs("SortName") : AddTime = rs("AddTime") : VideoImage = rs("VideoImage")
             VideoUrl = rs("VideoUrl") : ShortReadme = rs("ShortReadme") : FlashVideo = rs("FlashVideo") : FlashWidth = rs("FlashWidth") : FlashHeight = rs("FlashHeight")
             FlashDisplay = rs("FlashDisplay") : VideoType = rs("VideoType") : VideoContent = rs("VideoContent")

@@ -482,12 +482,7 @@ Partial Public Class _System_FlashNavEdit
         Options = ""
         FlashMould = "About"
         If ID <> 0 Then
-            rs = Query("select * from SytaVex_FlashNav where ID=?", ID)
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such item.", "/System/FlashNavList.aspx")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(Query("select * from SytaVex_FlashNav where ID=?", ID), "There is no such item.", "/System/FlashNavList.aspx")
             NavName = rs("NavName") : NavOtherName = rs("NavOtherName") : NavUrl = rs("NavUrl") : FlashMould = rs("FlashMould") & "" : SortID = rs("SortID")
             Sequence = rs("Sequence") : NavImage = rs("NavImage") : AboutType = rs("AboutType") : ProductType = rs("ProductType")
             rs.Close()

@@ -444,12 +444,7 @@ Partial Public Class _System_ImageEdit
                 Call New Sytavex.Web._Function().ReturnMsgBox("Deleted.", "/System/ImageList.aspx")
         End Select
         If ID <> 0 Then
-            rs = Query("select n.*,s.SortName from SytaVex_Image n left join SytaVex_ImageSort s on n.SortID=s.ID where n.ID=?", ID)
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such image.", "/System/ImageList.aspx")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(Query("select n.*,s.SortName from SytaVex_Image n left join SytaVex_ImageSort s on n.SortID=s.ID where n.ID=?", ID), "There is no such image.", "/System/ImageList.aspx")
             ImageName = rs("ImageName") : SortID = rs("SortID") : SortName = rs("SortName") : Content = rs("Content") : AddTime = rs("AddTime")
             SeoKeywords = rs("SeoKeywords") : SeoDescription = rs("SeoDescription") : ShortReadme = rs("ShortReadme") : FlashImageS = rs("FlashImageS")
             FlashImageB = rs("FlashImageB") : FlashImgWidth = rs("FlashImgWidth") : FlashImgHeight = rs("FlashImgHeight")

@@ -447,12 +447,7 @@ End Function
         If ID <> 0 Then
             cmd.CommandText = "select * from SytaVex_Rotation where ID=?"
             cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
-            rs = cmd.Execute()
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such slide.", "/System/RotationEdit.aspx?Result=List")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(cmd.Execute(), "There is no such slide.", "/System/RotationEdit.aspx?Result=List")
             FlashText = rs("FlashText") : FlashType = rs("FlashType") & ""
             rs.Close()
         End If

@@ -449,12 +449,7 @@ Partial Public Class _System_AdminEdit
             cmd.ActiveConnection = Conn
             cmd.CommandText = "select * from FlashCompanyAdmin where ID=?"
             cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
-            rs = cmd.Execute()
-            If rs.EOF Then
-                rs.Close()
-                Flash_UnloadIncludeFiles()
-                Call New Sytavex.Web._Function().ReturnMsgBox("There is no such administrator.", "/System/AdminList.aspx")
-            End If
+            rs = ASPX_System_CheckAdmin.FoundOrBack(cmd.Execute(), "There is no such administrator.", "/System/AdminList.aspx")
             AdminName = rs("CompanyAdminName") : Purview = rs("CompanyAdminPurview") : Explain = rs("CompanyAdminExplain")
             Working = rs("CompanyAdminWorking") : AddTime = rs("AddTime")
             rs.Close()

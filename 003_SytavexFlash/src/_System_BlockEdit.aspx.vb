@@ -603,12 +603,7 @@ Partial Public Class _System_BlockEdit
 		If ID <> 0 Then
 			cmd.CommandText = "select * from SytaVex_Block where ID=?"
 			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 0, ID))
-			rs = cmd.Execute()
-			If rs.EOF Then
-				rs.Close()
-				Flash_UnloadIncludeFiles()
-				Call New Sytavex.Web._Function().ReturnMsgBox("There is no such block.", "/System/BlockList.aspx")
-			End If
+			rs = ASPX_System_CheckAdmin.FoundOrBack(cmd.Execute(), "There is no such block.", "/System/BlockList.aspx")
 			BlockName = rs("BlockName") : Content = rs("Content")
 			rs.Close()
 		End If
