@@ -164,6 +164,30 @@ Partial Public Class _System_CheckAdmin
         g_Response.Write("</body></html>")
     End Sub
 #End Region
+#Region "内容列表页面"
+    '新闻、图片列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除
+    'Kind 为 News 或 Image: 表 SytaVex_<Kind>, 其分类表 SytaVex_<Kind>Sort, 名称列 <Kind>Name, 页面 /System/<Kind>List.aspx 与 <Kind>Edit.aspx;
+    'Title 为页面标题, AddText 为添加链接的文字
+    Public Sub ContentList(ByVal Kind, ByVal Title, ByVal AddText)
+        Dim Data As _Include_ConnSiteData, rs, Keyword, SortID, SortPath, Options, EditUrl
+        Data = SiteData
+        EditUrl = "/System/" & Kind & "Edit.aspx"
+        Keyword = Trim(g_Request("Keyword") & "")
+        SortID = Val(g_Request("SortID") & "")
+        SortPath = ""
+        Options = Data.SortOptions("SytaVex_" & Kind & "Sort", "SortName", SortID, SortPath)
+        g_Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>" & Title & "</title></head><body><h3>" & Title & "</h3>")
+        g_Response.Write("<form method=""get"" action=""/System/" & Kind & "List.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & g_Server.HtmlEncode(Keyword) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""" & EditUrl & """>" & AddText & "</a></form>")
+        g_Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")
+        rs = Data.Query("select n.ID,n." & Kind & "Name,n.AddTime,s.SortName from SytaVex_" & Kind & " n left join SytaVex_" & Kind & "Sort s on n.SortID=s.ID where (?='' or n." & Kind & "Name like ?) and (?='' or n.SortPath like ?) order by n.ID desc", Keyword, "%" & Keyword & "%", SortPath, SortPath & "%")
+        Do While Not rs.EOF
+            g_Response.Write("<tr><td>" & rs("ID") & "</td><td>" & g_Server.HtmlEncode(rs(Kind & "Name") & "") & "</td><td>" & g_Server.HtmlEncode(rs("SortName") & "") & "</td><td>" & rs("AddTime") & "</td><td><a href=""" & EditUrl & "?ID=" & rs("ID") & """>Edit</a> <a href=""" & EditUrl & "?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this " & LCase(Kind) & "?');"">Delete</a></td></tr>")
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        g_Response.Write("</table></body></html>")
+    End Sub
+#End Region
 #Region "接收管理员登录信息"
     Private Sub GetAdminlogInfo()
 

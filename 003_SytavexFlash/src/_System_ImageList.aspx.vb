@@ -392,30 +392,12 @@ Partial Public Class _System_ImageList
     Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
-    '图片列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除
+    '图片列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除, 见 _System_CheckAdmin.ContentList
     Public Sub Flash_Page_Init()
-        Dim rs, Options
         ASPX_Include_Const.Flash_Page_Init()
         ASPX_System_CheckAdmin.Flash_Page_Init()
-        Keyword = Trim(Request("Keyword") & "")
-        SortID = Val(Request("SortID") & "")
-        SortPath = ""
-        Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_ImageSort", "SortName", SortID, SortPath)
-        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Images</title></head><body><h3>Images</h3>")
-        Response.Write("<form method=""get"" action=""/System/ImageList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/ImageEdit.aspx"">Add an image</a></form>")
-        Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")
-        rs = Query("select n.ID,n.ImageName,n.AddTime,s.SortName from SytaVex_Image n left join SytaVex_ImageSort s on n.SortID=s.ID where (?='' or n.ImageName like ?) and (?='' or n.SortPath like ?) order by n.ID desc", Keyword, "%" & Keyword & "%", SortPath, SortPath & "%")
-        Do While Not rs.EOF
-            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("ImageName") & "") & "</td><td>" & Server.HtmlEncode(rs("SortName") & "") & "</td><td>" & rs("AddTime") & "</td><td><a href=""/System/ImageEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/ImageEdit.aspx?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this image?');"">Delete</a></td></tr>")
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Response.Write("</table></body></html>")
+        ASPX_System_CheckAdmin.ContentList("Image", "Images", "Add an image")
         Flash_UnloadIncludeFiles()
     End Sub
-    '执行带参数的 SQL(? 依次取 Values), 返回记录集
-    Private Function Query(ByVal Text, ByVal ParamArray Values())
-        Query = ASPX_Include_ConnSiteData.Query(Text, Values)
-    End Function
 
 End Class

@@ -383,30 +383,12 @@ Partial Public Class _System_NewsList
     Public Function ReplaceBadChar(ByRef strChar)
         ReplaceBadChar = ASPX_System_CheckAdmin.ReplaceBadChar(strChar)
     End Function
-    '新闻列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除
+    '新闻列表: 按关键字(名称)及分类(含下级分类)筛选, 每条可修改、删除, 见 _System_CheckAdmin.ContentList
     Public Sub Flash_Page_Init()
-        Dim rs, Options
         ASPX_Include_Const.Flash_Page_Init()
         ASPX_System_CheckAdmin.Flash_Page_Init()
-        Keyword = Trim(Request("Keyword") & "")
-        SortID = Val(Request("SortID") & "")
-        SortPath = ""
-        Options = ASPX_Include_ConnSiteData.SortOptions("SytaVex_NewsSort", "SortName", SortID, SortPath)
-        Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>News</title></head><body><h3>News</h3>")
-        Response.Write("<form method=""get"" action=""/System/NewsList.aspx"">Word: <input type=""text"" name=""Keyword"" value=""" & Server.HtmlEncode(Keyword) & """ /> Sort: <select name=""SortID""><option value=""0"">(all)</option>" & Options & "</select> <input type=""submit"" value=""Find"" /> <a href=""/System/NewsEdit.aspx"">Add news</a></form>")
-        Response.Write("<table border=""1""><tr><th>ID</th><th>Title</th><th>Sort</th><th>Added</th><th></th></tr>")
-        rs = Query("select n.ID,n.NewsName,n.AddTime,s.SortName from SytaVex_News n left join SytaVex_NewsSort s on n.SortID=s.ID where (?='' or n.NewsName like ?) and (?='' or n.SortPath like ?) order by n.ID desc", Keyword, "%" & Keyword & "%", SortPath, SortPath & "%")
-        Do While Not rs.EOF
-            Response.Write("<tr><td>" & rs("ID") & "</td><td>" & Server.HtmlEncode(rs("NewsName") & "") & "</td><td>" & Server.HtmlEncode(rs("SortName") & "") & "</td><td>" & rs("AddTime") & "</td><td><a href=""/System/NewsEdit.aspx?ID=" & rs("ID") & """>Edit</a> <a href=""/System/NewsEdit.aspx?Result=Del&amp;ID=" & rs("ID") & """ onclick=""return confirm('Delete this news?');"">Delete</a></td></tr>")
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Response.Write("</table></body></html>")
+        ASPX_System_CheckAdmin.ContentList("News", "News", "Add news")
         Flash_UnloadIncludeFiles()
     End Sub
-    '执行带参数的 SQL(? 依次取 Values), 返回记录集
-    Private Function Query(ByVal Text, ByVal ParamArray Values())
-        Query = ASPX_Include_ConnSiteData.Query(Text, Values)
-    End Function
 
 End Class
