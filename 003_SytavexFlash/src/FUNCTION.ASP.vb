@@ -188,6 +188,36 @@ Partial Public Class _System_CheckAdmin
         g_Response.Write("</table></body></html>")
     End Sub
 #End Region
+#Region "选取窗口"
+    '选取窗口中的树(rs 有 ID、SortName、SortPath, 按 SortPath 排): 每项一个链接, 点后把编号和名称填回打开它的表单(SortID、SortName)并关窗; 读完后关闭 rs
+    Public Function SortPicks(ByVal rs)
+        Dim Depth
+        SortPicks = ""
+        Do While Not rs.EOF
+            Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
+            SortPicks = SortPicks & "<li>" & New String("-"c, 2 * Depth) & "<a href=""#"" onclick=""opener.document.getElementById('SortID').value='" & rs("ID") & "';opener.document.getElementById('SortName').value=this.innerHTML;window.close();return false;"">" & g_Server.HtmlEncode(rs("SortName") & "") & "</a></li>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Function
+#End Region
+#Region "内容的保存"
+    '新闻、图片、视频的保存: 须有标题 Title (否则提示 TitleMessage) 和分类 (SortTable 中的 SortID, 否则提示 Pick a sort.), 不然结束页面; 返回该分类的 SortPath
+    Public Function ItemSortPath(ByVal Title, ByVal TitleMessage, ByVal SortTable, ByVal SortID)
+        Dim Message
+        ItemSortPath = SiteData.SortPathOf(SortTable, SortID)
+        Message = ""
+        If Title = "" Then
+            Message = TitleMessage
+        ElseIf ItemSortPath = "" Then
+            Message = "Pick a sort."
+        End If
+        If Message <> "" Then
+            Flash_Host_Class_Object.Flash_UnloadIncludeFiles()
+            Call New Sytavex.Web._Function().ReturnMsgBox(Message, "")
+        End If
+    End Function
+#End Region
 #Region "接收管理员登录信息"
     Private Sub GetAdminlogInfo()
 

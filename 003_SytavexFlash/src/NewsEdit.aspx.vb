@@ -442,16 +442,7 @@ Partial Public Class _System_NewsEdit
             Case "Save"
                 NewsName = Trim(Request.Form("NewsName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_NewsSort", SortID)
-                If NewsName = "" Then
-                    Result = "Enter the news title."
-                ElseIf SortPath = "" Then
-                    Result = "Pick a sort."
-                End If
-                If Result <> "Save" Then
-                    Flash_UnloadIncludeFiles()
-                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
-                End If
+                SortPath = ASPX_System_CheckAdmin.ItemSortPath(NewsName, "Enter the news title.", "SytaVex_NewsSort", SortID)
                 Content = Request.Form("Content") & "" : SeoKeywords = Request.Form("SeoKeywords") & "" : SeoDescription = Request.Form("SeoDescription") & ""
                 ShortReadme = Request.Form("ShortReadme") & "" : FlashImageS = Request.Form("FlashImageS") & "" : FlashImageB = Request.Form("FlashImageB") & ""
                 FlashBrowse = Val(Request.Form("FlashBrowse") & "") : FlashWidth = Val(Request.Form("FlashWidth") & "") : FlashHeight = Val(Request.Form("FlashHeight") & "")

@@ -475,16 +475,7 @@ Partial Public Class _System_VideoEdit
             Case "Save"
                 VideoName = Trim(Request.Form("VideoName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_VideoSort", SortID)
-                If VideoName = "" Then
-                    Result = "Enter the video title."
-                ElseIf SortPath = "" Then
-                    Result = "Pick a sort."
-                End If
-                If Result <> "Save" Then
-                    Flash_UnloadIncludeFiles()
-                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
-                End If
+                SortPath = ASPX_System_CheckAdmin.ItemSortPath(VideoName, "Enter the video title.", "SytaVex_VideoSort", SortID)
                 VideoImage = Request.Form("VideoImage") & "" : VideoUrl = Request.Form("VideoUrl") & "" : ShortReadme = Request.Form("ShortReadme") & ""
                 FlashVideo = Request.Form("FlashVideo") & "" : FlashWidth = Val(Request.Form("FlashWidth") & "") : FlashHeight = Val(Request.Form("FlashHeight") & "")
                 FlashDisplay = Val(Request.Form("FlashDisplay") & "") : VideoType = Request.Form("VideoType") & "" : VideoContent = Request.Form("VideoContent") & ""

@@ -418,16 +418,7 @@ Partial Public Class _System_ImageEdit
             Case "Save"
                 ImageName = Trim(Request.Form("ImageName") & "")
                 SortID = Val(Request.Form("SortID") & "")
-                SortPath = ASPX_Include_ConnSiteData.SortPathOf("SytaVex_ImageSort", SortID)
-                If ImageName = "" Then
-                    Result = "Enter the image title."
-                ElseIf SortPath = "" Then
-                    Result = "Pick a sort."
-                End If
-                If Result <> "Save" Then
-                    Flash_UnloadIncludeFiles()
-                    Call New Sytavex.Web._Function().ReturnMsgBox(Result, "")
-                End If
+                SortPath = ASPX_System_CheckAdmin.ItemSortPath(ImageName, "Enter the image title.", "SytaVex_ImageSort", SortID)
                 Content = Request.Form("Content") & "" : SeoKeywords = Request.Form("SeoKeywords") & "" : SeoDescription = Request.Form("SeoDescription") & ""
                 ShortReadme = Request.Form("ShortReadme") & "" : FlashImageS = Request.Form("FlashImageS") & "" : FlashImageB = Request.Form("FlashImageB") & ""
                 FlashImgWidth = Val(Request.Form("FlashImgWidth") & "") : FlashImgHeight = Val(Request.Form("FlashImgHeight") & "")

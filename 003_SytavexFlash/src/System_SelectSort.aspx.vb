@@ -436,7 +436,7 @@ Public ASPX_System_CheckAdmin As Sytavex.Flash._System_CheckAdmin
 
     '选择分类(新开窗口): Datafrom 为 News、Image 或 Video, 列出该类的分类树; 点一个分类即把编号和名称填回打开它的表单的 SortID、SortName
     Public Sub Flash_Page_Init()
-        Dim rs, Depth
+        Dim rs
         ASPX_Include_Const.Flash_Page_Init()
         ASPX_System_CheckAdmin.Flash_Page_Init()
         Datafrom = Request("Datafrom") & ""
@@ -444,15 +444,9 @@ Public ASPX_System_CheckAdmin As Sytavex.Flash._System_CheckAdmin
             Flash_UnloadIncludeFiles()
             Call New Sytavex.Web._Function().ReturnMsgBox("There are no such sorts.", "")
         End If
-        Result = ""
         rs = CreateObject(_Include_Const.CE_RS)
         rs.Open("select ID,SortName,SortPath from SytaVex_" & Datafrom & "Sort order by SortPath", Conn, 1, 1)
-        Do While Not rs.EOF
-            Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
-            Result = Result & "<li>" & New String("-"c, 2 * Depth) & "<a href=""#"" onclick=""opener.document.getElementById('SortID').value='" & rs("ID") & "';opener.document.getElementById('SortName').value=this.innerHTML;window.close();return false;"">" & Server.HtmlEncode(rs("SortName") & "") & "</a></li>"
-            rs.MoveNext()
-        Loop
-        rs.Close()
+        Result = ASPX_System_CheckAdmin.SortPicks(rs)
         Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Pick a sort</title></head><body><h3>Pick a " & LCase(Datafrom) & " sort</h3><ul>" & Result & "</ul>" & IIf(Result = "", "<p>There are no sorts yet.</p>", "") & "</body></html>")
         Flash_UnloadIncludeFiles()
     End Sub

@@ -382,7 +382,7 @@ Public Function ReplaceBadChar(ByRef strChar)
 End Function
 	'选择导航要打开的页面或分类(新开窗口): Datafrom 为 About(关于我们页面)、News、Image 或 Video(各自的分类); 点一项即把编号和名称填回打开它的表单的 SortID、SortName
 	Public Sub Flash_Page_Init()
-		Dim rs, Depth
+		Dim rs
 		ASPX_Include_Const.Flash_Page_Init()
 		ASPX_System_CheckAdmin.Flash_Page_Init()
 		Datafrom = Request("Datafrom") & ""
@@ -396,13 +396,7 @@ End Function
 				Flash_UnloadIncludeFiles()
 				Call New Sytavex.Web._Function().ReturnMsgBox("A link opens no page or sort: enter its address.", "")
 		End Select
-		Result = ""
-		Do While Not rs.EOF
-			Depth = UBound(Split(rs("SortPath") & "", ",")) - 2
-			Result = Result & "<li>" & New String("-"c, 2 * Depth) & "<a href=""#"" onclick=""opener.document.getElementById('SortID').value='" & rs("ID") & "';opener.document.getElementById('SortName').value=this.innerHTML;window.close();return false;"">" & Server.HtmlEncode(rs("SortName") & "") & "</a></li>"
-			rs.MoveNext()
-		Loop
-		rs.Close()
+		Result = ASPX_System_CheckAdmin.SortPicks(rs)
 		Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>Pick</title></head><body><h3>" & IIf(Datafrom = "About", "Pick an about page", "Pick a " & LCase(Datafrom) & " sort") & "</h3><ul>" & Result & "</ul>" & IIf(Result = "", "<p>There is nothing to pick yet.</p>", "") & "</body></html>")
 		Flash_UnloadIncludeFiles()
 	End Sub
