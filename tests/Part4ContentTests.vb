@@ -77,6 +77,7 @@ Public Class Part4ContentTests
             Assert.Contains("First body", File.ReadAllText(page))
             Assert.Contains("/html/" & fname & "/" & id & ".html", File.ReadAllText(list))
             Assert.Contains("First body", web.Get(Web.Part4 & "/html/" & fname & "/" & id & ".html"))
+            Assert.Contains(">" & title & "</a>", web.Get(Web.Part4 & "/Index.aspx"))
             Assert.Contains("First body", web.Get(Web.Part4 & "/Admin/RedirectPage.aspx?SID=" & cid & "&PostID=" & id))
             Assert.Contains("value=""" & title & """", web.Get(Web.Part4 & "/Admin/InfoAdd.aspx?ID=" & id))
             web.Post(Web.Part4 & "/Admin/InfoUpdate.aspx?Action=Edit&ID=" & id, "ParentID", cid, "Title", title & "b", "Content", "Second body")

@@ -105,7 +105,7 @@ Partial Public Class _Admin_InfoUpdate
         ASPX_Admin_Function = Nothing
     End Sub
     '保存文章: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同生成的文章页); 标题不能为空;
-    '保存后经生成器重新生成该文章页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)
+    '保存后经生成器重新生成该文章页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)及首页
     Public Sub Sytavex_Net_Page_Init()
         ASPX_Conn.Sytavex_Net_Page_Init()
         ASPX_Admin_Admin.Sytavex_Net_Page_Init()
@@ -132,6 +132,7 @@ Partial Public Class _Admin_InfoUpdate
             cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
             cmd.Execute()
             CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+            CreatHtmlIndex()
             ReturnMsgBox("Article deleted.", "InfoList.aspx?cid=" & oldcid)
         End If
         If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The title must not be empty.", "")
@@ -157,6 +158,7 @@ Partial Public Class _Admin_InfoUpdate
         CreatHtmlC(i)
         CreatHtmlL(cid, "Sytavex_Info", PerPageInfo)
         If oldcid <> 0 And oldcid <> cid Then CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+        CreatHtmlIndex()
         ReturnMsgBox("Article saved.", "InfoList.aspx?cid=" & cid)
     End Sub
 

@@ -105,7 +105,7 @@ Partial Public Class _Admin_ProShowUpdate
 	End Sub
 
 	'保存产品: Action=Add 添加, Action=Edit&ID= 修改, Action=Del&ID= 删除(连同其图片和生成的产品页); 名称不能为空;
-	'保存后经生成器重新生成该产品页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)
+	'保存后经生成器重新生成该产品页和所在栏目的列表页(移到别的栏目时原栏目的列表页也重新生成)及首页
 	Public Sub Sytavex_Net_Page_Init()
 		ASPX_Conn.Sytavex_Net_Page_Init()
 		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
@@ -137,6 +137,7 @@ Partial Public Class _Admin_ProShowUpdate
 			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
 			cmd.Execute()
 			CreatHtmlProL(oldcid)
+			CreatHtmlIndex()
 			ReturnMsgBox("Product deleted.", "ProShowList.aspx?cid=" & oldcid)
 		End If
 		If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The name must not be empty.", "")
@@ -166,6 +167,7 @@ Partial Public Class _Admin_ProShowUpdate
 		CreatHtmlProC(i)
 		CreatHtmlProL(cid)
 		If oldcid <> 0 And oldcid <> cid Then CreatHtmlProL(oldcid)
+		CreatHtmlIndex()
 		ReturnMsgBox("Product saved.", "ProShowList.aspx?cid=" & cid)
 	End Sub
 
