@@ -144,7 +144,7 @@ Partial Public Class _System_CheckAdmin
         g_Response.Write("<html><head>" & _Include_Const.Charsetutf8 & "<title>" & StrConv(Noun, VbStrConv.ProperCase) & " sorts</title></head><body>")
         If Flash_Action = "Edit" Then
             rs = FoundOrBack(Data.Query("select * from " & Table & " where ID=?", ID), "There is no such sort.", PageUrl)
-            g_Response.Write("<h3>Edit a " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=" & ID & """>")
+            g_Response.Write("<h3>Edit the " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=" & ID & """>")
             g_Response.Write("<p>Name: <input type=""text"" name=""SortName"" value=""" & g_Server.HtmlEncode(rs("SortName") & "") & """ /> <input type=""submit"" value=""Save"" /></p></form>")
             rs.Close()
         Else
@@ -158,7 +158,7 @@ Partial Public Class _System_CheckAdmin
                 rs.MoveNext()
             Loop
             rs.Close()
-            g_Response.Write("</table><h3>Add a " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=0"">")
+            g_Response.Write("</table><h3>New " & Noun & " sort</h3><form method=""post"" action=""" & PageUrl & "?Flash_Action=Save&amp;ID=0"">")
             g_Response.Write("<p>Name: <input type=""text"" name=""SortName"" /> Under: <select name=""ParentID""><option value=""0"">(top level)</option>" & Options & "</select> <input type=""submit"" value=""Add"" /></p></form>")
         End If
         g_Response.Write("</body></html>")
