@@ -26,17 +26,17 @@ Public Class Part3FlashTests
         Assert.Equal(home, web.Get(Web.Part3 & "/Index.aspx"))
     End Sub
 
-    ' Enters navigation items, a rotation slide, the slide show and music lists and news through the
+    ' Enters navigation items (one pointing at a news sort), a rotation slide, the slide show and music lists and news through the
     ' admin pages, then reads them back from the feed, which must parse.
     <Fact>
     Public Sub TheFeedReturnsWhatTheAdminEnteredAsXmlInTheAdminsOrder()
         Part3Site.EnsureInstalled()
         Dim web = Part3Site.SignIn(), first = "f" & Guid.NewGuid().ToString("N").Substring(0, 8), second = "s" & first, admin = Web.Part3 & "/System/"
-        web.Post(admin & "FlashNavEdit.aspx?Result=Save&ID=0", "NavName", first, "FlashMould", "Link", "NavUrl", "http://example.org/", "Sequence", "2")
-        web.Post(admin & "FlashNavEdit.aspx?Result=Save&ID=0", "NavName", second, "NavOtherName", "deep" & first, "FlashMould", "Link", "NavUrl", "http://example.org/2", "Sequence", "1", "NavImage", "bg.jpg")
-        web.Post(admin & "RotationEdit.aspx?Result=Edit&Job=Save&ID=0", "FlashType", "Image", "FlashText", first & ".jpg")
         web.Post(admin & "NewsSort.aspx?Flash_Action=Save&ID=0", "SortName", first, "ParentID", "0")
         Dim sort = CStr(Sql("select ID from SytaVex_NewsSort where SortName='" & first & "'"))
+        web.Post(admin & "FlashNavEdit.aspx?Result=Save&ID=0", "NavName", first, "FlashMould", "News", "SortID", sort, "Sequence", "2")
+        web.Post(admin & "FlashNavEdit.aspx?Result=Save&ID=0", "NavName", second, "NavOtherName", "deep" & first, "FlashMould", "Link", "NavUrl", "http://example.org/2", "Sequence", "1", "NavImage", "bg.jpg")
+        web.Post(admin & "RotationEdit.aspx?Result=Edit&Job=Save&ID=0", "FlashType", "Image", "FlashText", first & ".jpg")
         web.Post(admin & "NewsEdit.aspx?Result=Save&ID=0", "NewsName", first, "SortID", sort, "Content", "First text", "ShortReadme", "one")
         web.Post(admin & "NewsEdit.aspx?Result=Save&ID=0", "NewsName", second, "SortID", sort, "Content", "Second text")
         Dim music = CStr(Sql("select FlashMusic from SytaVex_Config")), slides = CStr(Sql("select FlashSlideShow from SytaVex_Config"))
@@ -62,6 +62,7 @@ Public Class Part3FlashTests
             Assert.Equal({"Two", "two.jpg", "Second slide", "One"}, {slide(0).Attributes("text").Value, slide(0).Attributes("url").Value, slide(0).Attributes("description").Value, slide(1).Attributes("text").Value})
             Dim news = feed.SelectNodes("/site/news/item[@title='" & first & "' or @title='" & second & "']")
             Assert.Equal({first, "one", "First text", second}, {news(0).Attributes("title").Value, news(0).Attributes("readme").Value, news(0).InnerText, news(1).Attributes("title").Value})
+            Assert.Equal({sort, sort}, {nav(1).Attributes("typeID").Value, news(0).Attributes("SortID")?.Value})
             Dim one As New Xml.XmlDocument()
             one.LoadXml(New Web().Get(Web.Part3 & "/GoXML.aspx?Type=news&ID=" & news(1).Attributes("id").Value))
             Assert.Equal(second, one.SelectSingleNode("/site/news/item").Attributes("title").Value)

@@ -562,7 +562,7 @@ Partial Public Class _GoXML
             xml.WriteEndElement()
         End If
         If sType = "" Or sType = "news" Then
-            tempSQL = "select ID,NewsName,ShortReadme,Content,FlashImageS,FlashImageB,FlashUrl,FlashBrowse from SytaVex_News"
+            tempSQL = "select ID,SortID,NewsName,ShortReadme,Content,FlashImageS,FlashImageB,FlashUrl,FlashBrowse from SytaVex_News"
             Items(xml, "news", tempSQL, "NewsName", "FlashImageB", "FlashUrl")
         End If
         If sType = "" Or sType = "about" Then
@@ -570,11 +570,11 @@ Partial Public Class _GoXML
             Items(xml, "about", tempSQL, "AboutName", "AboutImage", "")
         End If
         If sType = "" Or sType = "image" Then
-            tempSQL = "select ID,ImageName,ShortReadme,Content,FlashImageS,FlashImageB,FlashImgWidth,FlashImgHeight from SytaVex_Image"
+            tempSQL = "select ID,SortID,ImageName,ShortReadme,Content,FlashImageS,FlashImageB,FlashImgWidth,FlashImgHeight from SytaVex_Image"
             Items(xml, "images", tempSQL, "ImageName", "FlashImageB", "")
         End If
         If sType = "" Or sType = "video" Then
-            tempSQL = "select ID,VideoName,ShortReadme,VideoContent as Content,VideoImage,VideoUrl,VideoType,FlashWidth,FlashHeight from SytaVex_Video"
+            tempSQL = "select ID,SortID,VideoName,ShortReadme,VideoContent as Content,VideoImage,VideoUrl,VideoType,FlashWidth,FlashHeight from SytaVex_Video"
             Items(xml, "videos", tempSQL, "VideoName", "VideoImage", "VideoUrl")
         End If
         xml.WriteEndElement()
