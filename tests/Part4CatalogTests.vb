@@ -34,8 +34,7 @@ Public Class Part4CatalogTests
     End Function
 
     ' The titles of the list's rows, in the order the list shows them.
-    Private Shared Function Titles(web As Web) As String
-        Dim list = web.Get(Web.Part4 & "/Admin/CatalogList.aspx")
+    Private Shared Function Titles(list As String) As String
         Return String.Join(",", Regex.Matches(list, "<td>(?:&nbsp;&nbsp;- )*(c[0-9a-f]{8}\w*)</td>").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
     End Function
 
@@ -61,8 +60,9 @@ Public Class Part4CatalogTests
         Assert.Contains("href=""/Admin/CatalogList.aspx""", web.Get(Web.Part4 & "/Admin/Top.aspx"))
         Dim top = Add(web, "0", a, a), other = Add(web, "0", b, b), child = Add(web, top, a & "x", a & "x")
         Assert.Equal(top & "01", child)
-        Assert.Contains(a & "," & a & "x," & b, Titles(web))
-        Assert.Matches("<td>" & child & "</td><td>&nbsp;&nbsp;- " & a & "x</td>", web.Get(Web.Part4 & "/Admin/CatalogList.aspx"))
+        Dim list = web.Get(Web.Part4 & "/Admin/CatalogList.aspx")
+        Assert.Contains(a & "," & a & "x," & b, Titles(list))
+        Assert.Matches("<td>" & child & "</td><td>&nbsp;&nbsp;- " & a & "x</td>", list)
         Remove(web, top, other)
     End Sub
 
@@ -110,7 +110,7 @@ Public Class Part4CatalogTests
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), a = Name(), b = Name()
         Dim top = Add(web, "0", a, a), child = Add(web, top, a & "x", a & "x"), other = Add(web, "0", b, b)
-        web.Post(Save, "RotType", "3", "checkboxid", top)
+        Assert.Contains("<td>" & b & "</td>", web.Post(Save, "RotType", "3", "checkboxid", top))
         Assert.Equal(0L, Sql("select count(*) from sytavex_catalog where ID in (" & top & "," & child & ")"))
         For Each f In {a & ".html", a & "_list.html", a & "x.html", a & "x_list.html"}
             Assert.False(File.Exists(Path.Combine(HtmlDir, f)), f)
@@ -124,8 +124,7 @@ Public Class Part4CatalogTests
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), a = Name(), b = Name(), x = Add(web, "0", a, a), y = Add(web, "0", b, b)
         Assert.Contains("name=""showorders" & y & """", web.Get(Web.Part4 & "/Admin/CatalogOrder.aspx"))
-        web.Post(Save & "?RotType=4", "checkboxid", x, "checkboxid", y, "showorders" & x, "9", "showorders" & y, "8")
-        Assert.Contains(b & "," & a, Titles(web))
+        Assert.Contains(b & "," & a, Titles(web.Post(Save & "?RotType=4", "checkboxid", x, "checkboxid", y, "showorders" & x, "9", "showorders" & y, "8")))
         Remove(web, x, y)
     End Sub
 
@@ -134,8 +133,7 @@ Public Class Part4CatalogTests
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), a = Name(), x = Add(web, "0", a, a), c1 = Add(web, x, a & "1", a & "1"), c2 = Add(web, x, a & "2", a & "2")
         Assert.Contains("name=""order_" & x & "_" & c2 & """", web.Get(Web.Part4 & "/Admin/CatalogCOrder.aspx"))
-        web.Post(Save & "?RotType=5", "oId", x & "_" & c1, "oId", x & "_" & c2, "order_" & x & "_" & c1, "2", "order_" & x & "_" & c2, "1")
-        Assert.Contains(a & "," & a & "2," & a & "1", Titles(web))
+        Assert.Contains(a & "," & a & "2," & a & "1", Titles(web.Post(Save & "?RotType=5", "oId", x & "_" & c1, "oId", x & "_" & c2, "order_" & x & "_" & c1, "2", "order_" & x & "_" & c2, "1")))
         Remove(web, x)
     End Sub
 
@@ -144,8 +142,7 @@ Public Class Part4CatalogTests
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), a = Name(), b = Name(), x = Add(web, "0", a, a), y = Add(web, "0", b, b)
         Assert.Contains(x & ",0|" & y & ",0", web.Get(Web.Part4 & "/Admin/CatalogNOrder.aspx"))
-        web.Post(Save & "?RotType=6", "h_orders", x & ",7|" & y & ",6")
-        Assert.Contains(b & "," & a, Titles(web))
+        Assert.Contains(b & "," & a, Titles(web.Post(Save & "?RotType=6", "h_orders", x & ",7|" & y & ",6")))
         Remove(web, x, y)
     End Sub
 

@@ -766,6 +766,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
             ' Removes the row's direct children, meaning rows whose mainid equals this ID.
             conn.execute("Delete from sytavex_catalog where mainid='" & CInt(ID(i)) & "'")
         Next
+		response.redirect("CatalogList.aspx")
 	End Sub
 
     ''' <summary>
@@ -781,6 +782,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 		' The ID in the where clause goes through Val, while the order value goes through CInt.
 		conn.execute("update sytavex_catalog SET showorders = '" & CInt(Request.Form("showorders" & ID(i) & "")) & "' where ID=" & Val(ID(i)))
         Next
+		response.redirect("CatalogList.aspx")
     End Sub
 
     ''' <summary>
@@ -798,6 +800,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
             Conn.Execute(Sql)
             In_Str = In_Str & "[Sytavex_Updated]ID=" & x(1) & "[Sytavex_Updated]"
         Next
+		response.redirect("CatalogList.aspx")
     End Sub
 
 	''' <summary>
@@ -814,6 +817,7 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
             ' exception.
             conn.execute("update sytavex_catalog SET showorders = " & Val(showorders(1)) & " where ID=" & Val(showorders(0)))
         Next
+		response.redirect("CatalogList.aspx")
 	End Sub
 
 	Sub Reset()
