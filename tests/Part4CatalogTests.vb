@@ -143,6 +143,10 @@ Public Class Part4CatalogTests
         Dim web = SignIn(), a = Name(), b = Name(), x = Add(web, "0", a, a), y = Add(web, "0", b, b)
         Assert.Contains(x & ",0|" & y & ",0", web.Get(Web.Part4 & "/Admin/CatalogNOrder.aspx"))
         Assert.Contains(b & "," & a, Titles(web.Post(Save & "?RotType=6", "h_orders", x & ",7|" & y & ",6")))
+        ' The front's menu follows the same order once the pages are written again.
+        web.Post(Web.Part4 & "/Admin/DBUpdate.aspx?Action=Update")
+        Dim home = File.ReadAllText(Path.Combine(HtmlDir, "index.html"))
+        Assert.InRange(home.IndexOf(">" & b & "</a>"), 0, home.IndexOf(">" & a & "</a>"))
         Remove(web, x, y)
     End Sub
 

@@ -90,7 +90,7 @@ Partial Public Class _Admin_InfoAdd
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & If(edit, "Edit article", "Add article") & "</title></head><body>")
         Response.Write("<form method=""post"" action=""InfoUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
         Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
         Do While Not rs_c.EOF
             Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
             rs_c.MoveNext()

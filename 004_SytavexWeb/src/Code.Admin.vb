@@ -490,7 +490,7 @@ End Sub
     ''' top catalog above it) is marked current.
     ''' </summary>
     Public Function show_nav(ByRef menuid as Object) as Object
-        Dim host = Sytavex_Net_Host_Class_Object, cur = TopOf(CurCatalog(menuid)), rs = Rows("select ID,title from sytavex_catalog where MainID=0 and Hide=0 order by orders,ID")
+        Dim host = Sytavex_Net_Host_Class_Object, cur = TopOf(CurCatalog(menuid)), rs = Rows("select ID,title from sytavex_catalog where MainID=0 and Hide=0 order by ShowOrders,ID")
         show_nav = "<a href=""/"">" & host.LangNavHome & "</a>"
         Do While Not rs.EOF
             show_nav = show_nav & " <a href=""" & H(ASPX_Admin_SysCodeEncode.GetLinkUrl((rs("ID")))) & """" & IIf(rs("ID") = cur, " class=""current""", "") & ">" & H(rs("title")) & "</a>"
@@ -508,7 +508,7 @@ End Sub
     ''' </summary>
     Public Function show_subnav(ByRef topid as Object, ByRef curid as Object, ByRef rnum as Object) as Object
         Dim cur = CurCatalog(curid), top = IIf(Val(topid & "") = 0, TopOf(cur), Val(topid & "")), i = 0
-        Dim rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by orders,ID", top)
+        Dim rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by ShowOrders,ID", top)
         show_subnav = ""
         Do While Not rs.EOF
             show_subnav = show_subnav & "<a href=""" & H(ASPX_Admin_SysCodeEncode.GetLinkUrl((rs("ID")))) & """" & IIf(rs("ID") = cur, " class=""current""", "") & ">" & H(rs("title")) & "</a> "
@@ -524,7 +524,7 @@ End Sub
         show_sitemap = SitemapOf(0)
     End Function
     Private Function SitemapOf(ByVal parent as Object) as String
-        Dim rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by orders,ID", parent)
+        Dim rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by ShowOrders,ID", parent)
         SitemapOf = ""
         Do While Not rs.EOF
             SitemapOf = SitemapOf & "<li><a href=""" & H(ASPX_Admin_SysCodeEncode.GetLinkUrl((rs("ID")))) & """>" & H(rs("title")) & "</a>" & SitemapOf(rs("ID")) & "</li>"
@@ -660,7 +660,7 @@ End Sub
         show_search = "<form action=""/Search.aspx"" method=""get""><input type=""text"" name=""Keyword"" placeholder=""" & host.LangSInfoDefault & """ /> <select name=""SType""><option value=""1"">" & host.LangSearchInfo & "</option><option value=""2"">" & host.LangSearchPro & "</option></select>"
         If Val(styleid & "") = 1 Then
             show_search = show_search & " <select name=""ParentID""><option value=""0"">" & host.LangSelectClass & "</option>"
-            rs = Rows("select ID,title from sytavex_catalog where Hide=0 order by orders,ID")
+            rs = Rows("select ID,title from sytavex_catalog where Hide=0 order by ShowOrders,ID")
             Do While Not rs.EOF
                 show_search = show_search & "<option value=""" & rs("ID") & """" & IIf(rs("ID") = Val(pid & ""), " selected", "") & ">" & H(rs("title")) & "</option>"
                 rs.MoveNext()
@@ -745,7 +745,7 @@ End Sub
     ''' sub-catalogs; styleid 1 leaves the sub-catalogs out; a line break after every rnum (0: none).
     ''' </summary>
     Public Function show_productclass(ByRef topid as Object, ByRef styleid as Object, ByRef rnum as Object) as Object
-        Dim top = IIf(Val(topid & "") = 0, TopOf(CurCatalog(0)), Val(topid & "")), i = 0, rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by orders,ID", top)
+        Dim top = IIf(Val(topid & "") = 0, TopOf(CurCatalog(0)), Val(topid & "")), i = 0, rs = Rows("select ID,title from sytavex_catalog where MainID=? and Hide=0 order by ShowOrders,ID", top)
         show_productclass = ""
         Do While Not rs.EOF
             show_productclass = show_productclass & "<a href=""" & H(ASPX_Admin_SysCodeEncode.GetLinkUrl((rs("ID")))) & """>" & H(rs("title")) & "</a>" & IIf(Val(styleid & "") = 1, " ", show_subnav((rs("ID")), 0, 0))

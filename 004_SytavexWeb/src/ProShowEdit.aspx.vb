@@ -112,7 +112,7 @@ End Sub
         Response.Write("<p><a href=""ProImage.aspx?ID=" & i & """>Images of this product</a></p>")
         Response.Write("<form method=""post"" action=""ProShowUpdate.aspx?Action=Edit&amp;ID=" & i & """><table>")
         Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
         Do While Not rs_c.EOF
             Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = rs("ParentID"), " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
             rs_c.MoveNext()

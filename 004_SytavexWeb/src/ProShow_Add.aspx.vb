@@ -70,7 +70,7 @@ Partial Public Class _Admin_ProShowAdd
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add product</title></head><body>")
         Response.Write("<form method=""post"" action=""ProShowUpdate.aspx?Action=Add""><table>")
         Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,orders,ID")
+        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
         Do While Not rs_c.EOF
             Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
             rs_c.MoveNext()
