@@ -442,6 +442,17 @@ End Sub
         Loop
     End Function
     ''' <summary>
+    ''' The pages of the items before and after item ID of catalog CID (by ID, as {$prenext} links
+    ''' them), written again after ID is added, edited, moved away or deleted.
+    ''' </summary>
+    Public Function CreatHtmlNear(ByVal table as Object, ByVal CID as Object, ByVal ID as Object) as Object
+        Dim rs
+        For Each rs In {Rows("select ID from [" & table & "] where ParentID=? and ID<? order by ID desc", Val(CID & ""), Val(ID & "")), Rows("select ID from [" & table & "] where ParentID=? and ID>? order by ID", Val(CID & ""), Val(ID & ""))}
+            If rs.EOF Then Continue For
+            If table = "Sytavex_Product" Then CreatHtmlProC((rs("ID"))) Else CreatHtmlC((rs("ID")))
+        Next
+    End Function
+    ''' <summary>
     ''' A single-page catalog: its page (makesfntype) with the single-page template.
     ''' </summary>
     Public Function CreatHtmlS(ByRef ID as Object) as Object

@@ -118,6 +118,7 @@ Partial Public Class _Admin_InfoUpdate
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select ID,ParentID,AddTime from Sytavex_Info where ID=?"
         cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+        If Action <> "Del" And Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The title must not be empty.", "")
         rs = cmd.Execute()
         If Action <> "Add" Then
             If rs.EOF Then ReturnMsgBox("No such article.", "InfoList.aspx")
@@ -132,10 +133,10 @@ Partial Public Class _Admin_InfoUpdate
             cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
             cmd.Execute()
             CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+            ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Info", oldcid, i)
             CreatHtmlIndex()
             ReturnMsgBox("Article deleted.", "InfoList.aspx?cid=" & oldcid)
         End If
-        If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The title must not be empty.", "")
         cid = Val(Request.Form("ParentID"))
         If Action = "Add" Then
             sql = "insert into Sytavex_Info (ParentID,Title,TitStyle,Author,Source,Keywords,Description,Pic,ShowClass,IsTop,Content,Hits,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,0,Now())"
@@ -156,8 +157,9 @@ Partial Public Class _Admin_InfoUpdate
         cmd.Execute()
         If Action = "Add" Then i = Conn.Execute("select max(ID) from Sytavex_Info")(0)
         CreatHtmlC(i)
+        ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Info", cid, i)
         CreatHtmlL(cid, "Sytavex_Info", PerPageInfo)
-        If oldcid <> 0 And oldcid <> cid Then CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo)
+        If oldcid <> 0 And oldcid <> cid Then CreatHtmlL(oldcid, "Sytavex_Info", PerPageInfo) : ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Info", oldcid, i)
         CreatHtmlIndex()
         ReturnMsgBox("Article saved.", "InfoList.aspx?cid=" & cid)
     End Sub

@@ -70,6 +70,7 @@ Public Sub Sytavex_Net_Page_Init()
 	cmd.ActiveConnection = Conn
 	cmd.CommandText = "select ID,AddTime from Sytavex_Job where ID=?"
 	cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+	If Action <> "Del" And Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The job title must not be empty.", "")
 	rs = cmd.Execute()
 	If Action <> "Add" Then
 		If rs.EOF Then ReturnMsgBox("No such job opening.", "JobList.aspx")
@@ -85,7 +86,6 @@ Public Sub Sytavex_Net_Page_Init()
 		CreatHtmlJobL()
 		ReturnMsgBox("Job opening deleted.", "JobList.aspx")
 	End If
-	If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The job title must not be empty.", "")
 	If Action = "Add" Then
 		sql = "insert into Sytavex_Job (Title,JobNum,JobZone,JobSalary,JobStart,JobEnd,Content,Hits,AddTime) values (?,?,?,?,?,?,?,0,Now())"
 	Else

@@ -118,6 +118,7 @@ Partial Public Class _Admin_ProShowUpdate
 		cmd.ActiveConnection = Conn
 		cmd.CommandText = "select ID,ParentID,AddTime from Sytavex_Product where ID=?"
 		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
+		If Action <> "Del" And Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The name must not be empty.", "")
 		rs = cmd.Execute()
 		If Action <> "Add" Then
 			If rs.EOF Then ReturnMsgBox("No such product.", "ProShowList.aspx")
@@ -137,10 +138,10 @@ Partial Public Class _Admin_ProShowUpdate
 			cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
 			cmd.Execute()
 			CreatHtmlProL(oldcid)
+			ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Product", oldcid, i)
 			CreatHtmlIndex()
 			ReturnMsgBox("Product deleted.", "ProShowList.aspx?cid=" & oldcid)
 		End If
-		If Trim(Request.Form("Title") & "") = "" Then ReturnMsgBox("The name must not be empty.", "")
 		cid = Val(Request.Form("ParentID"))
 		If Action = "Add" Then
 			sql = "insert into Sytavex_Product (ParentID,Title,TitStyle,CodeID,FileUrl1,FileUrl2,FileUrl3,Keywords,Description,Price,MPrice,ShowClass,IsTop,ProPara,Intro,Content,Hits,AddTime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,0,Now())"
@@ -165,8 +166,9 @@ Partial Public Class _Admin_ProShowUpdate
 		cmd.Execute()
 		If Action = "Add" Then i = Conn.Execute("select max(ID) from Sytavex_Product")(0)
 		CreatHtmlProC(i)
+		ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Product", cid, i)
 		CreatHtmlProL(cid)
-		If oldcid <> 0 And oldcid <> cid Then CreatHtmlProL(oldcid)
+		If oldcid <> 0 And oldcid <> cid Then CreatHtmlProL(oldcid) : ASPX_Admin_SysCode.CreatHtmlNear("Sytavex_Product", oldcid, i)
 		CreatHtmlIndex()
 		ReturnMsgBox("Product saved.", "ProShowList.aspx?cid=" & cid)
 	End Sub
