@@ -51,6 +51,8 @@ Public Class Part4InteractTests
         Assert.Contains("<td>" & id & "</td><td>" & title & "</td><td>Image</td><td>http://example.org/</td><td>Yes</td>", web.Get(Web.Part4 & "/Admin/ADItem.aspx"))
         web.Post(url & "Edit&ID=" & id, "Title", title & "b", "ADType", "2", "ADText", "Buy now")
         Assert.Contains(">Buy now</textarea>", web.Get(Web.Part4 & "/Admin/ADItem.aspx?ID=" & id))
+        web.Post(url & "Edit&ID=" & id, "Title", title & "b", "ADType", "3", "ADText", "<b>code</b>")
+        Assert.Equal("<b>code</b>", Sql("select ADText from Sytavex_AD where ID=" & id))
         web.Get(url & "Del&ID=" & id)
         Assert.Equal(0L, Sql("select count(*) from Sytavex_AD where ID=" & id))
     End Sub

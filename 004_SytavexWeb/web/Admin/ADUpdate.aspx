@@ -1,1 +1,1 @@
-<%@ Page AutoEventWireup="false" Inherits="Sytavex.Web._Admin_ADUpdate" %>
+<%@ Page AutoEventWireup="false" ValidateRequest="false" Inherits="Sytavex.Web._Admin_ADUpdate" %>
