@@ -77,6 +77,12 @@ Public Class Part4MemberCentreTests
         Register(web, name, "pw1")
         Assert.Contains(Guarded, web.Get(Centre & "Member.aspx"))
         Assert.Contains("Wrong user name or password", web.Post(Centre & "LoginCheck.aspx", "UserID", name, "UserPW", "wrong"))
+        Sql("update Sytavex_MemberConfig set IsLock=1")
+        Try
+            Assert.Contains("sign-in is locked", web.Post(Centre & "LoginCheck.aspx", "UserID", name, "UserPW", "pw1"))
+        Finally
+            Sql("update Sytavex_MemberConfig set IsLock=0")
+        End Try
         Assert.Contains("Welcome, " & name, web.Post(Centre & "LoginCheck.aspx", "UserID", name, "UserPW", "pw1"))
         Assert.DoesNotContain(Guarded, web.Get(Centre & "Member.aspx"))
         Assert.Equal(1L, Sql("select LoginTimes from Sytavex_Member where UserName='" & name & "'"))

@@ -179,7 +179,7 @@ Partial Public Class _MemberCENTER_LoginCheck
 		ASPX_Function.Sytavex_Net_UnloadIncludeFiles()
 		ASPX_Function = Nothing
 	End Sub
-	'会员登录: 名称与密码相符, 已审核且未锁定时写入会员 Cookie(编号, 名称, 密码的 MD5), 记下登录次数, 时间与 IP 后进入会员中心
+	'会员登录: 会员设置未锁定登录(Sytavex_MemberConfig.IsLock), 名称与密码相符, 已审核且未锁定时写入会员 Cookie(编号, 名称, 密码的 MD5), 记下登录次数, 时间与 IP 后进入会员中心
 	Public Sub Sytavex_Net_Page_Init()
 		ASPX_Conn.Sytavex_Net_Page_Init()
 		ASPX_Function.Sytavex_Net_Page_Init()
@@ -187,6 +187,7 @@ Partial Public Class _MemberCENTER_LoginCheck
 		UserPW = CStr(Request.Form("UserPW") & "")
 		LoginIP = Request.ServerVariables("REMOTE_ADDR")
 		LoginT = Now()
+		If Val(Conn.Execute("select IsLock from Sytavex_MemberConfig")(0) & "") <> 0 Then ReturnMsgBox("Member sign-in is locked at present.", "Login.aspx")
 		Dim cmd = CreateObject("ADODB.Command")
 		cmd.ActiveConnection = Conn
 		cmd.CommandText = "select ID,UserName,PassWord,IsCheck,IsLock from Sytavex_Member where UserName=? and PassWord=?"
