@@ -67,7 +67,7 @@ Public Class Part4SkinTests
     <Fact>
     Public Sub TheMenuLinksThePagesOfThisPart()
         Dim menu = SignIn().Get(Url("Top.aspx"))
-        For Each page In {"SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate", "editor_smile"}
+        For Each page In {"SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
             Assert.Contains("href=""/Admin/" & page & ".aspx"" target=""main""", menu)
         Next
     End Sub
@@ -187,12 +187,6 @@ Public Class Part4SkinTests
         Assert.True(New FileInfo(Part4Site.DbPath).Length < before)
     End Sub
 
-    <Fact>
-    Public Sub TheSmileyPickerHandsAClickedSmileyToTheEditor()
-        Dim page = New Web().Get(Url("editor_smile.aspx"))
-        Assert.Contains("window.opener.InsertSmile(s)", page)
-        Assert.Matches("onclick=""return pick\(this.innerHTML\)"">&#x1F600;</a>", page)
-    End Sub
     <Fact>
     Public Sub SkinsAndTheirTemplatesAreAddedEditedAndDeleted()
         Dim web = SignIn(), name = Unique("k")

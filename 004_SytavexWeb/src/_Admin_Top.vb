@@ -593,7 +593,6 @@ Partial Public Class _Admin_Top
         Response.Write("<a href=""/Admin/DBConfig.aspx"" target=""main"">Database settings</a> | ")
         Response.Write("<a href=""/Admin/DBManage.aspx"" target=""main"">Back up and compact</a> | ")
         Response.Write("<a href=""/Admin/DBUpdate.aspx"" target=""main"">Database upgrade</a> | ")
-        Response.Write("<a href=""/Admin/editor_smile.aspx"" target=""main"">Smileys</a> | ")
         Response.Write("<a href=""/Admin/LoginOut.aspx"" target=""_top"">Sign out</a>")
         Response.Write("</body></html>")
     End Sub

@@ -1,1 +1,0 @@
-<%@ Page AutoEventWireup="false" Inherits="Sytavex.Web._Admin_editor_smile" %>
