@@ -47,7 +47,7 @@ Namespace ADODB
                     cmd.Parameters.Add(New SqliteParameter With {.Value = ToDb(v)})
                 Next
                 Using r = cmd.ExecuteReader()
-                    If r.FieldCount > 0 Then rs.Load(r, Me, Sql)
+                    If r.FieldCount > 0 Then rs.Load(r)
                     Affected = r.RecordsAffected
                 End Using
             End Using
@@ -79,22 +79,19 @@ Namespace ADODB
     Public Class ConnectionClass : Inherits Connection : End Class
 
     Public Class Recordset
-        Private Conn As Connection, Table As String, Editable As Boolean, Opened As Boolean
+        Private Opened As Boolean
         Private ReadOnly Names As New List(Of String), Rows As New List(Of Object())
-        Private ReadOnly Edits As New Dictionary(Of Integer, Object)
-        Private Pos As Integer, Adding As Boolean
+        Private Pos As Integer
         Public PageSize = 10
 
-        ' LockType 1 is read-only; 2 and 3 allow AddNew, Update and Delete.
+        ' Read-only whatever the LockType: the code changes rows through SQL.
         Public Sub Open(ByVal Source, ByVal ActiveConnection, Optional ByVal CursorType = 0, Optional ByVal LockType = 1, Optional ByVal Options = -1)
             DirectCast(ActiveConnection, Connection).Run(Source, Nothing, Nothing, Me)
-            Editable = LockType > 1
         End Sub
 
-        Friend Sub Load(ByVal r As SqliteDataReader, ByVal c As Connection, ByVal Sql As String)
-            Conn = c : Opened = True : Editable = False : Pos = 0 : Adding = False
-            Names.Clear() : Rows.Clear() : Edits.Clear()
-            Table = Regex.Match(Sql, "\bFROM\s+(\[[^\]]+\]|\w+)", RegexOptions.IgnoreCase).Groups(1).Value.Trim("["c, "]"c)
+        Friend Sub Load(ByVal r As SqliteDataReader)
+            Opened = True : Pos = 0
+            Names.Clear() : Rows.Clear()
             For i = 0 To r.FieldCount - 1
                 Names.Add(r.GetName(i))
             Next
@@ -186,17 +183,10 @@ Namespace ADODB
         End Property
 
         ' rs("name") and rs(0): the value of the field in the current record.
-        Default Public Property Item(ByVal Index)
+        Default Public ReadOnly Property Item(ByVal Index)
             Get
-                Dim i = Ordinal(Index)
-                If Edits.ContainsKey(i) Then Return Edits(i)
-                Return Current()(i)
+                Return Current()(Ordinal(Index))
             End Get
-            Set(ByVal value)
-                CheckEditable()
-                Current()
-                Edits(Ordinal(Index)) = value
-            End Set
         End Property
 
         Friend ReadOnly Property FieldCount As Integer
@@ -222,49 +212,6 @@ Namespace ADODB
         Private Function Current() As Object()
             If BOF OrElse EOF Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
             Return Rows(Pos)
-        End Function
-
-        Private Sub CheckEditable()
-            If Not Editable Then Throw New InvalidOperationException("Current Recordset does not support updating. This may be a limitation of the provider, or of the selected locktype.")
-        End Sub
-
-        Public Sub AddNew()
-            CheckEditable()
-            Rows.Add(Names.Select(Function(n) CObj(DBNull.Value)).ToArray())
-            Pos = Rows.Count - 1
-            Adding = True
-            Edits.Clear()
-        End Sub
-
-        ' A new record is inserted into the table of the SELECT and read back (its new key and
-        ' defaults); an existing one is updated by the table's primary key.
-        Public Sub Update()
-            CheckEditable()
-            Dim row = Current()
-            Dim cols = Edits.Keys.Select(Function(i) "[" & Names(i) & "]").ToList()
-            If Adding Then
-                Conn.Run("INSERT INTO [" & Table & "] (" & String.Join(",", cols) & ") VALUES (" & String.Join(",", cols.Select(Function(c) "?")) & ")", Edits.Values, Nothing)
-                Dim back = Conn.Run("SELECT * FROM [" & Table & "] WHERE rowid=last_insert_rowid()", Nothing, Nothing)
-                For i = 0 To Names.Count - 1
-                    Dim j = back.Find(Names(i))
-                    If j >= 0 Then row(i) = back.Rows(0)(j) Else If Edits.ContainsKey(i) Then row(i) = Edits(i)
-                Next
-            ElseIf Edits.Count > 0 Then
-                Dim key = PrimaryKey()
-                Conn.Run("UPDATE [" & Table & "] SET " & String.Join(",", cols.Select(Function(c) c & "=?")) & " WHERE [" & key & "]=?", Edits.Values.Concat({row(Ordinal(key))}), Nothing)
-                For Each e In Edits
-                    row(e.Key) = e.Value
-                Next
-            End If
-            Edits.Clear()
-            Adding = False
-        End Sub
-
-        Private Function PrimaryKey() As String
-            For Each col In Conn.Run("PRAGMA table_info([" & Table & "])", Nothing, Nothing).Rows
-                If CInt(col(5)) > 0 Then Return CStr(col(1))
-            Next
-            Throw New InvalidOperationException("Table " & Table & " has no primary key to update by.")
         End Function
     End Class
 
@@ -305,13 +252,10 @@ Namespace ADODB
             End Get
         End Property
 
-        Public Property Value
+        Public ReadOnly Property Value
             Get
                 Return Rs(I)
             End Get
-            Set(ByVal v)
-                Rs(I) = v
-            End Set
         End Property
     End Class
 

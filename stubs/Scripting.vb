@@ -12,11 +12,9 @@ Namespace Scripting
             Return New TextStream(New IO.StreamWriter(FileName, False, Encoding(Unicode)))
         End Function
 
-        ' IOMode 1 reads, 2 writes, 8 appends; Format -1 is Unicode.
-        Public Function OpenTextFile(ByVal FileName, Optional ByVal IOMode = 1, Optional ByVal Create = False, Optional ByVal Format = 0) As TextStream
-            If IOMode = 1 Then Return New TextStream(New IO.StreamReader(CStr(FileName), Encoding(Format = -1)))
-            If Not Create AndAlso Not IO.File.Exists(FileName) Then Throw New IO.FileNotFoundException("File not found: " & FileName)
-            Return New TextStream(New IO.StreamWriter(FileName, IOMode = 8, Encoding(Format = -1)))
+        ' Opens the file for reading (IOMode 1), the one mode the code uses.
+        Public Function OpenTextFile(ByVal FileName) As TextStream
+            Return New TextStream(New IO.StreamReader(CStr(FileName), Encoding(False)))
         End Function
 
         Private Shared Function Encoding(ByVal Unicode As Boolean) As Text.Encoding
