@@ -38,12 +38,18 @@ Public Class Part4AdminTests
         Assert.Matches("<td>\d+</td><td>" & Part4Site.AdminName & "</td><td>[1-9]", web.Get(Web.Part4 & "/Admin/AdminList.aspx"))
     End Sub
 
+    ' Every guarded page of part 4 (RotType for the catalog pages).
     <Fact>
     Public Sub EveryAdminPageSendsAVisitorWithoutCookiesAway()
         Part4Site.EnsureInstalled()
         Dim web As New Web()
-        For Each page In {"Top", "AdminList", "AdminAdd", "AdminEdit", "AdminUpdate", "AdminEditPW", "RedirectPage"}
-            Assert.Contains(Refused, web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1"))
+        For Each page In {"Top", "AdminList", "AdminAdd", "AdminEdit", "AdminUpdate", "AdminEditPW", "RedirectPage",
+                          "CatalogList", "CatalogAdd", "CatalogEdit", "CatalogUpdate", "CatalogOrder", "CatalogCOrder", "CatalogNOrder",
+                          "InfoList", "InfoAdd", "InfoUpdate", "ProShowList", "ProShowAdd", "ProShowEdit", "ProShowUpdate", "ProImage", "JobList", "JobAdd", "JobEdit", "JobApplyList", "JobApplyShow",
+                          "LinkList", "LinkClass", "LinkUpdate", "ADItem", "ADUpdate", "Vote", "VoteUpdate", "FeedClassList", "FeedClassAdd", "FeedClassEdit", "FeedList", "FeedInfoList", "CommentDel", "MailList", "MailListClass", "MailListUpdate",
+                          "MemberList", "MemberAdd", "MemberEdit", "MemberUpdate", "MemberLevel", "MemberLevelAdd", "MemberConfig", "MemberMessageList", "MemberMessage", "MemberMessageEdit", "OrderList", "OrderShow",
+                          "SkinList", "SkinAdd", "SkinEdit", "SkinClassAdd", "SkinClassEdit", "Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "ExtClassUpdate", "Keyword", "KeywordUpdate", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
+            Assert.Contains(Refused, web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1&RotType=7"))
         Next
     End Sub
 

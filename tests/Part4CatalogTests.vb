@@ -47,14 +47,6 @@ Public Class Part4CatalogTests
     End Sub
 
     <Fact>
-    Public Sub EveryCatalogPageSendsAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        For Each page In {"CatalogList", "CatalogAdd", "CatalogEdit", "CatalogUpdate", "CatalogOrder", "CatalogCOrder", "CatalogNOrder"}
-            Assert.Contains("location.href='/Default.aspx'", New Web().Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1&RotType=7"))
-        Next
-    End Sub
-
-    <Fact>
     Public Sub TheMenuLinksTheListWhichShowsEachChildUnderItsParent()
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), a = Name(), b = Name()

@@ -7,7 +7,6 @@ Imports System.Text.RegularExpressions
 Public Class Part4ContentTests
     Private Shared ReadOnly WebRoot As String = Path.GetDirectoryName(Path.GetDirectoryName(Part4Site.DbPath))
     Private Shared ReadOnly HtmlDir As String = Path.Combine(WebRoot, "html")
-    Private Const Refused = "location.href='/Default.aspx'"
 
     Private Shared Function SignIn() As Web
         Dim web As New Web()
@@ -44,15 +43,6 @@ Public Class Part4ContentTests
             Return BitConverter.ToString(md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(text))).Replace("-", "").ToLower()
         End Using
     End Function
-
-    <Fact>
-    Public Sub EveryContentAdminPageSendsAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"InfoList", "InfoAdd", "InfoUpdate", "ProShowList", "ProShowAdd", "ProShowEdit", "ProShowUpdate", "ProImage", "JobList", "JobAdd", "JobEdit", "JobApplyList", "JobApplyShow"}
-            Assert.Contains(Refused, web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1"))
-        Next
-    End Sub
 
     <Fact>
     Public Sub TheMenuLinksTheListsAndForms()

@@ -257,13 +257,4 @@ Public Class Part4InteractTests
         Assert.Contains("application has been sent", web.Post(url, "TrueName", name, "Email", "a@example.org", "Gender", "0", "EduLevel", "Master"))
         Assert.Equal("Clerk|0|Master", Sql("select JobName || '|' || Gender || '|' || EduLevel from Sytavex_JobApply where TrueName='" & name & "'"))
     End Sub
-
-    <Fact>
-    Public Sub TheAdminPagesSendAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"LinkList", "LinkClass", "LinkUpdate", "ADItem", "ADUpdate", "Vote", "VoteUpdate", "FeedClassList", "FeedClassAdd", "FeedClassEdit", "FeedList", "FeedInfoList", "CommentDel", "MailList", "MailListClass", "MailListUpdate"}
-            Assert.Contains("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1"))
-        Next
-    End Sub
 End Class

@@ -29,15 +29,6 @@ Public Class Part4MemberTests
     End Function
 
     <Fact>
-    Public Sub EveryMemberAndOrderPageSendsAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"MemberList", "MemberAdd", "MemberEdit", "MemberUpdate", "MemberLevel", "MemberLevelAdd", "MemberConfig", "MemberMessageList", "MemberMessage", "MemberMessageEdit", "OrderList", "OrderShow"}
-            Assert.Contains("location.href='/Default.aspx'", web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1"))
-        Next
-    End Sub
-
-    <Fact>
     Public Sub MembersAreAddedListedEditedLockedAndDeletedAndATakenNameIsRefused()
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), name = NewName("m"), url = Web.Part4 & "/Admin/MemberUpdate.aspx"

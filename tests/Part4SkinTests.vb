@@ -5,8 +5,6 @@ Imports System.Text.RegularExpressions
 ' classes, keyword links, language strings, mail, filter and service-number settings, and the
 ' database file (settings, backup, restore, compact).
 Public Class Part4SkinTests
-    Private Const Refused = "location.href='/Default.aspx'"
-
     Private Shared Function SignIn() As Web
         Part4Site.EnsureInstalled()
         Dim web As New Web()
@@ -54,15 +52,6 @@ Public Class Part4SkinTests
             Return New Mono.Data.Sqlite.SqliteCommand(text, conn).ExecuteScalar()
         End Using
     End Function
-
-    <Fact>
-    Public Sub EveryPageOfThisPartSendsAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"SkinList", "SkinAdd", "SkinEdit", "SkinClassAdd", "SkinClassEdit", "Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "ExtClassUpdate", "Keyword", "KeywordUpdate", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
-            Assert.Contains(Refused, web.Get(Url(page & ".aspx?ID=1")))
-        Next
-    End Sub
 
     <Fact>
     Public Sub TheMenuLinksThePagesOfThisPart()
