@@ -43,12 +43,14 @@ Public Class Part3AdminTests
         Sql("delete from SytaVex_News where ID=" & news)
     End Sub
 
+    ' Every guarded page of part 3.
     <Fact>
     Public Sub TheGuardRefusesAVisitorWithoutASignInOrWithAForgedCode()
         Part3Site.EnsureInstalled()
         Dim web As New Web()
-        For Each page In {"Admin_Index", "Admin_Index_Left", "SysCome", "AdminList", "AdminEdit", "ManageLog"}
-            Assert.Contains(Refused, web.Get(Web.Part3 & "/System/" & page & ".aspx"))
+        For Each page In {"Admin_Index", "Admin_Index_Left", "SysCome", "AdminList", "AdminEdit", "ManageLog",
+                          "NewsList", "NewsEdit", "NewsSort", "ImageList", "ImageEdit", "ImageSort", "VideoList", "VideoEdit", "VideoSort", "AboutList", "AboutEdit", "BlockList", "BlockEdit", "FlashNavList", "FlashNavEdit", "RotationEdit?Result=List", "SelectSort?Datafrom=News", "FlashSort?Datafrom=About", "List", "DelContent", "Search", "Admin_Data", "SetSite", "ModifyTemplate", "MessageList", "MessageEdit?Result=1&ID=1"}
+            Assert.Contains(Refused, web.Get(Web.Part3 & "/System/" & Replace(page, "?", ".aspx?") & If(page.Contains("?"), "", ".aspx")))
         Next
         web.Cookies.Add(New Cookie("FlashAdmin", "CompanyAdminName=admin&LoginCode=forged", "/", "127.0.0.1"))
         Assert.Contains(Refused, web.Get(Web.Part3 & "/System/AdminList.aspx"))

@@ -277,13 +277,4 @@ Public Class Part3ContentTests
         Assert.NotEqual("", Sql("select ifnull(mReplyTime,'') || '' from SytaVex_Message where ID=?", id))
         Sql("delete from SytaVex_Message where ID=?", id)
     End Sub
-
-    <Fact>
-    Public Sub EveryContentPageSendsAVisitorWithoutASignInToTheSignInForm()
-        Part3Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"NewsList", "NewsEdit", "NewsSort", "ImageList", "ImageEdit", "ImageSort", "VideoList", "VideoEdit", "VideoSort", "AboutList", "AboutEdit", "BlockList", "BlockEdit", "FlashNavList", "FlashNavEdit", "RotationEdit?Result=List", "SelectSort?Datafrom=News", "FlashSort?Datafrom=About", "List", "DelContent", "Search", "Admin_Data", "SetSite", "ModifyTemplate", "MessageList", "MessageEdit?Result=1&ID=1"}
-            Assert.Contains("location.href='/System/Admin_Login.aspx'", web.Get(Web.Part3 & "/System/" & Replace(page, "?", ".aspx?") & If(page.Contains("?"), "", ".aspx")))
-        Next
-    End Sub
 End Class
