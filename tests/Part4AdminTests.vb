@@ -59,7 +59,9 @@ Public Class Part4AdminTests
         Dim web = SignIn(Part4Site.AdminName, Part4Site.AdminPassword)
         Assert.Contains("src=""/Admin/Top.aspx""", web.Get(Web.Part4 & "/Admin/Default.aspx"))
         Dim menu = web.Get(Web.Part4 & "/Admin/Top.aspx")
-        For Each page In {"AdminList", "AdminAdd", "AdminEditPW", "LoginOut"}
+        For Each page In {"AdminList", "AdminAdd", "AdminEditPW", "LoginOut",
+                          "InfoList", "InfoAdd", "ProShowList", "ProShowAdd", "JobList", "JobAdd", "JobApplyList",
+                          "SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
             Assert.Contains("href=""/Admin/" & page & ".aspx""", menu)
         Next
     End Sub

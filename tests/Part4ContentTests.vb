@@ -45,15 +45,6 @@ Public Class Part4ContentTests
     End Function
 
     <Fact>
-    Public Sub TheMenuLinksTheListsAndForms()
-        Part4Site.EnsureInstalled()
-        Dim menu = SignIn().Get(Web.Part4 & "/Admin/Top.aspx")
-        For Each page In {"InfoList", "InfoAdd", "ProShowList", "ProShowAdd", "JobList", "JobAdd", "JobApplyList"}
-            Assert.Contains("href=""/Admin/" & page & ".aspx""", menu)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub ArticlesAreAddedEditedAndDeletedAndEachSaveRegeneratesTheirPages()
         Part4Site.EnsureInstalled()
         Dim web = SignIn(), fname = Name(), cid = AddCatalog(fname), title = Name()

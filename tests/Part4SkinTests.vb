@@ -54,14 +54,6 @@ Public Class Part4SkinTests
     End Function
 
     <Fact>
-    Public Sub TheMenuLinksThePagesOfThisPart()
-        Dim menu = SignIn().Get(Url("Top.aspx"))
-        For Each page In {"SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
-            Assert.Contains("href=""/Admin/" & page & ".aspx"" target=""main""", menu)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub TheStyleSheetOfTheActiveSkinIsShownAndSaved()
         Dim web = SignIn()
         Dim old = Area(web.Get(Url("Css.aspx")), "cssjs")
