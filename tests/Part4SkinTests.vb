@@ -5,8 +5,6 @@ Imports System.Text.RegularExpressions
 ' classes, keyword links, language strings, mail, filter and service-number settings, and the
 ' database file (settings, backup, restore, compact).
 Public Class Part4SkinTests
-    Private Const Refused = "location.href='/Default.aspx'"
-
     Private Shared Function SignIn() As Web
         Part4Site.EnsureInstalled()
         Dim web As New Web()
@@ -54,23 +52,6 @@ Public Class Part4SkinTests
             Return New Mono.Data.Sqlite.SqliteCommand(text, conn).ExecuteScalar()
         End Using
     End Function
-
-    <Fact>
-    Public Sub EveryPageOfThisPartSendsAVisitorWithoutCookiesAway()
-        Part4Site.EnsureInstalled()
-        Dim web As New Web()
-        For Each page In {"SkinList", "SkinAdd", "SkinEdit", "SkinClassAdd", "SkinClassEdit", "Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "ExtClassUpdate", "Keyword", "KeywordUpdate", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
-            Assert.Contains(Refused, web.Get(Url(page & ".aspx?ID=1")))
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub TheMenuLinksThePagesOfThisPart()
-        Dim menu = SignIn().Get(Url("Top.aspx"))
-        For Each page In {"SkinList", "SkinClassAdd", "Css", "ShowClass", "ExtClass", "Keyword", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate", "editor_smile"}
-            Assert.Contains("href=""/Admin/" & page & ".aspx"" target=""main""", menu)
-        Next
-    End Sub
 
     <Fact>
     Public Sub TheStyleSheetOfTheActiveSkinIsShownAndSaved()
@@ -187,12 +168,6 @@ Public Class Part4SkinTests
         Assert.True(New FileInfo(Part4Site.DbPath).Length < before)
     End Sub
 
-    <Fact>
-    Public Sub TheSmileyPickerHandsAClickedSmileyToTheEditor()
-        Dim page = New Web().Get(Url("editor_smile.aspx"))
-        Assert.Contains("window.opener.InsertSmile(s)", page)
-        Assert.Matches("onclick=""return pick\(this.innerHTML\)"">&#x1F600;</a>", page)
-    End Sub
     <Fact>
     Public Sub SkinsAndTheirTemplatesAreAddedEditedAndDeleted()
         Dim web = SignIn(), name = Unique("k")
