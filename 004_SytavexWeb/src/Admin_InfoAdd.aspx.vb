@@ -90,12 +90,7 @@ Partial Public Class _Admin_InfoAdd
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>" & If(edit, "Edit article", "Add article") & "</title></head><body>")
         Response.Write("<form method=""post"" action=""InfoUpdate.aspx?Action=" & If(edit, "Edit&amp;ID=" & i, "Add") & """><table>")
         Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
-        Do While Not rs_c.EOF
-            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
-            rs_c.MoveNext()
-        Loop
-        rs_c.Close()
+        Response.Write(ASPX_Admin_Function.CatalogOptions(cid))
         Response.Write("</select></td></tr>")
         Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
         Response.Write(row("Title", "Title") & row("TitStyle", "Title style") & row("Author", "Author") & row("Source", "Source"))

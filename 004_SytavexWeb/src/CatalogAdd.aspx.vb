@@ -99,12 +99,7 @@ Public Class _Admin_CatalogAdd
         boardnum = Val(Request.QueryString("MainID"))
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Add catalog</title></head><body>")
         Response.Write("<form method=""post"" action=""CatalogUpdate.aspx?RotType=1""><p>Parent: <select name=""checkboxid""><option value=""0"">(top level)</option>")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
-        Do While Not rs_c.EOF
-            Response.Write("<option value=""" & rs_c("ID") & """" & IIf(rs_c("ID") = boardnum, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
-            rs_c.MoveNext()
-        Loop
-        rs_c.Close()
+        Response.Write(ASPX_Admin_Function.CatalogOptions(boardnum))
         Response.Write("</select></p>")
         ' 名称, 标签, 默认值; 是否项填 1(是)或 0(否)
         Dim fields = {{"title", "Title", ""}, {"enname", "English name", ""}, {"titstyle", "Title style", ""}, {"filename", "File name", ""}, {"filetype", "File type", FNExtName}, _

@@ -103,12 +103,7 @@ Partial Public Class _Admin_InfoList
         KeyWord = Trim(Request.QueryString("KeyWord") & "")
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Articles</title></head><body>")
         Response.Write("<form method=""get"" action=""InfoList.aspx"">Catalog <select name=""cid""><option value=""0"">All</option>")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
-        Do While Not rs_c.EOF
-            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
-            rs_c.MoveNext()
-        Loop
-        rs_c.Close()
+        Response.Write(ASPX_Admin_Function.CatalogOptions(cid))
         Response.Write("</select> Title <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></form>")
         Response.Write("<p><a href=""InfoAdd.aspx?cid=" & cid & """>Add article</a></p>")
         Dim cmd = CreateObject("ADODB.Command")

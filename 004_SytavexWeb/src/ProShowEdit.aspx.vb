@@ -112,12 +112,7 @@ End Sub
         Response.Write("<p><a href=""ProImage.aspx?ID=" & i & """>Images of this product</a></p>")
         Response.Write("<form method=""post"" action=""ProShowUpdate.aspx?Action=Edit&amp;ID=" & i & """><table>")
         Response.Write("<tr><td>Catalog</td><td><select name=""ParentID"">")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
-        Do While Not rs_c.EOF
-            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = rs("ParentID"), " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
-            rs_c.MoveNext()
-        Loop
-        rs_c.Close()
+        Response.Write(ASPX_Admin_Function.CatalogOptions(rs("ParentID")))
         Response.Write("</select></td></tr>")
         Dim row = Function(name, label) "<tr><td>" & label & "</td><td><input type=""text"" name=""" & name & """ value=""" & v(name) & """ /></td></tr>"
         Response.Write(row("Title", "Name") & row("TitStyle", "Name style") & row("CodeID", "Code") & row("Price", "Price") & row("MPrice", "Member price"))

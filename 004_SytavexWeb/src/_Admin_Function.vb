@@ -251,4 +251,14 @@ Public Class _Admin_Function
         End If
         showcount = cmd.Execute()(0)
     End Function
+    '栏目下拉框的各项: 按后台排定的次序(ShowOrders), 编号为 selected 的一项选中
+    Public Function CatalogOptions(ByVal selected)
+        Dim rs = Sytavex_Net_Host_Class_Object.Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
+        CatalogOptions = ""
+        Do While Not rs.EOF
+            CatalogOptions = CatalogOptions & "<option value=""" & rs("ID") & """" & If(rs("ID") = selected, " selected=""selected""", "") & ">" & HttpUtility.HtmlEncode(rs("title") & "") & "</option>"
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Function
 End Class

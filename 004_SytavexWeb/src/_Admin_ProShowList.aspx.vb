@@ -584,12 +584,7 @@ Partial Public Class _Admin_ProShowList
         KeyWord = Trim(Request.QueryString("KeyWord") & "")
         Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Products</title></head><body>")
         Response.Write("<form method=""get"" action=""ProShowList.aspx"">Catalog <select name=""cid""><option value=""0"">All</option>")
-        rs_c = Conn.Execute("select ID,title from sytavex_catalog order by MainID,ShowOrders,ID")
-        Do While Not rs_c.EOF
-            Response.Write("<option value=""" & rs_c("ID") & """" & If(rs_c("ID") = cid, " selected=""selected""", "") & ">" & Server.HtmlEncode(rs_c("title") & "") & "</option>")
-            rs_c.MoveNext()
-        Loop
-        rs_c.Close()
+        Response.Write(ASPX_Admin_Function.CatalogOptions(cid))
         Response.Write("</select> Name <input type=""text"" name=""KeyWord"" value=""" & Server.HtmlEncode(KeyWord) & """ /> <input type=""submit"" value=""Search"" /></form>")
         Response.Write("<p><a href=""ProShowAdd.aspx?cid=" & cid & """>Add product</a></p>")
         Dim cmd = CreateObject("ADODB.Command")
