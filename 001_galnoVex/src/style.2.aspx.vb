@@ -235,6 +235,7 @@ Partial Public Class style_aspx
         markup = ConcatObjects(markup, list68)
         markup = ConcatObjects(markup, StringTable.Literals.GetText(23416))
         markup = ConcatObjects(markup, list69)
+        markup = ConcatObjects(markup, list70)
         markup = ConcatObjects(markup, StringTable.Literals.GetText(23524))
         markup = ConcatObjects(markup, list50)
         markup = ConcatObjects(markup, StringTable.Literals.GetText(23646))
