@@ -2,7 +2,7 @@ Partial Class style_aspx
     Inherits System.Web.UI.Page
 
     ''' <summary>
-    ''' Returns True only when the request carries a numeric style id no greater than the last
+    ''' Returns True only when the request carries a numeric style id from 0 to the last
     ''' index of the style list. In that case it also copies every field of that style into the
     ''' page values. Otherwise it writes the error message and returns False.
     ''' </summary>
@@ -24,7 +24,7 @@ Partial Class style_aspx
             ' This compares the id against the upper bound of dimension 1 with "<= 0", so the
             ' last index itself is accepted. For example, with an upper bound of 5, id 5
             ' passes and id 6 goes to the error branch.
-            If CompareObjects(_sourceValue, GetUpperBound(DynamicRuntime.Binder.e4gWW05gi, 1), False) <= 0 Then
+            If CompareObjects(_sourceValue, 0, False) >= 0 AndAlso CompareObjects(_sourceValue, GetUpperBound(DynamicRuntime.Binder.e4gWW05gi, 1), False) <= 0 Then
                 ' Each style is stored as one delimited string. A limit of -1 keeps every
                 ' piece, and the binary compare matches the separator exactly, character for
                 ' character.
@@ -129,7 +129,7 @@ Partial Class style_aspx
         If CompareObjects(found, False, False) <> 0 Then
             result = True
         Else
-            ' This is reached for a missing, non-numeric or too-large id. The message text
+            ' This is reached for a missing, non-numeric, negative or too-large id. The message text
             ' comes from the shared string table, not from this page.
             DisposeValue(StringTable.Literals.TV5pDQq4N5(36234))
         End If
