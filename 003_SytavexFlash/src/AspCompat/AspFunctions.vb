@@ -13,20 +13,15 @@ Namespace Global.AspCompat
 
         Sub Response_Write(ByVal a)
             Dim bData() As Byte
-            Dim n As Long, i As Long
             ' Clear drops anything already buffered for this response, so only this value is sent.
             ' Flush then pushes it to the client at once.
             HttpContext.Current.Response.Clear()
             If IsArray(a) Then
                 HttpContext.Current.Response.BinaryWrite(a)
             Else
-                ' Each character becomes one byte from Asc, which uses the current ANSI code page:
+                ' The text is encoded with the current ANSI code page:
                 ' "AB" is sent as bytes 65 and 66.
-                i = Len(a.ToString())
-                For n = 1 To i
-                    ReDim Preserve bData(n - 1)
-                    bData(n - 1) = Asc(Mid(a.ToString(), n, 1))
-                Next
+                bData = Encoding.Default.GetBytes(a.ToString())
                 HttpContext.Current.Response.BinaryWrite(bData)
             End If
             HttpContext.Current.Response.Flush()
@@ -483,15 +478,15 @@ Namespace Global.AspCompat
 
             ''' <summary>
             ''' Now + n and n + Now move the current time by n days, fractions included, so 0.5 is
-            ''' twelve hours later. Only Now - n exists for subtraction. The time is read at each
-            ''' evaluation; Instance holds none.
+            ''' twelve hours later; a date n counts as its serial day number. Only Now - n exists for
+            ''' subtraction. The time is read at each evaluation; Instance holds none.
             ''' </summary>
             Public Shared Operator +(ByVal a As NowOffset, ByVal b As Object) As Date
-                Return Now.AddDays(CDbl(b))
+                Return Now.AddDays(If(TypeOf b Is Date, CDate(b).ToOADate(), CDbl(b)))
             End Operator
 
             Public Shared Operator +(ByVal a As Object, ByVal b As NowOffset) As Date
-                Return Now.AddDays(CDbl(a))
+                Return Now.AddDays(If(TypeOf a Is Date, CDate(a).ToOADate(), CDbl(a)))
             End Operator
 
             Public Shared Operator -(ByVal a As NowOffset, ByVal b As Object) As Date
