@@ -252,7 +252,7 @@ Partial Public Class _System_CheckAdmin
 #Region "是否启动网站管理密码"
     Private Function IsEnableSiteManageCode()
         If EnableSiteManageCode = "" Then EnableSiteManageCode = False
-        IsEnableSiteManageCode = False
+        IsEnableSiteManageCode = EnableSiteManageCode
     End Function
 #End Region
 #Region "输出错误信息"
@@ -317,7 +317,7 @@ Partial Public Class _System_CheckAdmin
     Function CareXSS(str)
         str = Replace(str, "<", "&lt;")
         str = Replace(str, ">", "&gt;")
-        str = Replace(str, "'", "&squot;")
+        str = Replace(str, "'", "&#39;")
         CareXSS = str
     End Function
 #End Region
