@@ -117,7 +117,7 @@ Public ASPX_Admin_Function as _Admin_Function
 
     Public Shared ReadOnly Property [BASE_64_CHARACTERS] As Object
         Get
-            [BASE_64_CHARACTERS] = "ABCDEFGHIJKLMNOPQRSTYVWXZabcdefghiklmnopqrstyvwxz0123456789+/"
+            [BASE_64_CHARACTERS] = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz0123456789+/"
         End Get
     End Property
     #End Region
