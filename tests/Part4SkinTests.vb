@@ -56,7 +56,8 @@ Public Class Part4SkinTests
     <Fact>
     Public Sub TheStyleSheetOfTheActiveSkinIsShownAndSaved()
         Dim web = SignIn()
-        Dim old = Area(web.Get(Url("Css.aspx")), "cssjs")
+        Dim page = web.Get(Url("Css.aspx")), old = Area(page, "cssjs")
+        Assert.Contains("body{font-family:Arial, Helvetica, sans-serif;font-size:12px;}", page.Substring(0, page.IndexOf("</head>")))
         Dim css = "<style type=""text/css"">body{color:#" & Unique("").Substring(0, 6) & "}</style>"
         Assert.Contains("Saved.", web.Post(Url("CssUpdate.aspx"), "cssjs", css))
         Assert.Equal(css, Area(web.Get(Url("Css.aspx")), "cssjs"))

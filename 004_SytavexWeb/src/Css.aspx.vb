@@ -1043,7 +1043,7 @@ Response.Write ("*{" & csscontent &vbCrLf)
 ' it whatever its position.
 Response.Write ("	margin:0;padding:0;" & csscontent &vbCrLf)
 Response.Write ("}" & csscontent &vbCrLf)
-Response.Write ("body{font-family:Arial, Helvetica, sans-serif;fontsize:12px;}" & csscontent &vbCrLf)
+Response.Write ("body{font-family:Arial, Helvetica, sans-serif;font-size:12px;}" & csscontent &vbCrLf)
 Response.Write ("#bao{" & csscontent &vbCrLf)
 ' With the 1px border on both sides the outer width of #bao is 600 + 1 + 1 = 602px.
 Response.Write ("	width:600px;" & csscontent &vbCrLf)
@@ -1132,7 +1132,9 @@ End Sub
 		ASPX_Admin_Admin.Sytavex_Net_Page_Init()
 		ASPX_Admin_Function.Sytavex_Net_Page_Init()
 		ASPX_Inc_ConfigSetting.Sytavex_Net_Page_Init()
-		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Site style sheet</title></head><body><h3>Style sheet of the active skin</h3>")
+		Response.Write("<html><head>" & _Inc_Const.Charsetutf8 & "<title>Site style sheet</title>")
+		Call style()
+		Response.Write("</head><body><h3>Style sheet of the active skin</h3>")
 		Response.Write("<form method=""post"" action=""CssUpdate.aspx""><p><textarea name=""cssjs"" rows=""25"" cols=""100"">" & Server.HtmlEncode(show_cssjs & "") & "</textarea></p>")
 		Response.Write("<p><input type=""submit"" value=""Save"" /></p></form></body></html>")
 		' With On Error Resume Next any error raised by CloseConn or by an unload call is skipped
