@@ -16,7 +16,6 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' </summary>
         Public Sub UcPByBuvZf(ByVal a As Object)
             Dim bytes() As Byte
-            Dim index As Long, length As Long
             Dim isBinary As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3336) Then
                 Exit Sub
@@ -28,15 +27,8 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             If isBinary Then
                 WriteBinary(GetResponse(GetContext()), CType(a, Byte()))
             Else
-                ' Text is sent one byte per character, with no encoding step. Each character
-                ' becomes its code in the current ANSI code page.
-                length = StringLength(a.ToString())
-                For index = 1 To length
-                    ReDim Preserve bytes(CInt(index - 1))
-                    ' CByte throws OverflowException when Asc gives a value outside 0 to 255, as
-                    ' it can for characters the code page stores in two bytes.
-                    bytes(CInt(index - 1)) = CByte(AscCode(MidText(a.ToString(), CInt(index), 1)))
-                Next
+                ' Text is encoded with the current ANSI code page.
+                bytes = Encoding.Default.GetBytes(a.ToString())
                 WriteBinary(GetResponse(GetContext()), bytes)
             End If
             ' Flush pushes the bytes out now, but later code can still write to the response.
@@ -530,7 +522,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         Public Function wpXBCOBtLC(Optional ByVal a As String = "") As Object
             Dim result As Object
             Dim check As Boolean
-            check = GetItem(GetServerVariables(GetRequest(GetContext())), a) Is Nothing
+            check = CompareText(a, "", False) <> 0 AndAlso GetItem(GetServerVariables(GetRequest(GetContext())), a) Is Nothing
             If check Then
                 result = ""
                 Return result
@@ -1306,11 +1298,11 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             End Sub
 
             Public Shared Function op_Addition(ByVal a As Object, ByVal b As Date) As Date
-                Return CurrentTime().AddDays(ToDouble(b))
+                Return CurrentTime().AddDays(b.ToOADate())
             End Function
 
             Public Shared Function op_Addition(ByVal a As Date, ByVal b As Object) As Date
-                Return CurrentTime().AddDays(ToDouble(a))
+                Return CurrentTime().AddDays(a.ToOADate())
             End Function
 
             ''' <summary>
