@@ -6,15 +6,15 @@ Imports System.Web
 Imports System.Xml
 Imports Microsoft.VisualBasic.CompilerServices
 
-Namespace Global.TbWYrKbrjj5n8E6l5t
-    Partial Module dPmliPWLXbQS8Fh7sc
-        Public DC5BqNZa1K As Object
+Namespace Global.AspCompat
+    Partial Module AspFunctions
+        Public Options As Object
 
         ''' <summary>
         ''' Sends a as the whole response body and flushes it. The response stays open. A value for
         ''' which IsArray is true must be a Byte() or the cast throws.
         ''' </summary>
-        Public Sub UcPByBuvZf(ByVal a As Object)
+        Public Sub Response_Write(ByVal a As Object)
             Dim bytes() As Byte
             Dim isBinary As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3336) Then
@@ -39,7 +39,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Redirects to a. When the first character of a matches the looked-up prefix
         ''' (case-sensitive), a is appended to the current request path first.
         ''' </summary>
-        Public Sub aRjBENOjwt(ByVal a As Object)
+        Public Sub Response_Redirect(ByVal a As Object)
             Dim matches As Boolean
             matches = CompareText(LeftText(ToText(a), 1), PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.tHI38J5O5Q(1266824), False) = 0
             If matches Then
@@ -56,7 +56,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Splits text a on b into an Object array. The defaults give no delimiter, no limit (-1)
         ''' and binary, case-sensitive matching (0).
         ''' </summary>
-        Public Function lXABM8oR7R(ByVal a As Object, Optional ByVal b As Object = "", Optional ByVal c As Object = -1, Optional ByVal d As Object = 0) As Object
+        Public Function Test2(ByVal a As Object, Optional ByVal b As Object = "", Optional ByVal c As Object = -1, Optional ByVal d As Object = 0) As Object
             Dim parts As Object
             Dim index As Long, upper As Long
             Dim items() As Object
@@ -86,7 +86,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' True only when the VarType name of a equals the looked-up name. No conversion is tried.
         ''' </summary>
-        Public Function w0ABZk5FXl(ByVal a As Object) As Object
+        Public Function IsEmpty(ByVal a As Object) As Object
             Dim result As Object
             Dim matches As Boolean
             matches = CompareText(GetVarType(GetValue(a)).ToString(), PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.tHI38J5O5Q(1266880), False) = 0
@@ -102,7 +102,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Returns Nothing for two VarType names and for Nothing. Five other VarType names come
         ''' back as a unchanged. Anything else goes through CStr.
         ''' </summary>
-        Public Function wP4Bwjbmgt(ByVal a As Object) As Object
+        Public Function CStrA(ByVal a As Object) As Object
             Dim result As Object
             Dim matches As Boolean
             If Not PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3344) Then
@@ -125,7 +125,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Same type split as the function above, but the empty result is "" and the pass-through
         ''' types are turned into text with ToString.
         ''' </summary>
-        Public Function zJ7B55lnkR(ByVal a As Object) As Object
+        Public Function ToStr(ByVal a As Object) As Object
             Dim result As Object
             Dim matches As Boolean
             If Not PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3348) Then
@@ -148,7 +148,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Gives 0 for two VarType names. For a third name, a is kept only when IsNumeric accepts
         ''' it, otherwise 0. Any other type is returned unchanged, without a numeric check.
         ''' </summary>
-        Public Function KiGBTnhLFM(ByVal a As Object) As Object
+        Public Function GetNumericValue(ByVal a As Object) As Object
             Dim result As Object
             Dim matches As Boolean, numeric As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3352) Then
@@ -177,7 +177,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Same rules as the function above, with its own looked-up type names.
         ''' </summary>
-        Public Function ziUBNIvOgZ(ByVal a As Object) As Object
+        Public Function GetDoubleValue(ByVal a As Object) As Object
             Dim result As Object
             Dim matches As Boolean, numeric As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3356) Then
@@ -206,7 +206,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' True only when the VarType name matches and a is not Nothing.
         ''' </summary>
-        Public Function uIKBrPbiMv(ByVal a As Object) As Boolean
+        Public Function GetBoolValue(ByVal a As Object) As Boolean
             Dim result As Boolean, matches As Boolean, missing As Boolean
             matches = CompareText(GetVarType(GetValue(a)).ToString(), PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.tHI38J5O5Q(1267188), False) = 0
             If matches Then
@@ -222,7 +222,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             Return result
         End Function
 
-        Public Function pYfBXYTd2x() As Object
+        Public Function Request_Cookies() As Object
             Return GetCookies(GetRequest(GetContext()))
         End Function
 
@@ -230,7 +230,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Returns "" when the request has no cookie named a. Otherwise it returns a member of that
         ''' cookie read with argument b.
         ''' </summary>
-        Public Function k3vBWd2E66(ByVal a As Object, ByVal b As Object) As String
+        Public Function GetCookie(ByVal a As Object, ByVal b As Object) As String
             Dim result As String
             Dim missing As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3360) Then
@@ -252,7 +252,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             Return result
         End Function
 
-        Public Function FQGBfv5wn5(ByVal a As Object) As String
+        Public Function GetCookie(ByVal a As Object) As String
             Dim result As String
             Dim missing As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3364) Then
@@ -272,7 +272,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Reads value b from the collection named a. The form is tried first and the query string
         ''' is used only when the form lookup compares unequal to "".
         ''' </summary>
-        Public Function OKMB6wMFRR(ByVal a As Object, ByVal b As Object) As String
+        Public Function RequestValue(ByVal a As Object, ByVal b As Object) As String
             Dim result As String
             Dim hasForm As Boolean
             Dim args() As Object
@@ -305,7 +305,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' the last number, and a positive one gives the next. The default of 1 means the next
         ''' number.
         ''' </summary>
-        Public Function VWPBsSfZ9I(Optional ByVal a As Object = 1) As Double
+        Public Function RandomNumeric(Optional ByVal a As Object = 1) As Double
             Dim result As Double
             Dim isDateValue As Boolean
             isDateValue = GetVarType(GetValue(a)) = VariantType.Date
@@ -324,7 +324,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' read as OLE Automation dates, one type is parsed as text, and anything else falls back
         ''' to another member call.
         ''' </summary>
-        Public Function ucTBHa3fao(ByVal a As Object) As Integer
+        Public Function getVarcharDateNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -360,7 +360,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Month part of a, with the same type routes as the day function.
         ''' </summary>
-        Public Function GiTBYx8qBf(ByVal a As Object) As Integer
+        Public Function getVarcharDateNMNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -391,7 +391,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Year part of a, with the same type routes as the day function.
         ''' </summary>
-        Public Function a7RBOXmGKO(ByVal a As Object) As Integer
+        Public Function getVarcharDateNSNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -422,7 +422,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Hour part of a, with the same type routes as the day function.
         ''' </summary>
-        Public Function Yx7BcpDLpN(ByVal a As Object) As Integer
+        Public Function getVarcharDateSFNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -454,7 +454,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Minute part of a, with the same type routes as the day function.
         ''' </summary>
-        Public Function iaZBv1g7Gq(ByVal a As Object) As Integer
+        Public Function getVarcharDateMiNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -486,7 +486,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' <summary>
         ''' Second part of a, with the same type routes as the day function.
         ''' </summary>
-        Public Function up3BhKjO6i(ByVal a As Object) As Integer
+        Public Function getVarcharDateFZNum(ByVal a As Object) As Integer
             Dim result As Integer
             Dim value As Date
             Dim matches As Boolean
@@ -519,7 +519,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Returns one server variable as text, or "" when the variable is absent. Lookup ignores
         ''' case, and a variable holding several values comes back comma-joined.
         ''' </summary>
-        Public Function wpXBCOBtLC(Optional ByVal a As String = "") As Object
+        Public Function Request_ServerVariables(Optional ByVal a As String = "") As Object
             Dim result As Object
             Dim check As Boolean
             check = CompareText(a, "", False) <> 0 AndAlso GetItem(GetServerVariables(GetRequest(GetContext())), a) Is Nothing
@@ -540,7 +540,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Escapes every character that is not a letter or digit as a hex code. Codes below 256 get
         ''' one prefix and codes from 256 up get another.
         ''' </summary>
-        Public Function wQPBt1p5G0(ByVal a As Object) As String
+        Public Function getWord(ByVal a As Object) As String
             '内容：对字符串进行Unicode编码转换
             Dim index As Integer
             Dim current As Char
@@ -607,7 +607,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Reads from the stream's current position and leaves it open. The stream is never
         ''' reassigned, so passing it ByRef changes nothing for the caller.
         ''' </summary>
-        Public Function sukB15l1x4(ByRef a As Stream) As String
+        Public Function setReadType(ByRef a As Stream) As String
             '内容：将Stream对象转换为XML并输出为字符串
             Dim result As String, xml As String
             Dim document As XmlDocument
@@ -626,7 +626,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Length of a. One type is asked through a member, arrays give their element count,
         ''' Nothing and one other type give 0, and anything else gives its text length.
         ''' </summary>
-        Public Function x85Bel3Wa3(ByVal a As Object) As Integer
+        Public Function GetLength(ByVal a As Object) As Integer
             Dim result As Integer
             Dim matches As Boolean
             If PnMKGULA0q94ZkrS0P.APTJWwZjeTMNcYEseN.Wir3A8vRSm(3404) Then
@@ -657,7 +657,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Nothing is mapped to 0 (VariantType.Empty) here. VarType itself would report Nothing as
         ''' Object.
         ''' </summary>
-        Public Function RhTBbP37bV(ByVal a As Object) As Integer
+        Public Function GetIntValue(ByVal a As Object) As Integer
             Dim result As Integer
             Dim missing As Boolean
             missing = a Is Nothing
@@ -673,7 +673,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Val reads only the leading number and skips spaces, then the sign is dropped: " -3 5x"
         ''' gives 35, and text with no leading number gives 0.
         ''' </summary>
-        Public Function NrLB7jRmF8(ByVal a As Object) As Object
+        Public Function AbsVal(ByVal a As Object) As Object
             Return AbsValue(ValueOf(GetValue(a)))
         End Function
 
@@ -681,11 +681,11 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Both overloads call DateAdd(interval, number, date). They differ only in which argument
         ''' is the date and which is the count.
         ''' </summary>
-        Public Function d1AB9BoO1j(ByVal a As Object, ByVal b As DateTime, ByVal c As Object) As DateTime
+        Public Function DateAdd(ByVal a As Object, ByVal b As DateTime, ByVal c As Object) As DateTime
             Return AddDate(a, ToDouble(c), b)
         End Function
 
-        Public Function TCqBPdmFLv(ByVal a As Object, ByVal b As Double, ByVal c As Object) As DateTime
+        Public Function DateAdd(ByVal a As Object, ByVal b As Double, ByVal c As Object) As DateTime
             Return AddDate(a, b, GetValue(c))
         End Function
 
@@ -693,7 +693,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
         ''' Builds a COM or ASP.NET object from the name in a. The name is converted, trimmed and
         ''' then matched case-sensitively against a fixed list, and the first match wins.
         ''' </summary>
-        Public Function kbXBomdodO(ByVal a As Object) As Object
+        Public Function CreateObject(ByVal a As Object) As Object
             Dim result As Object
             Dim name As String
             Dim matches As Boolean
@@ -1188,11 +1188,11 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             Return CType(request, HttpRequest).Browser
         End Function
 
-        Partial Public Class d9RHhO99AiK4YLBgFv
+        Partial Public Class EmptyValue
             ''' <summary>
             ''' Single shared instance, created in the shared constructor.
             ''' </summary>
-            Public Shared ReadOnly pmfBFCVUTJ As Object
+            Public Shared ReadOnly Instance As Object
 
             ''' <summary>
             ''' InitializeRuntime runs here and again in the instance constructor, so it runs at
@@ -1200,7 +1200,7 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             ''' </summary>
             Shared Sub New()
                 InitializeRuntime()
-                pmfBFCVUTJ = New d9RHhO99AiK4YLBgFv
+                Instance = New EmptyValue
             End Sub
 
             Public Sub New()
@@ -1284,12 +1284,12 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             End Function
         End Class
 
-        Partial Public Class v2nQ8UmQ3g0401kMUM
-            Public Shared ReadOnly zkrBJmQ22R As Object
+        Partial Public Class NowOffset
+            Public Shared ReadOnly Instance As Object
 
             Shared Sub New()
                 InitializeRuntime()
-                zkrBJmQ22R = New v2nQ8UmQ3g0401kMUM
+                Instance = New NowOffset
             End Sub
 
             Public Sub New()
@@ -1338,12 +1338,12 @@ Namespace Global.TbWYrKbrjj5n8E6l5t
             End Function
         End Class
 
-        Partial Public Class w5Wi3NNiUkSpoavNDw
-            Public Shared ReadOnly Xi9BxyYDZj As Object
+        Partial Public Class NullValue
+            Public Shared ReadOnly Instance As Object
 
             Shared Sub New()
                 InitializeRuntime()
-                Xi9BxyYDZj = New w5Wi3NNiUkSpoavNDw
+                Instance = New NullValue
             End Sub
 
             Public Sub New()
