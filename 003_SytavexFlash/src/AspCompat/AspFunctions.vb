@@ -35,12 +35,12 @@ Namespace Global.AspCompat
             HttpContext.Current.Response.Redirect(CStr(a))
         End Sub
 
-        Function Test2(ByVal a, Optional ByVal b = "", Optional ByVal c = -1, Optional ByVal d = 0)
+        Function SplitToObjects(ByVal a, Optional ByVal b = "", Optional ByVal c = -1, Optional ByVal d = 0)
             Dim obj() As Object, n As Long, list
             If a = "" Then
                 ' Empty input returns a zero-length array without calling Split.
                 list = New Object() {}
-                Test2 = list
+                SplitToObjects = list
             Else
                 ' c = -1 puts no limit on the element count and d = 0 compares delimiters as
                 ' binary. The loop copies the String array into an Object array.
@@ -49,7 +49,7 @@ Namespace Global.AspCompat
                 For n = 0 To UBound(list)
                     obj(n) = list(n)
                 Next
-                Test2 = obj
+                SplitToObjects = obj
             End If
         End Function
 

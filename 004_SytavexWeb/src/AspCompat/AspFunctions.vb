@@ -56,7 +56,7 @@ Namespace Global.AspCompat
         ''' Splits text a on b into an Object array. The defaults give no delimiter, no limit (-1)
         ''' and binary, case-sensitive matching (0).
         ''' </summary>
-        Public Function Test2(ByVal a As Object, Optional ByVal b As Object = "", Optional ByVal c As Object = -1, Optional ByVal d As Object = 0) As Object
+        Public Function SplitToObjects(ByVal a As Object, Optional ByVal b As Object = "", Optional ByVal c As Object = -1, Optional ByVal d As Object = 0) As Object
             Dim parts As Object
             Dim index As Long, upper As Long
             Dim items() As Object
