@@ -6,7 +6,7 @@ Imports System.Text.RegularExpressions
 Public Class Part3AdminTests
     Private Const Refused = "location.href='/System/Admin_Login.aspx'"
 
-    ' Straight to the database: rows of tables that no page of this issue writes, and clean-up.
+    ' Straight to the database: rows that the test needs before its pages run, and clean-up.
     Private Shared Function Sql(text As String) As Object
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part3Site.DbPath)
             conn.Open()

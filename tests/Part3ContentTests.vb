@@ -6,7 +6,8 @@ Imports Mono.Data.Sqlite
 Public Class Part3ContentTests
     Private Const Saved = "alert('Saved.')"
 
-    ' Straight to the database: checks what a page wrote, and rows that no page of this issue writes.
+    ' Straight to the database: checks what a page wrote, and rows that the test needs before its
+    ' pages run.
     Private Shared Function Sql(text As String, ParamArray values As Object()) As Object
         Using conn As New SqliteConnection("Data Source=" & Part3Site.DbPath)
             conn.Open()

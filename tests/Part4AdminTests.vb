@@ -19,8 +19,8 @@ Public Class Part4AdminTests
         Return web
     End Function
 
-    ' Straight to the database: test data that no page of this issue makes, and the accounts a
-    ' test added go again, so the installer's tests still find the first admin alone.
+    ' Straight to the database: test data that the test needs before its pages run, and the
+    ' accounts a test added go again, so the installer's tests still find the first admin alone.
     Private Shared Function Sql(text As String) As Object
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part4Site.DbPath)
             conn.Open()

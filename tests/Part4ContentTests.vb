@@ -14,8 +14,8 @@ Public Class Part4ContentTests
         Return web
     End Function
 
-    ' Straight to the database: rows no page of this issue makes (a catalog, member levels, a
-    ' member, a download), and the rows a test made go again afterwards.
+    ' Straight to the database: rows that the test needs before its pages run (a catalog, member
+    ' levels, a member, a download), and the rows a test made go again afterwards.
     Private Shared Function Sql(text As String) As Object
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part4Site.DbPath)
             conn.Open()

@@ -13,7 +13,7 @@ Public Class Part4InteractTests
     End Function
 
     ' Straight to the database: the ID of a row a test made through the pages, or test data that
-    ' no page of this issue makes.
+    ' the test needs before its pages run.
     Private Shared Function Sql(text As String) As Object
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Part4Site.DbPath)
             conn.Open()

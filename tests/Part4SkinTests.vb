@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-' Part 4's back office, issue 15: skins and skin sets, the style sheet, display and extension
+' Part 4's back office: skins and skin sets, the style sheet, display and extension
 ' classes, keyword links, language strings, mail, filter and service-number settings, and the
 ' database file (settings, backup, restore, compact).
 Public Class Part4SkinTests
