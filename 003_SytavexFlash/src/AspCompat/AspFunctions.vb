@@ -13,20 +13,15 @@ Namespace Global.AspCompat
 
         Sub Response_Write(ByVal a)
             Dim bData() As Byte
-            Dim n As Long, i As Long
             ' Clear drops anything already buffered for this response, so only this value is sent.
             ' Flush then pushes it to the client at once.
             HttpContext.Current.Response.Clear()
             If IsArray(a) Then
                 HttpContext.Current.Response.BinaryWrite(a)
             Else
-                ' Each character becomes one byte from Asc, which uses the current ANSI code page:
+                ' The text is encoded with the current ANSI code page:
                 ' "AB" is sent as bytes 65 and 66.
-                i = Len(a.ToString())
-                For n = 1 To i
-                    ReDim Preserve bData(n - 1)
-                    bData(n - 1) = Asc(Mid(a.ToString(), n, 1))
-                Next
+                bData = Encoding.Default.GetBytes(a.ToString())
                 HttpContext.Current.Response.BinaryWrite(bData)
             End If
             HttpContext.Current.Response.Flush()
@@ -40,12 +35,12 @@ Namespace Global.AspCompat
             HttpContext.Current.Response.Redirect(CStr(a))
         End Sub
 
-        Function Test2(ByVal a, Optional ByVal b = "", Optional ByVal c = -1, Optional ByVal d = 0)
+        Function SplitToObjects(ByVal a, Optional ByVal b = "", Optional ByVal c = -1, Optional ByVal d = 0)
             Dim obj() As Object, n As Long, list
             If a = "" Then
                 ' Empty input returns a zero-length array without calling Split.
                 list = New Object() {}
-                Test2 = list
+                SplitToObjects = list
             Else
                 ' c = -1 puts no limit on the element count and d = 0 compares delimiters as
                 ' binary. The loop copies the String array into an Object array.
@@ -54,7 +49,7 @@ Namespace Global.AspCompat
                 For n = 0 To UBound(list)
                     obj(n) = list(n)
                 Next
-                Test2 = obj
+                SplitToObjects = obj
             End If
         End Function
 
@@ -483,15 +478,15 @@ Namespace Global.AspCompat
 
             ''' <summary>
             ''' Now + n and n + Now move the current time by n days, fractions included, so 0.5 is
-            ''' twelve hours later. Only Now - n exists for subtraction. The time is read at each
-            ''' evaluation; Instance holds none.
+            ''' twelve hours later; a date n counts as its serial day number. Only Now - n exists for
+            ''' subtraction. The time is read at each evaluation; Instance holds none.
             ''' </summary>
             Public Shared Operator +(ByVal a As NowOffset, ByVal b As Object) As Date
-                Return Now.AddDays(CDbl(b))
+                Return Now.AddDays(If(TypeOf b Is Date, CDate(b).ToOADate(), CDbl(b)))
             End Operator
 
             Public Shared Operator +(ByVal a As Object, ByVal b As NowOffset) As Date
-                Return Now.AddDays(CDbl(a))
+                Return Now.AddDays(If(TypeOf a Is Date, CDate(a).ToOADate(), CDbl(a)))
             End Operator
 
             Public Shared Operator -(ByVal a As NowOffset, ByVal b As Object) As Date
