@@ -889,13 +889,6 @@ Namespace Global.AspCompat
             Return InStr(start, CStr(source), CStr(search), compare)
         End Function
 
-        ''' <summary>
-        ''' Start is 1-based. A start past the end gives "".
-        ''' </summary>
-        Friend Function MidText(ByVal source As Object, ByVal start As Integer, ByVal length As Integer) As Object
-            Return Mid(CStr(source), start, length)
-        End Function
-
         Friend Function LenValue(ByVal value As Object) As Integer
             Return Len(value)
         End Function
@@ -946,10 +939,6 @@ Namespace Global.AspCompat
             CType(response, HttpResponse).BinaryWrite(CType(data, Byte()))
         End Sub
 
-        Friend Function StringLength(ByVal value As Object) As Integer
-            Return Len(CStr(value))
-        End Function
-
         ''' <summary>
         ''' Copies as many elements as the shorter array holds. A Nothing source leaves the target
         ''' unchanged.
@@ -961,13 +950,6 @@ Namespace Global.AspCompat
                 Array.Copy(sourceArray, targetArray, Math.Min(sourceArray.Length, targetArray.Length))
             End If
             Return targetArray
-        End Function
-
-        ''' <summary>
-        ''' Asc reads only the first character and throws ArgumentException on "".
-        ''' </summary>
-        Friend Function AscCode(ByVal value As Object) As Integer
-            Return Asc(CStr(value))
         End Function
 
         Friend Sub FlushResponse(ByVal response As Object)
