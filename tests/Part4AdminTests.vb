@@ -51,6 +51,11 @@ Public Class Part4AdminTests
                           "SkinList", "SkinAdd", "SkinEdit", "SkinClassAdd", "SkinClassEdit", "Css", "CssUpdate", "ShowClass", "ShowUpdate", "ExtClass", "ExtClassUpdate", "Keyword", "KeywordUpdate", "SysLanguage", "SysMail", "SysBadStr", "ServiceQQ", "DBConfig", "DBManage", "DBUpdate"}
             Assert.Contains(Refused, web.Get(Web.Part4 & "/Admin/" & page & ".aspx?ID=1&RotType=7"))
         Next
+        ' Cookies that a visitor writes itself, with the admin flag worked out from a name of its own.
+        Dim flag = BitConverter.ToString(Security.Cryptography.MD5.Create().ComputeHash(Text.Encoding.ASCII.GetBytes("x,"))).Replace("-", "").ToLower()
+        web.Cookies.SetCookies(New Uri(Web.Part4), "SytavexNet=UserID=1&UserName=x&PassWord=x&IsAdmin=" & flag)
+        web.Cookies.SetCookies(New Uri(Web.Part4), "SytavexNetPublic_Admin=LoginState=True")
+        Assert.Contains(Refused, web.Get(Web.Part4 & "/Admin/AdminList.aspx"))
     End Sub
 
     <Fact>
@@ -98,6 +103,7 @@ Public Class Part4AdminTests
         Dim url = Web.Part4 & "/Admin/AdminEditPW.aspx?Action=Save"
         Assert.Contains("wrong", web.Post(url, "OldPassWord", "nope", "PassWord", "new"))
         Assert.Contains("changed", web.Post(url, "OldPassWord", "old", "PassWord", "new"))
+        Assert.DoesNotContain(Refused, web.Get(Web.Part4 & "/Admin/AdminEditPW.aspx"))
         Assert.Contains("src=""/Admin/Top.aspx""", New Web().Post(Web.Part4 & "/Admin/LoginCheck.aspx", "UserName", name, "PassWord", "new"))
         Sql("delete from Sytavex_Admin where AdminName like '" & name & "%'")
     End Sub

@@ -46,6 +46,21 @@ Err:
         ElseIf CInt(AdminCheckID) = 0 Or AdminCheckUserName = "" Or AdminCheckPassWord = "" Or (AdminCheckIsAdmin <> Sytavex_Net_SysPara.Md5String_86(AdminCheckUserName & ",")) Or AdminCheckLoginState = False Then
             GoTo Err
         End If
+        '管理员须在库中, 编号、名称与密码(LoginCheck 写入的 MD5)都相符
+        Dim AdminCheckConn As New _Conn(), AdminCheckCmd, AdminCheckRs, AdminCheckFound
+        AdminCheckConn.Sytavex_Net_InitIncludeFiles()
+        AdminCheckConn.Sytavex_Net_Page_Init()
+        AdminCheckCmd = CreateObject("ADODB.Command")
+        AdminCheckCmd.ActiveConnection = AdminCheckConn.Conn
+        AdminCheckCmd.CommandText = "select ID from Sytavex_Admin where ID=? and AdminName=? and PassWord=?"
+        AdminCheckCmd.Parameters.Append(AdminCheckCmd.CreateParameter("id", 3, 1, 4, CInt(AdminCheckID)))
+        AdminCheckCmd.Parameters.Append(AdminCheckCmd.CreateParameter("name", 202, 1, 50, AdminCheckUserName))
+        AdminCheckCmd.Parameters.Append(AdminCheckCmd.CreateParameter("pass", 202, 1, 50, AdminCheckPassWord))
+        AdminCheckRs = AdminCheckCmd.Execute()
+        AdminCheckFound = Not AdminCheckRs.EOF
+        AdminCheckRs.Close()
+        AdminCheckConn.Sytavex_Net_UnloadIncludeFiles()
+        If Not AdminCheckFound Then GoTo Err
 
     End Sub
 

@@ -75,6 +75,9 @@ Partial Public Class _Admin_AdminEditPW
 		cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
 		cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, AdminCheckID))
 		cmd.Execute()
+		'新密码写回后台 Cookie, 登录状态检查比对的是它
+		Response.Cookies.Set(Request.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName))
+		Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("PassWord") = MD5(PassWord, 32)
 		ReturnMsgBox("Password changed.", "AdminEditPW.aspx")
 	End Sub
 

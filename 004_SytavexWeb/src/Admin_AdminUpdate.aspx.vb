@@ -92,6 +92,13 @@ Partial Public Class _Admin_AdminUpdate
         If PassWord <> "" Then cmd.Parameters.Append(cmd.CreateParameter("pass", 202, 1, 50, MD5(PassWord, 32)))
         If Action <> "Add" Then cmd.Parameters.Append(cmd.CreateParameter("id", 3, 1, 4, i))
         cmd.Execute()
+        '改的是自己的账号时写回后台 Cookie, 登录状态检查比对的是它
+        If Action <> "Add" And i = Val(Sytavex_Net_SysPara.cookieaccess_item(Sytavex_Net_SysPara.sys_GuestCookieName, "UserID")) Then
+            Response.Cookies.Set(Request.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName))
+            Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("UserName") = AdminName
+            Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("IsAdmin") = Sytavex_Net_SysPara.Md5String_86(AdminName & ",")
+            If PassWord <> "" Then Response.Cookies(Sytavex_Net_SysPara.sys_GuestCookieName)("PassWord") = MD5(PassWord, 32)
+        End If
         ReturnMsgBox("Saved.", "AdminList.aspx")
     End Sub
 
