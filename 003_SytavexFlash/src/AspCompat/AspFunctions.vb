@@ -380,9 +380,8 @@ Namespace Global.AspCompat
             If objValue Is Nothing Then
                 GetIntValue = 0
             Else
-                ' The result is the VariantType code of the value, not its content: a String gives
-                ' 8 and an Integer gives 3, so "42" and 42 give different results.
-                GetIntValue = CInt(VarType(objValue))
+                ' CInt converts numbers and numeric text alike: "42" and 42 both give 42.
+                GetIntValue = CInt(objValue)
             End If
         End Function
 

@@ -654,8 +654,7 @@ Namespace Global.AspCompat
         End Function
 
         ''' <summary>
-        ''' Nothing is mapped to 0 (VariantType.Empty) here. VarType itself would report Nothing as
-        ''' Object.
+        ''' Nothing gives 0; anything else goes through CInt, so "42" and 42 both give 42.
         ''' </summary>
         Public Function GetIntValue(ByVal a As Object) As Integer
             Dim result As Integer
@@ -664,7 +663,7 @@ Namespace Global.AspCompat
             If missing Then
                 result = 0
             Else
-                result = CInt(GetVarType(GetValue(a)))
+                result = CInt(GetValue(a))
             End If
             Return result
         End Function
