@@ -108,6 +108,8 @@ Public Class Part4CatalogTests
             Assert.False(File.Exists(Path.Combine(HtmlDir, f)), f)
         Next
         Assert.True(File.Exists(Path.Combine(HtmlDir, b & ".html")))
+        ' Nothing ticked: the list comes back as it was.
+        Assert.Contains("<td>" & b & "</td>", web.Post(Save, "RotType", "3"))
         Remove(web, other)
     End Sub
 

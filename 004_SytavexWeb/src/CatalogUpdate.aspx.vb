@@ -728,13 +728,14 @@ Public Class _Admin_CatalogUpdate : Inherits System.Web.UI.Page
 	End Sub
 
 	''' <summary>
-	''' Takes a comma-separated ID list from checkboxid. Each ID goes through CInt, so an empty
-	''' entry, a trailing comma or a non-numeric entry raises an exception partway through, leaving
-	''' earlier IDs already deleted.
+	''' Takes a comma-separated ID list from checkboxid; with none ticked it goes back to the list.
+	''' Each ID goes through CInt, so an empty entry, a trailing comma or a non-numeric entry
+	''' raises an exception partway through, leaving earlier IDs already deleted.
 	''' </summary>
 	Sub Del()  
         Dim IDString,ID : Dim i : Dim FileLocala : Dim WriteFile
         IDString = Request("checkboxid")
+        If IDString & "" = "" Then response.redirect("CatalogList.aspx")
         ID = Split(IDString,",")
         rs = CreateObject(_Inc_Const.CE_RS)
         ' A site path: DeleteFiles maps it to the disk itself.
